@@ -1,0 +1,148 @@
+Partial Public Class AtomComponent
+    Inherits AtomBase
+
+    Private Shared everWarnedAboutUnsupportedFeature As Boolean = False
+    Private mLinkedDataValue As New Collection
+    Private Const mNodeName = "LinkedSubComponent"
+    Dim propertyWindow_AtomBase As frmPropertyComponent
+
+    Public Sub New()
+        ' The Collection is 1-based. This first entry makes index 1 always valid, which
+        ' LinkedDataValues relies on for its default and clamped index.
+        mLinkedDataValue.Add(New LinkedDataValue(Me))
+    End Sub
+
+    Friend Function LinkedDataValues(Optional ByVal LinkedDataValue_Index As Integer = 1) As LinkedDataValue
+        ' Any index below 1 reads the first entry instead of failing.
+        If (LinkedDataValue_Index < 1) Then
+            Return DirectCast(mLinkedDataValue.Item(1), LinkedDataValue)
+        Else
+            Return DirectCast(mLinkedDataValue.Item(LinkedDataValue_Index), LinkedDataValue)
+        End If
+    End Function
+
+    Public Sub setValuesRequired(ByVal ValuesRequried As Integer)
+        Dim counter As Integer
+
+        If (ValuesRequried < 1) Then
+            MsgBox("#1015: The value is out of bounds", MsgBoxStyle.Exclamation, "Error")
+            Exit Sub
+        End If
+
+        ' One value is already created by the constructor.
+        If (ValuesRequried = 1) Then
+            Exit Sub
+        End If
+
+        For counter = 0 To ValuesRequried
+            mLinkedDataValue.Add(New LinkedDataValue(Me))
+        Next
+
+    End Sub
+
+    Friend ReadOnly Property LinkedDataValuesCount() As Integer
+        Get
+            Return mLinkedDataValue.Count
+        End Get
+    End Property
+
+    Overrides ReadOnly Property NodeName() As String
+        Get
+            Return mNodeName
+        End Get
+    End Property
+
+    ReadOnly Property Value(ByVal Index As Integer) As String
+        Get
+            Dim tStr As String
+            Dim theLinkedDataValue As LinkedDataValue
+            Dim theDataRowVersion As DataRowVersion
+            Dim enumValueType As linkedValueTypes
+
+            theLinkedDataValue = LinkedDataValues(Index)
+
+            Select Case theLinkedDataValue.valueType
+                Case linkedValueTypes.standard
+                    tStr = theLinkedDataValue.mStandardValue
+
+                Case linkedValueTypes.linked
+
+                    If Not getCanvas.externalDataSet Is Nothing Then
+                        If getCanvas.externalData(theLinkedDataValue.mtableKey) Is Nothing Then
+                            theLinkedDataValue.valueType = linkedValueTypes.standard
+                            tStr = theLinkedDataValue.mStandardValue
+                            MsgBox("#1015:No DataSource defined for " & TypeName(Me) & CStr(componentID), MsgBoxStyle.Critical, "Error")
+                            Return tStr
+                        End If
+                        If getCanvas.externalData(theLinkedDataValue.mtableKey).linkedDataTable Is Nothing And getCanvas.externalData(theLinkedDataValue.mtableKey).updating = False Then
+                            theLinkedDataValue.valueType = linkedValueTypes.standard
+                            tStr = theLinkedDataValue.mStandardValue
+                            MsgBox("#1015: No DataSource defined for " & TypeName(Me) & CStr(componentID), MsgBoxStyle.Critical, "Error")
+                            Return tStr
+                        End If
+                        If getCanvas.externalData(theLinkedDataValue.mtableKey).updating = False Then
+                            Try
+                                Dim theException As System.Exception
+                                Dim theRowNumber As Integer
+
+                                theDataRowVersion = DataRowVersion.Default
+                                theRowNumber = getCanvas.currentLabelNumber
+                                ' Labels past the end of the table reuse the last row. For
+                                ' example, label 12 of a 10-row table reads row 10. Label numbers
+                                ' are 1-based, so the row index is theRowNumber - 1.
+                                If getCanvas.externalData(theLinkedDataValue.mtableKey).linkedDataTable.Rows.Count < theRowNumber Then theRowNumber = getCanvas.externalData(theLinkedDataValue.mtableKey).linkedDataTable.Rows.Count
+                                If getCanvas.externalData(theLinkedDataValue.mtableKey).linkedDataTable.Rows(theRowNumber - 1).IsNull(theLinkedDataValue.mLinkedValueColumn) Then
+                                    ' A database null becomes the literal text "NULL" rather than
+                                    ' an empty string.
+                                    tStr = "NULL"
+                                Else
+                                    If theLinkedDataValue.mLinkedValueFullCell = False Then
+                                        ' Mid counts from 1. It returns what remains of the cell
+                                        ' when the length runs past its end.
+                                        tStr = (Mid(getCanvas.externalData(theLinkedDataValue.mtableKey).linkedDataTable.Rows(theRowNumber - 1).Item(theLinkedDataValue.mLinkedValueColumn, theDataRowVersion), theLinkedDataValue.mLinkedValueStart, theLinkedDataValue.mLinkedValueLength))
+                                    Else
+                                        tStr = getCanvas.externalData(theLinkedDataValue.mtableKey).linkedDataTable.Rows(theRowNumber - 1).Item(theLinkedDataValue.mLinkedValueColumn, theDataRowVersion)
+                                    End If
+                                End If
+                            Catch ex As System.Exception
+                                ' Switching to standard is permanent for this value. Later reads
+                                ' return the fixed text without querying the table or showing this
+                                ' message again.
+                                theLinkedDataValue.valueType = linkedValueTypes.standard
+                                tStr = theLinkedDataValue.mStandardValue
+                                MsgBox("#1015:An error occured(" & ex.Message.ToString & ")", MsgBoxStyle.Exclamation, "Error")
+                            End Try
+                        Else
+                            ' This placeholder is returned while the data source is refreshing. It
+                            ' is returned even when linkedDataTable is Nothing, because the check
+                            ' above only falls back when not updating.
+                            tStr = "updating"
+                        End If
+                    Else
+                        theLinkedDataValue.valueType = linkedValueTypes.standard
+                        tStr = theLinkedDataValue.mStandardValue
+                        MsgBox("#1015:No DataSource defined for " & TypeName(Me) & CStr(componentID), MsgBoxStyle.Critical, "Error")
+                        Return tStr
+                    End If
+
+                Case linkedValueTypes.incremented
+                    Try
+                        Dim theFormulaStart As Decimal = CDec(theLinkedDataValue.mFormulaValueStart.Value)
+                        Dim theFormulaStep As Decimal = CDec(theLinkedDataValue.mFormulaValueStep.Value)
+                        ' The label number is 1-based, so the first label gets the start value.
+                        ' For example, start 10 and step 5 give 20 on label 3.
+                        tStr = theFormulaStart + theFormulaStep * (getCanvas.currentLabelNumber - 1)
+                    Catch ex As Exception
+                        theLinkedDataValue.valueType = linkedValueTypes.standard
+                        tStr = "1"
+                        MsgBox("#1015:An error occured(" & ex.Message.ToString & ")", MsgBoxStyle.Exclamation, "Error")
+                    End Try
+
+                Case Else
+                    MsgBox("#1015:Invalid value", MsgBoxStyle.OkOnly, "Error")
+            End Select
+
+            Return (theLinkedDataValue.mAppendPrefix & tStr & theLinkedDataValue.mAppendSuffix)
+        End Get
+    End Property
+End Class

@@ -1,0 +1,259 @@
+''' <summary>
+''' This holds a width and height as Single values; note that the constructor takes width first.
+''' </summary>
+Public Class exactSize
+    Public height As Single
+    Public width As Single
+
+    Public Sub New(ByVal w As Single, ByVal h As Single)
+        width = w
+        height = h
+    End Sub
+End Class
+
+Public Class exactPoint
+    Public x As Single
+    Public y As Single
+    ''' <summary>
+    ''' Used to specify a location.
+    ''' </summary>
+    Public Sub New(ByVal x1 As Single, ByVal y1 As Single)
+        x = x1
+        y = y1
+    End Sub
+End Class
+
+
+Partial Public Class DrawingPanel
+    Implements Iserialization
+
+#Region "Local variable declarations"
+
+    Private Const defaultHeight As Int16 = 384 ' Default height for the control.
+    Private Const defaultWidth As Int16 = 384 ' Default width for the control.
+    Private Const WelbetorDebugFileType As String = "xml"
+    Private Const WelbetorFileType As String = "ida"
+    Private Const WelbetorNormalFileType As String = "ida"
+
+    Public Const MaxZoomRatio As Single = 16 'Scale up to 1600%
+    Private mFileName As String ' Full path of File associated with control(Without Ext)
+
+    Public Const MinZoomRatio As Single = 0.25 'Scale down to 25%
+    Private Const mNodeName As String = "DrawingPanel"
+    Private mUnits As supportedUnits
+    Private mZoomRatio As Single
+
+#End Region
+#Region "Events"
+
+    ' Raised with the mouse moves over a component in the design space.
+    Public Event MouseMovingInCanvas(ByVal objName As String, ByVal x As Single, ByVal y As Single, ByVal hovingComponentLeft As Single, ByVal hovingComponentTop As Single, ByVal hovingComponentWidth As Single, ByVal hovingComponentHeight As Single, ByVal onSubAtomView As Boolean)
+
+    ' Raised when a label is added or removed.
+    Public Event LabelNumberChanged()
+
+    'Raised when an action is occured(after a transaction).
+    Public Event ActionOccured(ByVal actionDescription As String)
+
+    'Raised when printing is initiated or component is added or size of editable area is changed.
+    Public Event StateChanged()
+#End Region
+
+    Public Sub exportImage()
+        Dim mySaveFileDialog As New SaveFileDialog()
+
+        RaiseEvent ActionOccured("exporting the label design as an image(c)")
+
+        mySaveFileDialog.Filter = "EMF Image|*.emf"
+        mySaveFileDialog.Title = "Save an Image File"
+
+        ' The folder is created before the dialog opens, so the suggested file name points to
+        ' a folder that exists.
+        Dim ConfigDir As New IO.DirectoryInfo(StockDefn.CustomStockDefinitionsFolderName)
+        If Not ConfigDir.Exists Then
+            ConfigDir.Create()
+        End If
+        mySaveFileDialog.FileName = ConfigDir.FullName + "LabelImage1.emf"
+        ' Any result other than Cancel is treated as a save request.
+        If mySaveFileDialog.ShowDialog() <> System.Windows.Forms.DialogResult.Cancel Then
+            If mySaveFileDialog.FileName <> "" Then
+                AtomCanvas1.getMetafile().Save(mySaveFileDialog.FileName)
+                RaiseEvent ActionOccured("Image saved as " & mySaveFileDialog.FileName)
+            Else
+                RaiseEvent ActionOccured("exportation of deign as image was cancled.")
+            End If
+        End If
+
+    End Sub
+
+#Region "Serialization"
+
+    Public WriteOnly Property setSerializeNode() As System.Xml.XmlNode Implements Iserialization.setSerializeNode
+        Set(ByVal Value As System.Xml.XmlNode)
+            With Value
+                ' Nothing is loaded unless the node is named "DrawingPanel"; otherwise its
+                ' inner XML is shown in an error box.
+                If .Name = NodeName Then
+                    ' An unknown attribute is reported, but loading carries on with the rest.
+                    For I = 0 To .Attributes.Count - 1
+                        If .Attributes(I).Name = "Units" Then
+                            ' CInt throws if the Units attribute is not numeric.
+                            units = CInt(.Attributes(I).Value)
+                        Else
+                            MsgBox("#1019:Unknown attribute:" & .Attributes(I).Name, MsgBoxStyle.OkOnly, "Error")
+                        End If
+                    Next
+                    ' Each child node is routed by local name; an unrecognised child is
+                    ' reported and skipped.
+                    For I = 0 To .ChildNodes.Count - 1
+                        If .ChildNodes(I).LocalName = LabelComponent1.externalDataSet.NodeName Then
+                            LabelComponent1.externalDataSet.addFromBluePrint(.ChildNodes(I))
+                        Else
+                            If .ChildNodes(I).LocalName = LabelComponent1.AtomCanvas1.BuddyNodeName Then
+                                Dim enS As String = .ChildNodes(I).InnerText
+                                Dim enX As New Xml.XmlDocument
+                                ' With no resolver, the parsed document cannot fetch external
+                                ' DTDs or entities.
+                                enX.XmlResolver = Nothing
+                                Dim encrypto As New SymmetricEncrypt
+                                ' The buddy node's inner text is encrypted; it is decrypted
+                                ' and parsed as XML, and its first child goes to the canvas.
+                                ' LoadXml throws if the decrypted text is not well-formed XML,
+                                ' and nothing here catches it.
+                                enX.LoadXml(encrypto.Decrypto(enS))
+                                LabelComponent1.AtomCanvas1.setSerializeNode = enX.FirstChild()
+                            Else
+                                If .ChildNodes(I).LocalName = LabelComponent1.PrintingLayout.NodeName Then
+                                    LabelComponent1.PrintingLayout.setSerializeNode = .ChildNodes(I)
+                                Else
+                                    MsgBox("#1019:Can't parse: " & .ChildNodes(I).Name, MsgBoxStyle.OkOnly, "Error")
+                                End If
+                            End If
+                        End If
+                    Next
+                Else
+                    MsgBox("#1019:unable to parse " & Value.InnerXml, MsgBoxStyle.OkOnly, "Error")
+                End If
+            End With
+        End Set
+    End Property
+#End Region
+
+    ''' <summary>
+    ''' Returns the Short name from the full path. 
+    ''' </summary>
+    Public ReadOnly Property shortFileName() As String
+        Get
+            Dim bits() As String = Split(mFileName, "\")
+            ' The last segment after a backslash is returned. "C:\labels\a" gives "a", and a
+            ' name with no backslash is returned whole.
+            shortFileName = bits(UBound(bits))
+        End Get
+    End Property
+
+#Region "Properties"
+
+    Friend WithEvents AtomCanvas1 As AtomCanvas
+    Friend WithEvents LabelComponent1 As LabelComponent
+
+    Public ReadOnly Property redoListCount() As Integer
+        Get
+            Return AtomCanvas1.redoListCount
+        End Get
+    End Property
+
+    Public ReadOnly Property undoListCount() As Integer
+        Get
+            Return AtomCanvas1.undoListCount
+        End Get
+    End Property
+
+#Region "User defined properties"
+    ' Display Units Used in rulers for cm/inch 
+    Public Property units() As supportedUnits
+        Get
+            Return mUnits
+        End Get
+        Set(ByVal Value As supportedUnits)
+            ' Both rulers, the unit button letter and the canvas are updated together so they
+            ' always show the same unit.
+            mUnits = Value
+            rulerHorizontal.RulerMode = Value
+            rulerVertical.RulerMode = Value
+            If Value = supportedUnits.inch Then
+                butRulerUnits.Text = "I"
+            Else
+                butRulerUnits.Text = "C"
+            End If
+            AtomCanvas1.setUnits(Value)
+        End Set
+    End Property
+
+    ' Zoom factor -- when zoom = 1, each Page dot is 1 screen dot.
+    Public Property Zoom() As Single
+        Get
+            Return mZoomRatio
+        End Get
+        Set(ByVal Value As Single)
+            RaiseEvent ActionOccured("Changing the working view.")
+            ' Values outside the range are clamped rather than rejected: 20 becomes 16, and
+            ' 0.1 becomes 0.25.
+            If Value > MaxZoomRatio Then
+                mZoomRatio = MaxZoomRatio
+            ElseIf Value < MinZoomRatio Then
+                mZoomRatio = MinZoomRatio
+            Else
+                mZoomRatio = Value
+            End If
+            rulerHorizontal.Zoom = mZoomRatio
+            rulerVertical.Zoom = mZoomRatio
+            AtomCanvas1.setZoom(mZoomRatio)
+            ' This reruns the resize handler so the layout follows the new zoom.
+            DesignSpace_Resize(Me, New System.EventArgs())
+        End Set
+    End Property
+
+#End Region
+    ' Property to specify the name of current node in serialization
+    Public ReadOnly Property NodeName() As String
+        Get
+            NodeName = mNodeName
+        End Get
+    End Property
+    Public ReadOnly Property filename() As String
+        Get
+            Return mFileName
+        End Get
+    End Property
+
+#End Region
+
+#Region "AtomCanvas1 event handlers"
+
+    Private Sub AtomCanvas1_ActionOccured(ByVal actionDescription As String) Handles AtomCanvas1.ActionOccured
+        RaiseEvent ActionOccured(actionDescription)
+    End Sub
+
+    Private Sub AtomCanvas1_NewComponentAdded(ByRef c As AtomBase) Handles AtomCanvas1.NewComponentAdded
+        ' Only a component still at this exact default position is moved; one placed anywhere
+        ' else keeps its location.
+        If c.componentLeft = 7.086614F And c.componentTop = 7.086614F Then
+            Dim g As Graphics = Me.CreateGraphics()
+            ' The scroll value is taken as pixels, so dividing by the DPI gives inches before
+            ' converting to points.
+            Dim screenx As Single = RulerConverter.UnitsToPoints(HScrollBar1.Value / g.DpiX, supportedUnits.inch)
+            Dim screeny As Single = RulerConverter.UnitsToPoints(VScrollBar1.Value / g.DpiY, supportedUnits.inch)
+            g.Dispose()
+            ' The offset is added to the scroll position in screen terms, then divided by zoom
+            ' to give unzoomed design coordinates. For example, screenx = 72 at zoom 2 gives
+            ' (72 + 7.086614) / 2 ≈ 39.54.
+            c.componentLocation = New exactPoint((screenx + 7.086614F) / Zoom, (screeny + 7.086614F) / Zoom)
+        End If
+
+
+    End Sub
+
+
+#End Region
+
+End Class

@@ -1,0 +1,108 @@
+Option Strict Off
+Option Explicit On
+Partial Public Class frmMainDocument
+
+    Public Sub New()
+        MyBase.New()
+
+        'This call is required by the Windows Form Designer.
+        InitializeComponent()
+
+        'Add any initialization after the InitializeComponent() call
+        docCount += 1
+        myID = docCount
+    End Sub
+
+    ''' <summary>
+    ''' Shared by all document windows and never decremented, so each window gets a unique ID for
+    ''' the run, starting at 1.
+    ''' </summary>
+    Private Shared docCount As Integer
+    'Current form's ID
+    Private myID As Integer
+    ''' <summary>
+    ''' Starts False. It is set True only by openFromFile and by a save that ends with a file name.
+    ''' </summary>
+    Private bAllChangesSaved As Boolean
+
+
+    Private Sub DesignSpace1_ActionOccured(ByVal actionDescription As String) Handles DesignSpace1.ActionOccured
+        setMDIStatusPanelMessage(actionDescription)
+    End Sub
+
+    Public Function open() As Boolean
+
+        Me.Cursor = Cursors.WaitCursor
+
+        DesignSpace1.openDesignSpace()
+
+
+        ' An empty filename counts as failure. The title and recent list stay unchanged, and False
+        ' is returned.
+        If DesignSpace1.filename <> "" Then
+            Me.Text = DesignSpace1.shortFileName
+            Me.Cursor = Cursors.Default
+            RecentFiles.makeRecentDocument(DesignSpace1.filename)
+            Return True
+        Else
+            Me.Cursor = Cursors.Default
+            Return False
+        End If
+    End Function
+    Public Function openFromFile(ByVal filename As String) As Boolean
+
+        Me.Cursor = Cursors.WaitCursor
+
+        DesignSpace1.loadFromFile(filename)
+
+        ' This is set before the filename check, so it holds even when the load yields no file
+        ' name.
+        bAllChangesSaved = True
+
+        If DesignSpace1.filename <> "" Then
+            Me.Text = DesignSpace1.shortFileName
+            Me.Cursor = Cursors.Default
+            RecentFiles.makeRecentDocument(DesignSpace1.filename)
+            Return True
+        Else
+            Me.Cursor = Cursors.Default
+            Return False
+        End If
+    End Function
+
+    Public Function save() As Boolean
+        DesignSpace1.saveDesignSpace(False)
+        If DesignSpace1.filename <> "" Then
+            Me.Text = DesignSpace1.shortFileName
+            bAllChangesSaved = True
+            RecentFiles.makeRecentDocument(DesignSpace1.filename)
+            Return True
+        Else
+            Return False
+        End If
+    End Function
+    Public Function saveAs() As Boolean
+        DesignSpace1.saveDesignSpace(True)
+        If DesignSpace1.filename <> "" Then
+            Me.Text = DesignSpace1.shortFileName
+            bAllChangesSaved = True
+            RecentFiles.makeRecentDocument(DesignSpace1.filename)
+            Return True
+        Else
+            Return False
+        End If
+    End Function
+
+    Public Sub setMDIStatusPanelMessage(ByVal actionDescription As String)
+
+
+    End Sub
+
+    Public ReadOnly Property allChangesSaved() As Boolean
+        Get
+            Return bAllChangesSaved
+        End Get
+
+    End Property
+
+End Class
