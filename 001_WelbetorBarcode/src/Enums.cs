@@ -17,6 +17,10 @@ namespace Welbetor.Barcode
 	/// </summary>
 	public enum enumBarType : int
     {
+		/// <summary>
+		/// No symbology yet: nothing is drawn
+		/// </summary>
+		_NULL = -1,
         /// <summary>
 		/// CodaBar
 		/// </summary>
