@@ -13,14 +13,14 @@ Partial Class AtomBarcode
         Me.Barcode1.BarHeight = CType("1.000", Single)
         Me.Barcode1.CheckDigit = True
         Me.Barcode1.ShowCheckCaption = True
-        Me.Barcode1.CodaBarStartChar = Welbetor.Barcode.enumCodaBarChar.cbA
-        Me.Barcode1.CodaBarEndChar = Welbetor.Barcode.enumCodaBarChar.cbB
+        Me.Barcode1.CodaBarStartChar = Welbetor.Barcode.enumCodaBarChar.cbaA
+        Me.Barcode1.CodaBarEndChar = Welbetor.Barcode.enumCodaBarChar.cbaB
         Me.Barcode1.Font = New System.Drawing.Font("Arial", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.Barcode1.ForeColor = System.Drawing.Color.Black
         Me.Barcode1.Location = New System.Drawing.Point(0, 0)
         Me.Barcode1.Name = "Barcode1"
         Me.Barcode1.Wide2NarrowRatio = CType("3.0", Single)
-        Me.Barcode1.Rotation = Welbetor.Barcode.enumRotation.NoRotation
+        Me.Barcode1.Rotation = Welbetor.Barcode.enumRotation.R0
         Me.Barcode1.ShowCaption = True
         Me.Barcode1.Size = New System.Drawing.Size(116, 67)
         Me.Barcode1.BarType = Welbetor.Barcode.enumBarType._NULL

@@ -229,7 +229,7 @@ Partial Public Class AtomBarcode
                 End With
 
                 Dim rotationAspectBarcode As RotationAngles
-                Select Case Me.Rotation
+                Select Case Me.Angle(False)
                     Case RotationAngles._0
                         rotationAspectBarcode = RotationAngles._0
                     Case RotationAngles._90

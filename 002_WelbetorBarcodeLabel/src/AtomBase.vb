@@ -54,7 +54,7 @@ Partial Public Class AtomBase
         Return RulerConverter.UnitsToPoints(value, Units)
     End Function
 
-    Public Property Angle(ByVal rotating As Boolean) As RotationAngles
+    Default Public Property Angle(ByVal rotating As Boolean) As RotationAngles
         Get
             'readjust angle according to anchor values. 
             If Not ParentAtomView Is Nothing AndAlso ParentAtomView.isLine Then
@@ -536,6 +536,39 @@ Partial Public Class AtomBase
                 Return getCanvas.Zoom
             End If
         End Get
+    End Property
+#End Region
+#Region "Drawing"
+    Public Overridable Sub drawSelf(ByVal g As System.Drawing.Graphics, ByVal xOffset As Single, ByVal yOffset As Single, ByVal printing As Boolean)
+        Throw New NotImplementedException("issue 4")
+    End Sub
+
+    Public Overridable Sub drawSelf(ByVal g As System.Drawing.Graphics, ByVal printerBox As Drawing.RectangleF, ByVal printing As Boolean)
+        Throw New NotImplementedException("issue 4")
+    End Sub
+
+    Protected Overridable Function updateMetaFile() As System.Drawing.Imaging.Metafile
+        Throw New NotImplementedException("issue 4")
+    End Function
+
+    Public Overridable Sub validateSettings()
+        Throw New NotImplementedException("issue 4")
+    End Sub
+
+    Protected Sub showPropertyWindow(ByRef window As frmPropertyBaseComponent, ByVal newWindow As frmPropertyBaseComponent, ByVal title As String)
+        Throw New NotImplementedException("issue 5")
+    End Sub
+#End Region
+
+#Region "Serialization"
+    Public Overridable Function getSerializeNode(ByVal parentNode As System.Xml.XmlNode, ByVal copying As Boolean) As System.Xml.XmlNode
+        Throw New NotImplementedException("issue 5")
+    End Function
+
+    Public Overridable WriteOnly Property setSerializeNode() As System.Xml.XmlNode Implements Iserialization.setSerializeNode
+        Set(ByVal Value As System.Xml.XmlNode)
+            Throw New NotImplementedException("issue 5")
+        End Set
     End Property
 #End Region
 End Class

@@ -171,7 +171,7 @@ Partial Public Class AtomCanvas
     ''' <summary>
     ''' mExternalDataSet must be set first, or this raises a NullReferenceException.
     ''' </summary>
-    Public ReadOnly Property externalData(ByVal LinkedDataIndex As Integer) As LinkedData
+    Public ReadOnly Property externalData(Optional ByVal LinkedDataIndex As Integer = 1) As LinkedData
         Get
             Return mExternalDataSet.Item(LinkedDataIndex)
         End Get
@@ -432,6 +432,115 @@ Partial Public Class AtomCanvas
     ''' </summary>
     Public Sub validateSettings()
         Me.validateSettings(Not currentMetaFileWithSelected)
+    End Sub
+
+    Public Sub New(ByVal owner As LabelComponent, ByVal dataSet As LinkedDataSet, ByVal designSpace As DrawingPanel)
+        Me.New()
+        Throw New NotImplementedException("issue 4")
+    End Sub
+
+    Public Function containedAtomViews() As Collection
+        Throw New NotImplementedException("issue 4")
+    End Function
+
+    Public Function selectedAtomViews() As Collection
+        Throw New NotImplementedException("issue 4")
+    End Function
+
+    Public Sub validateSettings(ByVal withSelected As Boolean)
+        Throw New NotImplementedException("issue 4")
+    End Sub
+
+    Public Sub moveSelected(ByVal dx As Single, ByVal dy As Single)
+        Throw New NotImplementedException("issue 4")
+    End Sub
+
+    Public Sub undo()
+        Throw New NotImplementedException("issue 4")
+    End Sub
+
+    Public Sub redo()
+        Throw New NotImplementedException("issue 4")
+    End Sub
+
+    Public Sub saveComponentState(ByVal a As AtomBase)
+        Throw New NotImplementedException("issue 4")
+    End Sub
+
+    Public Sub paste(ByVal body As System.Xml.XmlNode)
+        Throw New NotImplementedException("issue 4")
+    End Sub
+
+    Public Function getMetafile() As System.Drawing.Imaging.Metafile
+        Throw New NotImplementedException("issue 4")
+    End Function
+
+    Public Sub setUnits(ByVal units As supportedUnits)
+        Throw New NotImplementedException("issue 4")
+    End Sub
+
+    Public Sub setZoom(ByVal zoom As Single)
+        Throw New NotImplementedException("issue 4")
+    End Sub
+
+    Private Sub miAddBarCode_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+        Throw New NotImplementedException("issue 4")
+    End Sub
+
+    Private Sub miAAtomText_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+        Throw New NotImplementedException("issue 4")
+    End Sub
+
+    Private Sub miAAtomImage_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+        Throw New NotImplementedException("issue 4")
+    End Sub
+
+    Private Sub miAAtomLine_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+        Throw New NotImplementedException("issue 4")
+    End Sub
+
+    Private Sub miAAtomShapeEllipse_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+        Throw New NotImplementedException("issue 4")
+    End Sub
+
+    Private Sub miAAtomShapeRectangle_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+        Throw New NotImplementedException("issue 4")
+    End Sub
+
+    Private Sub miAlignCenter_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+        Throw New NotImplementedException("issue 4")
+    End Sub
+
+    Private Sub miAlignHorizontalTop_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+        Throw New NotImplementedException("issue 4")
+    End Sub
+
+    Private Sub miAlignHorizontalMiddle_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+        Throw New NotImplementedException("issue 4")
+    End Sub
+
+    Private Sub miAlignHorizontalBottom_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+        Throw New NotImplementedException("issue 4")
+    End Sub
+
+    Private Sub miAlignVerticalLeft_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+        Throw New NotImplementedException("issue 4")
+    End Sub
+
+    Private Sub miAlignVerticalMiddle_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+        Throw New NotImplementedException("issue 4")
+    End Sub
+
+    Private Sub miAlignVerticalRight_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+        Throw New NotImplementedException("issue 4")
+    End Sub
+
+    Private Sub miPaste_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+        Throw New NotImplementedException("issue 4")
+    End Sub
+
+    Private Sub miProperties_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+        Throw New NotImplementedException("issue 4")
     End Sub
 
 End Class

@@ -52,7 +52,7 @@ Partial Public Class AtomComponent
         End Get
     End Property
 
-    ReadOnly Property Value(ByVal Index As Integer) As String
+    Property Value(Optional ByVal Index As Integer = 1) As String
         Get
             Dim tStr As String
             Dim theLinkedDataValue As LinkedDataValue
@@ -144,5 +144,10 @@ Partial Public Class AtomComponent
 
             Return (theLinkedDataValue.mAppendPrefix & tStr & theLinkedDataValue.mAppendSuffix)
         End Get
+        Set(ByVal Value As String)
+            ' A written value becomes the constant (standard) value.
+            LinkedDataValues(Index).valueType = linkedValueTypes.standard
+            LinkedDataValues(Index).mStandardValue = Value
+        End Set
     End Property
 End Class

@@ -413,4 +413,100 @@ Public Class AtomView
         End Get
     End Property
 
+    Public Function getCanvas() As AtomCanvas
+        Throw New NotImplementedException("issue 4")
+    End Function
+
+    Public Sub rotate(ByVal angle As RotationAngles, ByVal rotating As Boolean)
+        Throw New NotImplementedException("issue 4")
+    End Sub
+
+    Private Sub grabcorner(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+        Throw New NotImplementedException("issue 4")
+    End Sub
+
+    Private Sub releaseStretch(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+        Throw New NotImplementedException("issue 4")
+    End Sub
+
+    Private Sub b_stretch(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+        Throw New NotImplementedException("issue 4")
+    End Sub
+
+    Private Sub bl_stretch(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+        Throw New NotImplementedException("issue 4")
+    End Sub
+
+    Private Sub br_stretch(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+        Throw New NotImplementedException("issue 4")
+    End Sub
+
+    Private Sub l_stretch(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+        Throw New NotImplementedException("issue 4")
+    End Sub
+
+    Private Sub r_stretch(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+        Throw New NotImplementedException("issue 4")
+    End Sub
+
+    Private Sub t_stretch(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+        Throw New NotImplementedException("issue 4")
+    End Sub
+
+    Private Sub tl_stretch(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+        Throw New NotImplementedException("issue 4")
+    End Sub
+
+    Private Sub tr_stretch(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+        Throw New NotImplementedException("issue 4")
+    End Sub
+
+    Private Sub miAlignHorizontalTop_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+        Throw New NotImplementedException("issue 4")
+    End Sub
+
+    Private Sub miAlignHorizontalMiddle_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+        Throw New NotImplementedException("issue 4")
+    End Sub
+
+    Private Sub miAlignHorizontalBottom_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+        Throw New NotImplementedException("issue 4")
+    End Sub
+
+    Private Sub miAlignVerticalLeft_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+        Throw New NotImplementedException("issue 4")
+    End Sub
+
+    Private Sub miAlignVerticalMiddle_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+        Throw New NotImplementedException("issue 4")
+    End Sub
+
+    Private Sub miAlignVerticalRight_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+        Throw New NotImplementedException("issue 4")
+    End Sub
+
+    Private Sub miCopy_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+        Throw New NotImplementedException("issue 4")
+    End Sub
+
+    Private Sub miPaste_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+        Throw New NotImplementedException("issue 4")
+    End Sub
+
+    Private Sub miDelete_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+        Throw New NotImplementedException("issue 4")
+    End Sub
+
+    Private Sub miOrderBringtoFront_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+        Throw New NotImplementedException("issue 4")
+    End Sub
+
+    Private Sub miOrderSendtoBack_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+        Throw New NotImplementedException("issue 4")
+    End Sub
+
+    Private Sub miProperties_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+        Throw New NotImplementedException("issue 4")
+    End Sub
+
 End Class

@@ -138,7 +138,7 @@ Partial Public Class AtomText
             Dim maxWidth, thisDPI As Single
             ' When rotated 90 or 270 degrees the text runs along the component's height, so the
             ' height and the vertical DPI bound each line.
-            If Me.Rotation = RotationAngles._0 Or Me.rotation = RotationAngles._180 Then
+            If Me.Angle(False) = RotationAngles._0 Or Me.Angle(False) = RotationAngles._180 Then
                 maxWidth = Me.componentWidth
                 thisDPI = g.DpiX
             Else
@@ -593,6 +593,10 @@ Partial Public Class AtomShape
         End Set
     End Property
 
+    Public Sub New(ByVal shape As EnumShapes)
+        Throw New NotImplementedException("issue 5")
+    End Sub
+
 End Class
 Partial Public Class AtomLine
     Inherits AtomBase
@@ -804,4 +808,12 @@ Partial Public Class AtomImage
     End Property
 
     Dim lastAngle As RotationAngles
+    Public Function checkPictureOK(ByVal path As String) As Boolean
+        Throw New NotImplementedException("issue 5")
+    End Function
+
+    Public Sub scaleOriginalDimensions()
+        Throw New NotImplementedException("issue 5")
+    End Sub
+
 End Class

@@ -81,3 +81,11 @@ Public Enum supportedUnits
     display = 2
 End Enum
 End Namespace
+
+''' <summary>
+''' Where AtomBarcode.drawSymbology draws: into a metafile, or straight onto a Graphics.
+''' </summary>
+Public Enum eMetafileDraw
+    toMetafile
+    toGraphics
+End Enum

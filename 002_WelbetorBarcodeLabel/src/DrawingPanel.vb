@@ -170,7 +170,7 @@ Partial Public Class DrawingPanel
 
 #Region "User defined properties"
     ' Display Units Used in rulers for cm/inch 
-    Public Property units() As supportedUnits
+    Public Property units() As supportedUnits Implements Iserialization.Units
         Get
             Return mUnits
         End Get
@@ -215,7 +215,7 @@ Partial Public Class DrawingPanel
 
 #End Region
     ' Property to specify the name of current node in serialization
-    Public ReadOnly Property NodeName() As String
+    Public ReadOnly Property NodeName() As String Implements Iserialization.NodeName
         Get
             NodeName = mNodeName
         End Get
@@ -255,5 +255,21 @@ Partial Public Class DrawingPanel
 
 
 #End Region
+
+    Private Sub DesignSpace_Resize(ByVal sender As Object, ByVal e As System.EventArgs)
+        Throw New NotImplementedException("issue 4")
+    End Sub
+
+    Public Sub openDesignSpace()
+        Throw New NotImplementedException("issue 6")
+    End Sub
+
+    Public Sub loadFromFile(ByVal path As String)
+        Throw New NotImplementedException("issue 6")
+    End Sub
+
+    Public Sub saveDesignSpace(ByVal saveAs As Boolean)
+        Throw New NotImplementedException("issue 6")
+    End Sub
 
 End Class

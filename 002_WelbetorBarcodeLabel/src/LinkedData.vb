@@ -417,10 +417,22 @@ linkFailed:
     End Get
   End Property
 
-  Public ReadOnly Property NodeName() As String
+  Public ReadOnly Property NodeName() As String Implements Iserialization.NodeName
     Get
       Return mNodeName
     End Get
+  End Property
+
+  Public ReadOnly Property Units() As supportedUnits Implements Iserialization.Units
+    Get
+      Return supportedUnits.cm
+    End Get
+  End Property
+
+  Public WriteOnly Property setSerializeNode() As System.Xml.XmlNode Implements Iserialization.setSerializeNode
+    Set(ByVal Value As System.Xml.XmlNode)
+      Throw New NotImplementedException("issue 7")
+    End Set
   End Property
 
   Public ReadOnly Property numberofRows() As Integer
@@ -543,4 +555,12 @@ linkFailed:
       End If
     End Function
   End Class
+    Public Sub linkExternalData(ByVal GUIMode As Boolean)
+        Throw New NotImplementedException("issue 7")
+    End Sub
+
+    Public Sub unLinkExternalData()
+        Throw New NotImplementedException("issue 7")
+    End Sub
+
 End Class

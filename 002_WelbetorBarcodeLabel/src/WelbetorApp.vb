@@ -125,6 +125,14 @@ Partial Public Class WelbetorApp
     ''' This writes a machine-wide setting, so it needs administrator rights like the
     ''' registration above.
     ''' </summary>
+    ''' <summary>
+    ''' True when the user is an administrator (root on Mono).
+    ''' </summary>
+    Public Shared Function isAdmin() As Boolean
+        Dim principal As New System.Security.Principal.WindowsPrincipal(System.Security.Principal.WindowsIdentity.GetCurrent())
+        Return principal.IsInRole(System.Security.Principal.WindowsBuiltInRole.Administrator)
+    End Function
+
     Public Shared Sub verifyNetworkAccessToCHMFiles()
         Try
             'This is the key of interest for compiled html help files

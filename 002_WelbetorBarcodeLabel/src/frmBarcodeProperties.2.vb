@@ -92,13 +92,13 @@ Partial Public Class frmBarcodeProperties
       ' number.
       Dim BarcodeRotation As String = ""
 
-      If mBarcode.Rotation = enumRotation.NoRotation Then
+      If mBarcode.Rotation = enumRotation.R0 Then
          Return "0" 'Return so not assigned to variable when showing
-      ElseIf mBarcode.Rotation = enumRotation.RotateCW90 Then
+      ElseIf mBarcode.Rotation = enumRotation.R90 Then
          Return "90" 'Return so not assigned to variable when showing
-      ElseIf mBarcode.Rotation = enumRotation.RotateCW180 Then
+      ElseIf mBarcode.Rotation = enumRotation.R180 Then
          Return "180" 'Return so not assigned to variable when showing
-      ElseIf mBarcode.Rotation = enumRotation.RotateCW270 Then
+      ElseIf mBarcode.Rotation = enumRotation.R270 Then
          BarcodeRotation = "270"
       End If
 

@@ -296,19 +296,19 @@ Partial Public Class frmBarcodeProperties
         ' Rotation unchanged.
         Select Case cmbAngle.Text
             Case "0"
-                mBarcode.Rotation = enumRotation.Rotate0
+                mBarcode.Rotation = enumRotation.R0
             Case "90"
-                mBarcode.Rotation = enumRotation.Rotate90
+                mBarcode.Rotation = enumRotation.R90
             Case "180"
-                mBarcode.Rotation = enumRotation.Rotate180
+                mBarcode.Rotation = enumRotation.R180
             Case "270"
-                mBarcode.Rotation = enumRotation.Rotate270
+                mBarcode.Rotation = enumRotation.R270
         End Select
 
         ' Only these four types are checked for numeric data. Every other type takes the text as
         ' typed.
-        If mBarcode.BarType = enumBarType.enumEAN8 OrElse mBarcode.BarType = enumBarType.enumEAN13 OrElse _
-            mBarcode.BarType = enumBarType.enumUPCa OrElse mBarcode.BarType = enumBarType.enumUPCe Then
+        If mBarcode.BarType = enumBarType.EAN8 OrElse mBarcode.BarType = enumBarType.EAN13 OrElse _
+            mBarcode.BarType = enumBarType.UPCA OrElse mBarcode.BarType = enumBarType.UPCE Then
 
             oldData = mBarcode.Data
             Try
@@ -323,19 +323,19 @@ Partial Public Class frmBarcodeProperties
                 ' method exits without changing Data.
                 mBarcode.Data = oldData
                 blnInvalidDataToEncode = True
-                If mBarcode.BarType = enumBarType.enumEAN8 Then
+                If mBarcode.BarType = enumBarType.EAN8 Then
                     mBarcode.Data = oldData
                     Exit Sub
                 End If
-                If mBarcode.BarType = enumBarType.enumEAN13 Then
+                If mBarcode.BarType = enumBarType.EAN13 Then
                     mBarcode.Data = oldData
                     Exit Sub
                 End If
-                If mBarcode.BarType = enumBarType.enumUPCa Then
+                If mBarcode.BarType = enumBarType.UPCA Then
                     mBarcode.Data = oldData
                     Exit Sub
                 End If
-                If mBarcode.BarType = enumBarType.enumUPCe Then
+                If mBarcode.BarType = enumBarType.UPCE Then
                     mBarcode.Data = oldData
                     Exit Sub
                 End If
@@ -538,10 +538,10 @@ Partial Public Class frmBarcodeProperties
 
                 ' For these four types both check-digit boxes are hidden, and the UPC-E system
                 ' selector is hidden too.
-                If barCodeType = enumBarType.enumCode39 Or _
-                    barCodeType = enumBarType.enumCode128 Or
-                    barCodeType = enumBarType.enumCode93 Or
-                    barCodeType = enumBarType.enumCodabar Then
+                If barCodeType = enumBarType.Code39 Or _
+                    barCodeType = enumBarType.Code128 Or
+                    barCodeType = enumBarType.Code93 Or
+                    barCodeType = enumBarType.CodaBar Then
 
                     ckUseCheckDigit.Visible = False
                     ckShowCheckDigit.Visible = False
@@ -566,7 +566,7 @@ Partial Public Class frmBarcodeProperties
                         cmboUPCE.Visible = False
                         ckUseCheckDigit.Visible = True
                         ckShowCheckDigit.Visible = True
-                        If mBarcode.BarType <> enumBarType.enumInterleaved2of5 Then
+                        If mBarcode.BarType <> enumBarType.Interleaved25 Then
                             ckUseCheckDigit.Checked = False
                             ckShowCheckDigit.Checked = False
                         End If

@@ -168,4 +168,8 @@ Partial Public Class frmDebug
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
     End Sub
 
+    Public Sub New(ByVal document As frmMainDocument)
+        Throw New NotImplementedException("issue 4")
+    End Sub
+
 End Class

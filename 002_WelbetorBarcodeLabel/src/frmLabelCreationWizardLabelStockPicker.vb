@@ -21,7 +21,7 @@ Partial Public Class frmLabelCreationWizardLabelStockPicker
         'Show the dialog to allow the user to create a new stock
         Dim NewStockDefn As New StockDefn(Nothing)
         ' Any result other than Cancel counts as accepted, so the new stock is added and selected.
-        If NewStockDefn.ShowDialog(wizardMode, Units, mPrintOptions.PrinterName) <> Windows.Forms.DialogResult.Cancel Then
+        If NewStockDefn.ShowDialog(wizardMode, Units, mPrintOptions.PrinterName) <> System.Windows.Forms.DialogResult.Cancel Then
             'Add the new definition to the current collection
            addANewStockToKnownList(NewStockDefn)
            ' This must follow the add, because selectAStock shows #1027 unless the stock's catalog
@@ -52,4 +52,16 @@ Partial Public Class frmLabelCreationWizardLabelStockPicker
         End If
 
     End Sub
+    Public Function getSelectedStock() As StockDefn
+        Throw New NotImplementedException("issue 8")
+    End Function
+
+    Public Sub addANewStockToKnownList(ByVal stock As StockDefn)
+        Throw New NotImplementedException("issue 8")
+    End Sub
+
+    Private Sub showPreviewDetails()
+        Throw New NotImplementedException("issue 8")
+    End Sub
+
 End Class

@@ -37,7 +37,7 @@ Partial Public Class frmLabelCreationWizardStockDefinition
     Public Sub New(ByRef LabelDefinition As StockDefn, ByVal unitsToUse As supportedUnits, _
     ByVal wizardMode As Boolean, ByVal PrinterForDeterminingSupportedPaper As String)
         MyBase.New()
-        traceOut("IN-frmLabelCreationWizardStockDefinition:New")
+        Debugger.traceOut("IN-frmLabelCreationWizardStockDefinition:New")
         InitializeComponent()
         ' Add any initialization after the InitializeComponent() call.
         myPrinterName = PrinterForDeterminingSupportedPaper
@@ -95,7 +95,7 @@ Partial Public Class frmLabelCreationWizardStockDefinition
         ' Any error while cloning or showing the stock is swallowed with no message, so the
         ' preview can be left showing the previous stock.
         On Error GoTo ShowPreviewDetailsError
-        traceOut("IN-frmLabelCreationWizardLabelStockPicker:showPreviewDetails")
+        Debugger.traceOut("IN-frmLabelCreationWizardLabelStockPicker:showPreviewDetails")
         mStockValue.Clone(getSelectedStock)
         showStockDefinition()
 
@@ -108,5 +108,21 @@ ShowPreviewDetailsError:
             Return mStockValue
         End Get
     End Property
+
+    Public Sub setUnits(ByVal units As supportedUnits)
+        Throw New NotImplementedException("issue 8")
+    End Sub
+
+    Public Sub updateExample(ByVal showHGaps As Boolean, ByVal showVGaps As Boolean, ByVal forceNow As Boolean)
+        Throw New NotImplementedException("issue 8")
+    End Sub
+
+    Public Function getSelectedStock() As StockDefn
+        Throw New NotImplementedException("issue 8")
+    End Function
+
+    Private Sub showStockDefinition()
+        Throw New NotImplementedException("issue 8")
+    End Sub
 
 End Class

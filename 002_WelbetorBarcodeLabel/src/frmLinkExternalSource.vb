@@ -22,7 +22,7 @@ Partial Public Class frmLinkExternalSource
     Private Sub butClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butClose.Click
         ' View Data passes True; OK passes False before closing.
         linkedExternalData(False)
-        Me.DialogResult = Windows.Forms.DialogResult.OK
+        Me.DialogResult = System.Windows.Forms.DialogResult.OK
         Me.Close()
     End Sub
 
@@ -62,7 +62,19 @@ Partial Public Class frmLinkExternalSource
 
     Private Sub btnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancel.Click
         ' Cancel returns No, not Cancel, so callers must test for No.
-        Me.DialogResult = Windows.Forms.DialogResult.No
+        Me.DialogResult = System.Windows.Forms.DialogResult.No
         Me.Close()
     End Sub
+    Private Sub linkedExternalData(ByVal viewOnly As Boolean)
+        Throw New NotImplementedException("issue 7")
+    End Sub
+
+    Private Sub fillTables(ByVal path As String, ByVal dbName As String)
+        Throw New NotImplementedException("issue 7")
+    End Sub
+
+    Public Sub New(ByVal data As LinkedData)
+        Throw New NotImplementedException("issue 7")
+    End Sub
+
 End Class

@@ -94,8 +94,7 @@ Partial Public Class frmMainDocument
     End Function
 
     Public Sub setMDIStatusPanelMessage(ByVal actionDescription As String)
-
-
+        If TypeOf Me.MdiParent Is WelbetorApp Then CType(Me.MdiParent, WelbetorApp).setStatusMessage(actionDescription)
     End Sub
 
     Public ReadOnly Property allChangesSaved() As Boolean

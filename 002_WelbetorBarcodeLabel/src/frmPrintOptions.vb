@@ -51,4 +51,12 @@ Partial Public Class frmPrintOptions
         updateExample()
     End Sub
 
+    Public Sub updateExample()
+        Throw New NotImplementedException("issue 9")
+    End Sub
+
+    Public Sub New(ByVal options As PrintOptions)
+        Throw New NotImplementedException("issue 9")
+    End Sub
+
 End Class

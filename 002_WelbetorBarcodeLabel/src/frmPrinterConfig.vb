@@ -111,4 +111,8 @@ Partial Public Class frmPrinterConfig
 
         End If
     End Sub
+    Private Sub populatePrinters(ByVal combo As ComboBox)
+        Throw New NotImplementedException("issue 9")
+    End Sub
+
 End Class

@@ -53,7 +53,7 @@ Partial Public Class frmPropertyBaseComponent
     ''' </summary>
     Public Overridable Sub ReInitializePropertyPageValues(ByVal ParentPagesToo As Boolean)
         With myAtomBase
-            Me.cmbAngle.Text = .Angle
+            Me.cmbAngle.Text = .Angle(False)
             Me.nbLeft.Text = .PointsToUnits(.ComponentLeft)
             Me.nbTop.Text = .PointsToUnits(.ComponentTop)
             Me.nbWidth.Text = .PointsToUnits(.ComponentWidth)
@@ -86,4 +86,20 @@ Partial Public Class frmPropertyBaseComponent
             angRefresh()
         End If
     End Sub
+    Private Sub butApply_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+        Throw New NotImplementedException("issue 5")
+    End Sub
+
+    Private Sub butCancel_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+        Throw New NotImplementedException("issue 5")
+    End Sub
+
+    Private Sub butOK_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+        Throw New NotImplementedException("issue 5")
+    End Sub
+
+    Private Sub cmbAngle_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+        Throw New NotImplementedException("issue 5")
+    End Sub
+
 End Class

@@ -17,18 +17,18 @@ Partial Public Class frmPropertyComponent
         d.LinkedDataValues(1).mAppendSuffix = txSuffix.Text
 
         If rbConstant.Checked = True Then
-            d.LinkedDataValues(1).mValueType = linkedValueTypes.standard
+            d.LinkedDataValues(1).valueType = linkedValueTypes.standard
             d.LinkedDataValues(1).mStandardValue = tx_SV_StandardValue.Text
         Else
             If Me.cmboColList.SelectedIndex >= 0 Then
-                d.LinkedDataValues(1).mValueType = linkedValueTypes.linked
+                d.LinkedDataValues(1).valueType = linkedValueTypes.linked
                 ' Column indexes in the combo and the grid match because both come from
                 ' linkedDataTable.Columns in the same order. Row 0 is read, so the first data
                 ' row's cell becomes the stored value.
                 d.LinkedDataValues(1).mStandardValue = CType(DataGrid1.Item(0, cmboColList.SelectedIndex), String)
                 ' Stored as a zero-based column index of linkedDataTable.
                 d.LinkedDataValues(1).mLinkedValueColumn = CType(CInt(CStr(cmboColList.SelectedIndex)), Integer)
-                d.LinkedDataValues(1).tableKey = "1"
+                d.LinkedDataValues(1).mtableKey = "1"
             End If
         End If
 
@@ -135,7 +135,7 @@ Partial Public Class frmPropertyComponent
         ' Setting Checked raises CheckedChanged only when the value changes, so the matching
         ' handler is called directly to sync the enabled and visible controls. Any type other than
         ' standard shows datasheet mode.
-        If d.LinkedDataValues(1).mValueType = linkedValueTypes.standard Then
+        If d.LinkedDataValues(1).valueType = linkedValueTypes.standard Then
             rbDatabase.Checked = False
             rbConstant.Checked = True
             updateConstantChecking(Nothing, Nothing)
@@ -180,6 +180,10 @@ Partial Public Class frmPropertyComponent
                 Me.LinkedValue.Visible = True
             End If
         End If
+    End Sub
+
+    Private Sub TabControl1_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+        Throw New NotImplementedException("issue 5")
     End Sub
 
 End Class

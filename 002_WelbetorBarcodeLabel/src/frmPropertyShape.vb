@@ -54,4 +54,12 @@ Partial Public Class frmPropertyShape
 
 #End Region
 
+    Private Sub selectShape(ByVal shape As EnumShapes)
+        Throw New NotImplementedException("issue 5")
+    End Sub
+
+    Private Sub ckDisplayBorder_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+        Throw New NotImplementedException("issue 5")
+    End Sub
+
 End Class

@@ -109,4 +109,36 @@ Public Class frmPropertyText
         End Get
     End Property
 
+    Private Sub tbAspect_ButtonClick(ByVal sender As Object, ByVal e As System.EventArgs)
+        Throw New NotImplementedException("issue 5")
+    End Sub
+
+    Private Sub butFontColor_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+        Throw New NotImplementedException("issue 5")
+    End Sub
+
+    Private Sub cmboFontNames_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+        Throw New NotImplementedException("issue 5")
+    End Sub
+
+    Private Sub cmboFontSize_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+        Throw New NotImplementedException("issue 5")
+    End Sub
+
+    Private Sub ckAutoSizeText_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+        Throw New NotImplementedException("issue 5")
+    End Sub
+
+    Private Sub FillComboBoxFontName(ByVal name As String)
+        Throw New NotImplementedException("issue 5")
+    End Sub
+
+    Private Sub updateExampleText()
+        Throw New NotImplementedException("issue 5")
+    End Sub
+
+    Private Sub hidePreviewWindowIfTextIsTooBig()
+        Throw New NotImplementedException("issue 5")
+    End Sub
+
 End Class
