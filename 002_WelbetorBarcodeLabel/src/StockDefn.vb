@@ -44,4 +44,14 @@ Public Class StockDefn
     Public Function choose(ByVal wizardMode As Boolean) As Boolean
         Throw New NotImplementedException("issue 8")
     End Function
+
+    Public Function getSerializeNode(ByVal parentNode As System.Xml.XmlNode) As System.Xml.XmlNode
+        Throw New NotImplementedException("issue 8")
+    End Function
+
+    Public WriteOnly Property setSerializeNode() As System.Xml.XmlNode
+        Set(ByVal Value As System.Xml.XmlNode)
+            Throw New NotImplementedException("issue 8")
+        End Set
+    End Property
 End Class

@@ -4,6 +4,8 @@ Partial Public Class frmPrintOptions
 
 #Region " Property "
     Protected mPrintOptions As PrintOptions
+    ' The form's choices, not yet stored, for the example sheet.
+    Private mExample As PrintOptions
 #End Region
 
     Private Sub butAdvanced_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butAdvanced.Click
@@ -51,12 +53,129 @@ Partial Public Class frmPrintOptions
         updateExample()
     End Sub
 
+    ''' <summary>
+    ''' Draws the sheet into pbExample, each cell of the first page that will print filled and
+    ''' marked with its label number.
+    ''' </summary>
     Public Sub updateExample()
-        Throw New NotImplementedException("issue 9")
+        If mPrintOptions Is Nothing Then Exit Sub
+        storeChoices(mExample)
+        Dim s As StockDefn = mExample.LabelStockDefinition
+        mBackGroundBMP = New System.Drawing.Bitmap(pbExample.ClientSize.Width, pbExample.ClientSize.Height)
+        Dim g As Graphics = Graphics.FromImage(mBackGroundBMP)
+        g.Clear(Color.White)
+        If s.PaperWidth > 0 And s.PaperHeight > 0 Then
+            Dim scale As Single = Math.Min((mBackGroundBMP.Width - 1) / s.PaperWidth, (mBackGroundBMP.Height - 1) / s.PaperHeight)
+            g.DrawRectangle(Pens.Black, 0, 0, s.PaperWidth * scale, s.PaperHeight * scale)
+            Dim sequence As System.Collections.Generic.List(Of Integer) = mExample.labelSequence()
+            Dim firstCell, count As Integer
+            mExample.pageCells(0, firstCell, count)
+            Dim f As New Font("Arial", 6)
+            For cell As Integer = 0 To s.RowsPerPage * s.ColsPerPage - 1
+                Dim r As RectangleF = mExample.labelRectangle(cell)
+                r = New RectangleF(r.X * scale, r.Y * scale, r.Width * scale, r.Height * scale)
+                If cell >= firstCell And cell - firstCell < Math.Min(count, sequence.Count) Then
+                    g.FillRectangle(Brushes.LightSteelBlue, r)
+                    g.DrawString(CStr(sequence(cell - firstCell)), f, Brushes.Black, r.X, r.Y)
+                End If
+                g.DrawRectangle(Pens.Gray, r.X, r.Y, r.Width, r.Height)
+            Next
+            f.Dispose()
+        End If
+        g.Dispose()
+        pbExample.Invalidate()
     End Sub
 
     Public Sub New(ByVal options As PrintOptions)
-        Throw New NotImplementedException("issue 9")
+        MyBase.New()
+        InitializeComponent()
+        mPrintOptions = options
+        mExample = New PrintOptions(options.LabelComponent1, options.LabelStockDefinition, Nothing)
+        With mPrintOptions
+            For Each p As String In System.Drawing.Printing.PrinterSettings.InstalledPrinters
+                cmboPrinter.Items.Add(p)
+            Next
+            cmboPrinter.Text = .PrinterName
+            lblPaperType.Text = .LabelStockDefinition.LabelName
+            ' All rows is offered only with linked data.
+            rbAll.Visible = .LabelComponent1.externalDataSet.AllLinkedData.Count > 0
+            rbRange.Visible = True
+            butAdvanced.Visible = True
+            Me.Height = 336
+            rbAll.Checked = .PrintRange = printRangeTypes.all And rbAll.Visible
+            rbCurrent.Checked = .PrintRange = printRangeTypes.current Or (.PrintRange = printRangeTypes.all And Not rbAll.Visible)
+            rbRange.Checked = .PrintRange = printRangeTypes.range
+            nudFirstLabel.Value = .FirstLabel
+            nudLastLabel.Value = .LastLabel
+            nudDuplicates.Minimum = 1
+            nudDuplicates.Value = Math.Max(1, .Duplicates)
+            nudCopies.Value = .Copies
+            ckCollate.Checked = .Collate
+            rbHorizontal.Checked = .Ordering = printOrderingTypes.horizontal
+            rbVertical.Checked = .Ordering = printOrderingTypes.vertical
+            ckUseSubsetOnFirstPageOnly.Checked = .UseSubsetOnFirstPageOnly
+            Dim cells As Integer = .LabelStockDefinition.RowsPerPage * .LabelStockDefinition.ColsPerPage
+            nudFirstLabelPositionToPrintOn.Maximum = cells
+            nudLabelsToPrintPerPage.Maximum = cells
+            nudLabelsToPrintPerPage.Value = IIf(.LabelsPerPage > 0, Math.Min(.LabelsPerPage, cells), cells)
+            nudFirstLabelPositionToPrintOn.Value = Math.Min(.FirstLabelPosition, cells)
+        End With
+        nudFirstLabelPositionToPrintOn_ValueChanged(Nothing, Nothing)
+        rbRange_Click(Nothing, Nothing)
+    End Sub
+
+    ''' <summary>
+    ''' Copies the form's choices into a print run.
+    ''' </summary>
+    Private Sub storeChoices(ByVal o As PrintOptions)
+        If rbAll.Checked Then
+            o.PrintRange = printRangeTypes.all
+        ElseIf rbRange.Checked Then
+            o.PrintRange = printRangeTypes.range
+        Else
+            o.PrintRange = printRangeTypes.current
+        End If
+        o.FirstLabel = nudFirstLabel.Value
+        o.LastLabel = nudLastLabel.Value
+        o.Duplicates = nudDuplicates.Value
+        o.Copies = nudCopies.Value
+        o.Collate = ckCollate.Checked
+        o.Ordering = IIf(rbVertical.Checked, printOrderingTypes.vertical, printOrderingTypes.horizontal)
+        o.FirstLabelPosition = nudFirstLabelPositionToPrintOn.Value
+        o.LabelsPerPage = nudLabelsToPrintPerPage.Value
+        o.UseSubsetOnFirstPageOnly = ckUseSubsetOnFirstPageOnly.Checked
+        o.PrinterName = cmboPrinter.Text
+    End Sub
+
+    Private Sub butPrint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butPrint.Click
+        If rbRange.Checked And nudLastLabel.Value < nudFirstLabel.Value Then
+            MsgBox("#1060:The range is empty: the end label comes before the first label.", MsgBoxStyle.OkOnly, "Error")
+            Me.DialogResult = DialogResult.None
+            Exit Sub
+        End If
+        storeChoices(mPrintOptions)
+        Me.Cursor = Cursors.WaitCursor
+        mPrintOptions.print()
+        Me.Cursor = Cursors.Default
+        Me.Close()
+    End Sub
+
+    Private Sub butCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butCancel.Click
+        Me.Close()
+    End Sub
+
+    Private Sub pbExample_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles pbExample.Paint
+        If mBackGroundBMP Is Nothing Then updateExample()
+        If Not mBackGroundBMP Is Nothing Then e.Graphics.DrawImage(mBackGroundBMP, 0, 0)
+    End Sub
+
+    ''' <summary>
+    ''' The first and end label boxes serve the range only.
+    ''' </summary>
+    Private Sub rbRange_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles rbAll.Click, rbCurrent.Click, rbRange.Click
+        nudFirstLabel.Enabled = rbRange.Checked
+        nudLastLabel.Enabled = rbRange.Checked
+        updateExample()
     End Sub
 
 End Class

@@ -17,6 +17,9 @@ Partial Public Class frmPrinterConfig
         InitializeComponent()
 
         'Add any initialization after the InitializeComponent() call
+        For Each nb As NumberBox In New NumberBox() {nbLeftMargin, nbRightMargin, nbTopMargin, nbBottomMargin, nbPrintableAreaHorizontal, nbPrintableAreaVertical}
+            AddHandler nb.ValueChanged, AddressOf updatecollection
+        Next
 
     End Sub
 
@@ -111,8 +114,15 @@ Partial Public Class frmPrinterConfig
 
         End If
     End Sub
+    ''' <summary>
+    ''' Lists the installed printers and selects the document's current one, which shows its values.
+    ''' </summary>
     Private Sub populatePrinters(ByVal combo As ComboBox)
-        Throw New NotImplementedException("issue 9")
+        combo.Items.Clear()
+        For Each p As String In PrinterSettings.InstalledPrinters
+            combo.Items.Add(p)
+        Next
+        combo.SelectedItem = mPrintDocument.PrinterSettings.PrinterName
     End Sub
 
 End Class

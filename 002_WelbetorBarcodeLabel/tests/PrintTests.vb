@@ -1,0 +1,96 @@
+Imports System.Drawing.Printing
+
+Public Class PrintTests
+    ''' <summary>
+    ''' Records each label the print run places instead of drawing it.
+    ''' </summary>
+    Private Class RecordingPrintOptions
+        Inherits PrintOptions
+        Public placed As String = ""
+        Private lastPage As Graphics
+
+        Public Sub New(ByVal stock As StockDefn)
+            MyBase.New(New LabelComponent(New AtomCanvas()), stock, Nothing)
+        End Sub
+
+        ''' <summary>
+        ''' Writes "label:row.col", pages parted by "/"; the hard margin is added back, so a cell
+        ''' placed off the grid shows a fraction.
+        ''' </summary>
+        Protected Overrides Sub drawLabel(ByVal g As Graphics, ByVal x As Single, ByVal y As Single, ByVal labelNumber As Integer)
+            If lastPage IsNot Nothing Then placed &= IIf(g Is lastPage, " ", "/")
+            lastPage = g
+            With LabelStockDefinition
+                Dim col As Single = (x + 18 - .LeftMargin) / (.LabelWidth + .HorizontalSpacing)
+                Dim row As Single = (y + 9 - .TopMargin) / (.LabelHeight + .VerticalSpacing)
+                placed &= labelNumber & ":" & row.ToString("0.##") & "." & col.ToString("0.##")
+            End With
+        End Sub
+    End Class
+
+    ''' <summary>
+    ''' A 3 x 8 letter sheet, printed on the default (PDF) printer with hard margins of a quarter
+    ''' inch left and an eighth top.
+    ''' </summary>
+    Private Shared Function threeByEight() As RecordingPrintOptions
+        Dim stock As New StockDefn(Nothing)
+        With stock
+            .PaperWidth = 612 : .PaperHeight = 792
+            .LeftMargin = 13.5 : .TopMargin = 36
+            .LabelWidth = 189 : .LabelHeight = 72
+            .HorizontalSpacing = 9 : .VerticalSpacing = 0
+            .RowsPerPage = 8 : .ColsPerPage = 3
+        End With
+        Dim ps As New PrinterSpecs(New PrintDocument)
+        ps.minLeftMargin = 250
+        ps.minTopMargin = 125
+        Return New RecordingPrintOptions(stock)
+    End Function
+
+    <Theory>
+    <InlineData(printOrderingTypes.horizontal, 1, 5, 1, False, 2, 0, True, "1:0.1 2:0.2 3:1.0 4:1.1 5:1.2")>
+    <InlineData(printOrderingTypes.vertical, 3, 6, 1, False, 7, 0, True, "3:6.0 4:7.0 5:0.1 6:1.1")>
+    <InlineData(printOrderingTypes.horizontal, 1, 5, 1, False, 23, 2, False, "1:7.1 2:7.2/3:7.1 4:7.2/5:7.1")>
+    <InlineData(printOrderingTypes.horizontal, 1, 4, 1, False, 23, 2, True, "1:7.1 2:7.2/3:0.0 4:0.1")>
+    <InlineData(printOrderingTypes.horizontal, 1, 2, 2, True, 1, 0, True, "1:0.0 2:0.1 1:0.2 2:1.0")>
+    <InlineData(printOrderingTypes.horizontal, 1, 2, 2, False, 1, 0, True, "1:0.0 1:0.1 2:0.2 2:1.0")>
+    Public Sub PrintRunPlacesLabelsOnTheStockGrid(ByVal ordering As printOrderingTypes, ByVal first As Integer, ByVal last As Integer, ByVal copies As Integer, ByVal collate As Boolean, ByVal position As Integer, ByVal perPage As Integer, ByVal subsetFirstPageOnly As Boolean, ByVal expected As String)
+        Dim run As RecordingPrintOptions = threeByEight()
+        run.PrintRange = printRangeTypes.range
+        run.FirstLabel = first
+        run.LastLabel = last
+        run.Copies = copies
+        run.Collate = collate
+        run.Ordering = ordering
+        run.FirstLabelPosition = position
+        run.LabelsPerPage = perPage
+        run.UseSubsetOnFirstPageOnly = subsetFirstPageOnly
+        Dim preview As New PreviewPrintController
+        run.print(preview)
+        Assert.Equal(expected, run.placed)
+        Assert.Equal(expected.Split("/"c).Length, preview.GetPreviewPageInfo().Length)
+    End Sub
+
+    <Fact>
+    Public Sub CurrentLabelPrintsAlone()
+        Dim run As RecordingPrintOptions = threeByEight()
+        run.PrintRange = printRangeTypes.current
+        run.print(New PreviewPrintController)
+        Assert.Equal("1:0.0", run.placed)
+    End Sub
+
+    <Fact>
+    Public Sub PrinterSpecsAreKeptBetweenRuns()
+        Dim ps As New PrinterSpecs(New PrintDocument)
+        PrinterSpecs.updateHardMarginsFromPrinter(ps)
+        Dim paper As PaperSize = New PrintDocument().DefaultPageSettings.PaperSize
+        Assert.Equal(paper.Width * 10, ps.minLeftMargin + ps.PrintableAreaWidth + ps.minRightMargin)
+        ps.minLeftMargin = 123
+        ps.PrintableAreaHeight = 9876
+        ps.saveKnownPrinters()
+        PrinterSpecs.knownPrinters = Nothing
+        Dim loaded As New PrinterSpecs(New PrintDocument)
+        Assert.Equal(123, loaded.minLeftMargin)
+        Assert.Equal(9876, loaded.PrintableAreaHeight)
+    End Sub
+End Class
