@@ -1,8 +1,11 @@
 Public Class StartTests
     <Fact>
-    Public Sub StartsAsATrial()
+    Public Sub StartsAsATrialWhoseAboutBoxSaysSo()
         Assert.False(AppLicencing.chkLicensed())
-        Assert.Equal("", AppLicencing.smainame & "")
+        Using about As New frmAbout
+            about.Show()
+            Assert.Contains("(Trial version)", about.lbLicensedUser.Text)
+        End Using
     End Sub
 
     <Fact>
