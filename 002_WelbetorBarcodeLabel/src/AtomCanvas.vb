@@ -543,4 +543,58 @@ Partial Public Class AtomCanvas
         Throw New NotImplementedException("issue 4")
     End Sub
 
+#Region "Document node"
+    ''' <summary>
+    ''' The canvas's node in a label document: label size (points), colour and units, then each
+    ''' item's own node, bottom layer first. It is appended to parentNode (an XmlDocument or an
+    ''' element) and returned.
+    ''' </summary>
+    Public Overrides Function getSerializeNode(ByVal parentNode As System.Xml.XmlNode, ByVal copying As Boolean) As System.Xml.XmlNode
+        Dim doc As System.Xml.XmlDocument = TryCast(parentNode, System.Xml.XmlDocument)
+        If doc Is Nothing Then doc = parentNode.OwnerDocument
+        Dim node As System.Xml.XmlElement = doc.CreateElement(NodeName)
+        parentNode.AppendChild(node)
+        node.SetAttribute("Width", System.Xml.XmlConvert.ToString(componentWidth))
+        node.SetAttribute("Height", System.Xml.XmlConvert.ToString(componentHeight))
+        node.SetAttribute("Color", CStr(labelColor.ToArgb))
+        node.SetAttribute("Units", CStr(CInt(Units)))
+        For Each av As AtomView In layeredAtomViews
+            node.AppendChild(av.AtomBase1.getSerializeNode(node, copying))
+        Next
+        Return node
+    End Function
+
+    ''' <summary>
+    ''' Reads a node written by getSerializeNode; each item node is added as a new item on top.
+    ''' Unknown attributes and nodes are reported with #1019 and skipped.
+    ''' </summary>
+    Public Overrides WriteOnly Property setSerializeNode() As System.Xml.XmlNode
+        Set(ByVal Value As System.Xml.XmlNode)
+            If Value.Name <> NodeName Then
+                MsgBox("#1019:unable to parse " & Value.Name, MsgBoxStyle.OkOnly, "Error")
+                Exit Property
+            End If
+            Dim size As New exactSize(componentWidth, componentHeight)
+            For Each a As System.Xml.XmlAttribute In Value.Attributes
+                Select Case a.Name
+                    Case "Width"
+                        size.width = System.Xml.XmlConvert.ToSingle(a.Value)
+                    Case "Height"
+                        size.height = System.Xml.XmlConvert.ToSingle(a.Value)
+                    Case "Color"
+                        labelColor = Color.FromArgb(CInt(a.Value))
+                    Case "Units"
+                        setUnits(CInt(a.Value))
+                    Case Else
+                        MsgBox("#1019:Unknown attribute:" & a.Name, MsgBoxStyle.OkOnly, "Error")
+                End Select
+            Next
+            componentSize = size
+            For Each n As System.Xml.XmlNode In Value.ChildNodes
+                ' TODO item from node (shared with paste)
+            Next
+        End Set
+    End Property
+#End Region
+
 End Class

@@ -88,6 +88,25 @@ Partial Public Class DrawingPanel
 
 #Region "Serialization"
 
+    ''' <summary>
+    ''' Appends the document's root to parentNode (an XmlDocument or an element) and returns it: the
+    ''' data set, the canvas encrypted as the Content node's text, and the print options.
+    ''' </summary>
+    Public Function getSerializeNode(ByVal parentNode As System.Xml.XmlNode) As System.Xml.XmlNode
+        Dim doc As System.Xml.XmlDocument = TryCast(parentNode, System.Xml.XmlDocument)
+        If doc Is Nothing Then doc = parentNode.OwnerDocument
+        Dim root As System.Xml.XmlElement = doc.CreateElement(NodeName)
+        parentNode.AppendChild(root)
+        root.SetAttribute("Units", CStr(CInt(units)))
+        root.AppendChild(LabelComponent1.externalDataSet.getSerializeNode(root))
+        Dim canvasDoc As New System.Xml.XmlDocument
+        LabelComponent1.AtomCanvas1.getSerializeNode(canvasDoc, False)
+        Dim encrypto As New SymmetricEncrypt
+        root.AppendChild(doc.CreateElement(LabelComponent1.AtomCanvas1.BuddyNodeName)).InnerText = encrypto.Encrypto(canvasDoc.OuterXml)
+        root.AppendChild(LabelComponent1.PrintingLayout.getSerializeNode(root))
+        Return root
+    End Function
+
     Public WriteOnly Property setSerializeNode() As System.Xml.XmlNode Implements Iserialization.setSerializeNode
         Set(ByVal Value As System.Xml.XmlNode)
             With Value
@@ -260,16 +279,58 @@ Partial Public Class DrawingPanel
         Throw New NotImplementedException("issue 4")
     End Sub
 
+    ''' <summary>
+    ''' File > Open: asks for a label document and loads it.
+    ''' </summary>
     Public Sub openDesignSpace()
-        Throw New NotImplementedException("issue 6")
+        OpenFileDialog1.Filter = "Label documents (*." & WelbetorFileType & ")|*." & WelbetorFileType & "|All files (*.*)|*.*"
+        OpenFileDialog1.Title = "Open a Label"
+        If OpenFileDialog1.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
+            loadFromFile(OpenFileDialog1.FileName)
+        End If
     End Sub
 
+    ''' <summary>
+    ''' Reads the document at path; the file name is kept only when it loads. A file that cannot
+    ''' be read as a label document gives a #1019 message.
+    ''' </summary>
     Public Sub loadFromFile(ByVal path As String)
-        Throw New NotImplementedException("issue 6")
+        RaiseEvent ActionOccured("Opening " & path)
+        Try
+            Dim doc As New System.Xml.XmlDocument
+            doc.XmlResolver = Nothing
+            doc.Load(path)
+            Me.setSerializeNode = doc.DocumentElement
+            mFileName = path
+            RaiseEvent ActionOccured("Opened " & path)
+        Catch ex As Exception
+            MsgBox("#1019:unable to open " & path & ": " & ex.Message, MsgBoxStyle.OkOnly, "Error")
+        End Try
     End Sub
 
+    ''' <summary>
+    ''' Writes the document; asks for a file name first for Save As or when there is none yet.
+    ''' </summary>
     Public Sub saveDesignSpace(ByVal saveAs As Boolean)
-        Throw New NotImplementedException("issue 6")
+        If saveAs Or mFileName = "" Then
+            SaveFileDialog1.Filter = "Label documents (*." & WelbetorFileType & ")|*." & WelbetorFileType
+            SaveFileDialog1.DefaultExt = WelbetorFileType
+            SaveFileDialog1.Title = "Save the Label"
+            If mFileName <> "" Then SaveFileDialog1.FileName = mFileName
+            If SaveFileDialog1.ShowDialog() <> System.Windows.Forms.DialogResult.OK Then
+                RaiseEvent ActionOccured("Saving was cancelled.")
+                Exit Sub
+            End If
+            mFileName = SaveFileDialog1.FileName
+        End If
+        Try
+            Dim doc As New System.Xml.XmlDocument
+            getSerializeNode(doc)
+            doc.Save(mFileName)
+            RaiseEvent ActionOccured("Label saved as " & mFileName)
+        Catch ex As Exception
+            MsgBox("#1019:unable to save " & mFileName & ": " & ex.Message, MsgBoxStyle.OkOnly, "Error")
+        End Try
     End Sub
 
 End Class

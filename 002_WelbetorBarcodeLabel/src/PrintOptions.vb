@@ -46,4 +46,8 @@ Public Class PrintOptions
             Throw New NotImplementedException("issue 9")
         End Set
     End Property
+
+    Public Function getSerializeNode(ByVal parentNode As System.Xml.XmlNode) As System.Xml.XmlNode
+        Throw New NotImplementedException("issue 9")
+    End Function
 End Class
