@@ -92,5 +92,7 @@ Public Class PrintTests
         Dim loaded As New PrinterSpecs(New PrintDocument)
         Assert.Equal(123, loaded.minLeftMargin)
         Assert.Equal(9876, loaded.PrintableAreaHeight)
+        PrinterSpecs.updateHardMarginsFromPrinter(loaded)
+        loaded.saveKnownPrinters()
     End Sub
 End Class

@@ -100,6 +100,11 @@ Public Class NumberBox
         End Set
     End Property
 
+    Public Sub New()
+        MyBase.New()
+        InitializeComponent()
+    End Sub
+
     Private Sub dataTextBoxField_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles dataTextBoxField.TextChanged
         changed = True
         ' Also raised when Text or Value is assigned in code.
