@@ -100,8 +100,22 @@ Partial Public Class frmPrintOptions
             ' All rows is offered only with linked data.
             rbAll.Visible = .LabelComponent1.externalDataSet.AllLinkedData.Count > 0
             rbRange.Visible = True
+            ' The heights butAdvanced toggles between are the designer's, so the layout is not
+            ' scaled to the font.
+            Me.AutoScale = False
             butAdvanced.Visible = True
             Me.Height = 336
+            ' The designer left the range choices and the copies on top of the advanced options:
+            ' they go in the free rows under the Print and Cancel buttons.
+            Me.Controls.AddRange(New Control() {rbAll, rbCurrent, rbRange, gbCopies})
+            gbCopies.Controls.AddRange(New Control() {nudCopies, ckCollate})
+            rbAll.Location = New Point(16, 244)
+            rbCurrent.Location = New Point(196, 244)
+            rbRange.Location = New Point(340, 244)
+            gbCopies.Text = "Copies"
+            gbCopies.Bounds = New Rectangle(248, 264, 192, 40)
+            nudCopies.Location = New Point(16, 14)
+            ckCollate.Location = New Point(96, 16)
             rbAll.Checked = .PrintRange = printRangeTypes.all And rbAll.Visible
             rbCurrent.Checked = .PrintRange = printRangeTypes.current Or (.PrintRange = printRangeTypes.all And Not rbAll.Visible)
             rbRange.Checked = .PrintRange = printRangeTypes.range
