@@ -152,8 +152,37 @@ Partial Public Class WelbetorApp
 
 #Region "File"
     Private Sub miFileNew_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles miFileNew.Click
-        showDocument(New frmMainDocument)
+        newLabelWizard()
     End Sub
+
+    ''' <summary>
+    ''' The New Label wizard: opens an existing document, or creates one on the chosen printer and
+    ''' stock whose canvas is the label's size. Nothing when cancelled.
+    ''' </summary>
+    Public Function newLabelWizard() As frmMainDocument
+        Dim fNew As New frmLabelCreationWizardNew
+        fNew.ShowDialog(Me)
+        If Not fNew.GoNext Then Return Nothing
+        If fNew.rbOpenExistingLabel.Checked Then
+            Dim dlg As New OpenFileDialog
+            dlg.Filter = "Label documents (*.ida)|*.ida|All files (*.*)|*.*"
+            dlg.InitialDirectory = StockDefn.CustomStockDefinitionsFolderName
+            If dlg.ShowDialog(Me) = DialogResult.OK Then openDocument(dlg.FileName)
+            Return activeDocument
+        End If
+        Dim doc As New frmMainDocument
+        Dim fOptions As New frmLabelCreationWizardOptions(doc.DesignSpace1.LabelComponent1.PrintingLayout, fNew.Units)
+        fOptions.ShowDialog(Me)
+        If Not fOptions.GoNext Then
+            doc.Dispose()
+            Return Nothing
+        End If
+        doc.DesignSpace1.units = fOptions.Units
+        With doc.DesignSpace1.LabelComponent1.PrintingLayout.LabelStockDefinition
+            doc.DesignSpace1.AtomCanvas1.componentSize = New exactSize(.LabelWidth, .LabelHeight)
+        End With
+        Return showDocument(doc)
+    End Function
 
     Private Sub miFileOpen_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles miFileOpen.Click
         Dim doc As New frmMainDocument

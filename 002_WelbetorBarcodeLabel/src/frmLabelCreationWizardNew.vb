@@ -1,6 +1,22 @@
 Public Class frmLabelCreationWizardNew
     Inherits frmLabelCreationWizardTemplate
     Private mPrintOptions As PrintOptions
+
+    Public Sub New()
+        MyBase.New()
+        InitializeComponent()
+    End Sub
+
+    Public ReadOnly Property Units() As supportedUnits
+        Get
+            If rbUnitsInches.Checked Then Return supportedUnits.inch Else Return supportedUnits.cm
+        End Get
+    End Property
+
+    Private Sub rbCreateNewLabel_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles rbCreateNewLabel.CheckedChanged
+        ' Units only matter for a new label.
+        gbUnits.Enabled = rbCreateNewLabel.Checked
+    End Sub
     Private Class filesToOpen
         Public mLongName As String
         Public mShortName As String

@@ -42,6 +42,23 @@ Partial Public Class frmLabelCreationWizardTemplate
 
 
 
+    Private Sub butNext_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butNext.Click
+        GoNext = nextPageAccepted()
+        If GoNext Then Me.Close()
+    End Sub
+
+    Private Sub butCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butCancel.Click
+        GoNext = False
+        Me.Close()
+    End Sub
+
+    ''' <summary>
+    ''' A page's own work and checks before Next closes it; False keeps the page open.
+    ''' </summary>
+    Protected Overridable Function nextPageAccepted() As Boolean
+        Return True
+    End Function
+
     Public Property WizardName() As String
         Get
             Return Me.mWizardName
