@@ -539,20 +539,53 @@ Partial Public Class AtomBase
     End Property
 #End Region
 #Region "Drawing"
+    ''' <summary>
+    ''' Draws the item with its top left at the offsets, in g's page unit, at its exact size in
+    ''' points; g's transform carries any zoom. The base item draws nothing.
+    ''' </summary>
     Public Overridable Sub drawSelf(ByVal g As System.Drawing.Graphics, ByVal xOffset As Single, ByVal yOffset As Single, ByVal printing As Boolean)
-        Throw New NotImplementedException("issue 4")
     End Sub
 
     Public Overridable Sub drawSelf(ByVal g As System.Drawing.Graphics, ByVal printerBox As Drawing.RectangleF, ByVal printing As Boolean)
-        Throw New NotImplementedException("issue 4")
+        drawSelf(g, printerBox.X, printerBox.Y, printing)
     End Sub
 
+    ''' <summary>
+    ''' Records drawSelf into mMetaFile at the item's size in points.
+    ''' </summary>
     Protected Overridable Function updateMetaFile() As System.Drawing.Imaging.Metafile
-        Throw New NotImplementedException("issue 4")
+        If Not mMetaFile Is Nothing Then mMetaFile.Dispose()
+        Dim g As Graphics = Me.CreateGraphics
+        Dim hdc As IntPtr = g.GetHdc()
+        mMetaFile = New Drawing.Imaging.Metafile(hdc, New RectangleF(0, 0, Math.Max(componentWidth, 1), Math.Max(componentHeight, 1)), Drawing.Imaging.MetafileFrameUnit.Point, Drawing.Imaging.EmfType.EmfPlusDual)
+        g.ReleaseHdc(hdc)
+        g.Dispose()
+        Dim mg As Graphics = Graphics.FromImage(mMetaFile)
+        mg.PageUnit = GraphicsUnit.Point
+        drawSelf(mg, 0, 0, False)
+        mg.Dispose()
+        metaFileValid = True
+        Return mMetaFile
     End Function
 
     Public Overridable Sub validateSettings()
-        Throw New NotImplementedException("issue 4")
+        If Not metaFileValid Then
+            updateMetaFile()
+            Me.Invalidate()
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' On screen an item paints through drawSelf, inside its view's handle border, at the zoom.
+    ''' </summary>
+    Protected Overrides Sub OnPaint(ByVal e As System.Windows.Forms.PaintEventArgs)
+        MyBase.OnPaint(e)
+        If ParentAtomView Is Nothing Or doNotDrawMe Or getCanvas Is Me Then Exit Sub
+        Dim state As Drawing.Drawing2D.GraphicsState = e.Graphics.Save()
+        e.Graphics.PageUnit = GraphicsUnit.Point
+        e.Graphics.ScaleTransform(Zoom, Zoom)
+        drawSelf(e.Graphics, ParentAtomView.ldd.Width * 72 / e.Graphics.DpiX / Zoom, ParentAtomView.tdd.Height * 72 / e.Graphics.DpiY / Zoom, False)
+        e.Graphics.Restore(state)
     End Sub
 
     Protected Sub showPropertyWindow(ByRef window As frmPropertyBaseComponent, ByVal newWindow As frmPropertyBaseComponent, ByVal title As String)
@@ -561,14 +594,45 @@ Partial Public Class AtomBase
 #End Region
 
 #Region "Serialization"
+    ''' <summary>
+    ''' Appends this item's node (position, size in points and angle) to parentNode and returns
+    ''' it; each kind adds its own attributes after calling this.
+    ''' </summary>
     Public Overridable Function getSerializeNode(ByVal parentNode As System.Xml.XmlNode, ByVal copying As Boolean) As System.Xml.XmlNode
-        Throw New NotImplementedException("issue 5")
+        Dim node As System.Xml.XmlElement = parentNode.OwnerDocument.CreateElement(NodeName)
+        node.SetAttribute("Left", Xml.XmlConvert.ToString(exactLeft))
+        node.SetAttribute("Top", Xml.XmlConvert.ToString(exactTop))
+        node.SetAttribute("Width", Xml.XmlConvert.ToString(exactWidth))
+        node.SetAttribute("Height", Xml.XmlConvert.ToString(exactHeight))
+        node.SetAttribute("Angle", CInt(mAngle).ToString)
+        parentNode.AppendChild(node)
+        Return node
     End Function
 
+    ''' <summary>
+    ''' The angle is set first, as turning by 90 swaps the view's width and height.
+    ''' </summary>
     Public Overridable WriteOnly Property setSerializeNode() As System.Xml.XmlNode Implements Iserialization.setSerializeNode
         Set(ByVal Value As System.Xml.XmlNode)
-            Throw New NotImplementedException("issue 5")
+            Dim el As System.Xml.XmlElement = CType(Value, System.Xml.XmlElement)
+            If el.HasAttribute("Angle") Then Me.Angle(False) = CType(CInt(el.GetAttribute("Angle")), RotationAngles)
+            If el.HasAttribute("Width") Then componentSize = New exactSize(Xml.XmlConvert.ToSingle(el.GetAttribute("Width")), Xml.XmlConvert.ToSingle(el.GetAttribute("Height")))
+            If el.HasAttribute("Left") Then componentLocation = New exactPoint(Xml.XmlConvert.ToSingle(el.GetAttribute("Left")), Xml.XmlConvert.ToSingle(el.GetAttribute("Top")))
+            metaFileValid = False
         End Set
     End Property
 #End Region
+
+    Public Sub New()
+        MyBase.New()
+        InitializeComponent()
+    End Sub
+
+    ''' <summary>
+    ''' A new ID for each item put on a canvas; the canvas itself is 1.
+    ''' </summary>
+    Friend Shared Function nextComponentID() As Integer
+        mComponentCount += 1
+        Return mComponentCount + 1
+    End Function
 End Class

@@ -56,10 +56,10 @@ Partial Public Class AtomCanvas
         MyBase.New()
         InitializeComponent()
         AddHandler miAddBarCode.Click, AddressOf miAddBarCode_Click
-        AddHandler miAAtomImage.Click, AddressOf miAAtomLine_Click
         AddHandler miAAtomImage.Click, AddressOf miAAtomImage_Click
-        AddHandler miAAtomLine.Click, AddressOf miAAtomShapeEllipse_Click
-        AddHandler miAAtomShapeEllipse.Click, AddressOf miAAtomShapeRectangle_Click
+        AddHandler miAAtomLine.Click, AddressOf miAAtomLine_Click
+        AddHandler miAAtomShapeEllipse.Click, AddressOf miAAtomShapeEllipse_Click
+        AddHandler miAAtomShapeRectangle.Click, AddressOf miAAtomShapeRectangle_Click
         AddHandler miAAtomText.Click, AddressOf miAAtomText_Click
         AddHandler miAlignCenter.Click, AddressOf miAlignCenter_Click
         AddHandler miAlignHorizontalBottom.Click, AddressOf miAlignHorizontalBottom_Click
@@ -232,6 +232,7 @@ Partial Public Class AtomCanvas
     Private Sub AtomCanvas_Resize(ByVal sender As Object, ByVal e As System.EventArgs)
         Me.metaFileValid = False
         Me.updateBackground()
+        RaiseEvent StateChage()
     End Sub
 
     Private Sub AtomCanvas_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs)
@@ -434,113 +435,564 @@ Partial Public Class AtomCanvas
         Me.validateSettings(Not currentMetaFileWithSelected)
     End Sub
 
+    ''' <summary>
+    ''' The canvas is itself an item, wrapped in a view of its own that is never selectable; its
+    ''' label size comes from the designer size until a stock or a document sets it.
+    ''' </summary>
     Public Sub New(ByVal owner As LabelComponent, ByVal dataSet As LinkedDataSet, ByVal designSpace As DrawingPanel)
         Me.New()
-        Throw New NotImplementedException("issue 4")
+        Me.OwnerLabelComponent = owner
+        mExternalDataSet = dataSet
+        mDesignSpace = designSpace
+        mZoomRatio = 1
+        mUnits = supportedUnits.cm
+        mcurrentLabelNumber = 1
+        undoList = New Collection
+        redoList = New Collection
+        mSelectedAtomViews = New Collection
+        Dim av As New AtomView
+        av.AtomBase1 = Me
+        Me.ParentAtomView = av
+        av.Controls.Add(Me)
+        av.Selected = False
+        Me.Location = New Point(av.ldd.Width, av.tdd.Height)
+        Dim g As Graphics = Me.CreateGraphics
+        Me.componentSize = New exactSize(Me.Width * 72.0F / g.DpiX, Me.Height * 72.0F / g.DpiY)
+        g.Dispose()
+        AddHandler Me.Resize, AddressOf AtomCanvas_Resize
     End Sub
 
+    Public Overrides ReadOnly Property getCanvas() As AtomCanvas
+        Get
+            Return Me
+        End Get
+    End Property
+
+    ''' <summary>
+    ''' The item views on the canvas, in control order.
+    ''' </summary>
     Public Function containedAtomViews() As Collection
-        Throw New NotImplementedException("issue 4")
+        Dim c As New Collection
+        For Each ctl As Control In Me.Controls
+            If TypeOf ctl Is AtomView Then c.Add(ctl)
+        Next
+        Return c
     End Function
 
     Public Function selectedAtomViews() As Collection
-        Throw New NotImplementedException("issue 4")
+        If mSelectedAtomViews Is Nothing Then mSelectedAtomViews = New Collection
+        Return mSelectedAtomViews
     End Function
 
+    ''' <summary>
+    ''' Rebuilds each stale item and repaints the canvas and its items.
+    ''' </summary>
     Public Sub validateSettings(ByVal withSelected As Boolean)
-        Throw New NotImplementedException("issue 4")
+        currentMetaFileWithSelected = withSelected
+        For Each av As AtomView In containedAtomViews()
+            If Not av.AtomBase1.metaFileValid Then av.AtomBase1.validateSettings()
+        Next
+        Me.Invalidate(True)
     End Sub
 
+    ''' <summary>
+    ''' Moves every selected view by dx, dy screen pixels at the current zoom. The first move of
+    ''' a drag saves each one's state for undo.
+    ''' </summary>
     Public Sub moveSelected(ByVal dx As Single, ByVal dy As Single)
-        Throw New NotImplementedException("issue 4")
+        If dx = 0 And dy = 0 Then Exit Sub
+        Dim g As Graphics = Me.CreateGraphics
+        Dim px As Single = dx * 72 / g.DpiX / Zoom
+        Dim py As Single = dy * 72 / g.DpiY / Zoom
+        g.Dispose()
+        For Each av As AtomView In copyOf(selectedAtomViews())
+            If Not haveSavedInitialState Then saveComponentState(av.AtomBase1)
+            av.AtomBase1.componentLocation = New exactPoint(av.AtomBase1.componentLeft + px, av.AtomBase1.componentTop + py)
+        Next
+        haveSavedInitialState = True
     End Sub
 
     Public Sub undo()
-        Throw New NotImplementedException("issue 4")
+        If undoList.Count = 0 Then Exit Sub
+        Dim entry() As Object = undoList(undoList.Count)
+        undoList.Remove(undoList.Count)
+        redoList.Add(applyEntry(entry))
+        RaiseEvent StateChage()
     End Sub
 
     Public Sub redo()
-        Throw New NotImplementedException("issue 4")
+        If redoList.Count = 0 Then Exit Sub
+        Dim entry() As Object = redoList(redoList.Count)
+        redoList.Remove(redoList.Count)
+        undoList.Add(applyEntry(entry))
+        RaiseEvent StateChage()
     End Sub
 
+    ''' <summary>
+    ''' Puts the item's present state on the undo list.
+    ''' </summary>
     Public Sub saveComponentState(ByVal a As AtomBase)
-        Throw New NotImplementedException("issue 4")
+        addUndo(actionTypes.canvasChangeAtomViewState, a.ParentAtomView, a.getSerializeNode(New System.Xml.XmlDocument().CreateElement("State"), False))
     End Sub
 
-    Public Sub paste(ByVal body As System.Xml.XmlNode)
-        Throw New NotImplementedException("issue 4")
+    ''' <summary>
+    ''' A new action empties the redo list.
+    ''' </summary>
+    Friend Sub addUndo(ByVal action As actionTypes, ByVal av As AtomView, ByVal state As System.Xml.XmlNode)
+        undoList.Add(New Object() {action, av, state})
+        redoList.Clear()
+        RaiseEvent StateChage()
     End Sub
 
-    Public Function getMetafile() As System.Drawing.Imaging.Metafile
-        Throw New NotImplementedException("issue 4")
+    ''' <summary>
+    ''' Undoes an entry and returns the entry that does it again: an added view is taken off, a
+    ''' removed one put back, and a changed one gets its saved state back.
+    ''' </summary>
+    Private Function applyEntry(ByVal entry() As Object) As Object()
+        Dim av As AtomView = entry(1)
+        Select Case CType(entry(0), actionTypes)
+            Case actionTypes.canvasAddAtomView
+                removeView(av)
+                Return New Object() {actionTypes.canvasRemoveAtomView, av, Nothing}
+            Case actionTypes.canvasRemoveAtomView
+                putView(av)
+                Return New Object() {actionTypes.canvasAddAtomView, av, Nothing}
+            Case Else
+                Dim now As System.Xml.XmlNode = av.AtomBase1.getSerializeNode(New System.Xml.XmlDocument().CreateElement("State"), False)
+                av.AtomBase1.setSerializeNode = entry(2)
+                av.AtomBase1.validateSettings()
+                Me.validateSettings(True)
+                Return New Object() {actionTypes.canvasChangeAtomViewState, av, now}
+        End Select
     End Function
 
-    Public Sub setUnits(ByVal units As supportedUnits)
-        Throw New NotImplementedException("issue 4")
+    ''' <summary>
+    ''' Builds one item for each node of a SOAP-ENV Body, places it from the node, puts it on
+    ''' top and selects the new items.
+    ''' </summary>
+    Public Sub paste(ByVal body As System.Xml.XmlNode)
+        clearSelection()
+        For Each node As System.Xml.XmlNode In body.ChildNodes
+            Dim a As AtomBase = newAtom(node.Name)
+            If a Is Nothing Then Continue For
+            Dim av As AtomView = putView(wrapAtom(a))
+            a.setSerializeNode = node
+            a.metaFileValid = False
+            a.validateSettings()
+            addUndo(actionTypes.canvasAddAtomView, av, Nothing)
+            av.Selected = True
+        Next
+        RaiseEvent StateChage()
     End Sub
 
+    ''' <summary>
+    ''' All items drawn through drawSelf at the label's size in points, for export.
+    ''' </summary>
+    Public Function getMetafile() As System.Drawing.Imaging.Metafile
+        Return updateMetaFile()
+    End Function
+
+    ''' <summary>
+    ''' The canvas draws each item in layer order, bottom first, at its place on the label.
+    ''' </summary>
+    Public Overrides Sub drawSelf(ByVal g As System.Drawing.Graphics, ByVal xOffset As Single, ByVal yOffset As Single, ByVal printing As Boolean)
+        For Each av As AtomView In Me.layeredAtomViews
+            With av.AtomBase1
+                If Not .doNotDrawMe Then .drawSelf(g, xOffset + .componentLeft, yOffset + .componentTop, printing)
+            End With
+        Next
+    End Sub
+
+    Public Sub setUnits(ByVal units As supportedUnits)
+        mUnits = units
+        Me.updateBackground()
+        Me.Invalidate()
+        If mDesignSpace IsNot Nothing Then mDesignSpace.Refresh()
+    End Sub
+
+    ''' <summary>
+    ''' Every view is re-sized and re-placed from its exact point values at the new zoom.
+    ''' </summary>
     Public Sub setZoom(ByVal zoom As Single)
-        Throw New NotImplementedException("issue 4")
+        zooming = True
+        mZoomRatio = zoom
+        Me.componentSize = New exactSize(Me.componentWidth, Me.componentHeight)
+        For Each av As AtomView In containedAtomViews()
+            With av.AtomBase1
+                .componentSize = New exactSize(.componentWidth, .componentHeight)
+                .componentLocation = New exactPoint(.componentLeft, .componentTop)
+                .metaFileValid = False
+            End With
+            If av.isLine Then av.verifyStartEndPointsofLine(av.angle)
+        Next
+        zooming = False
+        Me.updateBackground()
+        Me.validateSettings(True)
+    End Sub
+
+#Region "Items"
+    ''' <summary>
+    ''' Wraps an item in a view of this canvas, with a new ID; the view is not yet on the canvas.
+    ''' An item without a size takes its control's size.
+    ''' </summary>
+    Friend Function wrapAtom(ByVal a As AtomBase) As AtomView
+        Dim av As New AtomView
+        a.OwnerLabelComponent = Me.OwnerLabelComponent
+        a.componentID = AtomBase.nextComponentID()
+        a.Name = a.Name & a.componentID
+        av.Name = a.Name
+        a.ParentAtomView = av
+        av.AtomBase1 = a
+        av.Controls.Add(a)
+        a.Location = New Point(0, 0)
+        a.ContextMenu = av.ContextMenu
+        av.BackColor = Color.Transparent
+        If a.BackColor.ToArgb = SystemColors.Control.ToArgb Then a.BackColor = Color.Transparent
+        av.isDraggable = True
+        av.isStretchable = True
+        av.Selected = False
+        Dim g As Graphics = Me.CreateGraphics
+        Dim w As Single = a.componentWidth
+        Dim h As Single = a.componentHeight
+        If w <= 0 Then w = a.Width * 72.0F / g.DpiX
+        If h <= 0 Then h = a.Height * 72.0F / g.DpiY
+        g.Dispose()
+        a.componentSize = New exactSize(w, h)
+        a.componentLocation = New exactPoint(AtomBase.defaultLocation, AtomBase.defaultLocation)
+        If TypeOf a Is AtomLine Then av.isLine = True : av.verifyStartEndPointsofLine(a(False))
+        Return av
+    End Function
+
+    ''' <summary>
+    ''' Puts a view on the canvas, on top of the layer chain.
+    ''' </summary>
+    Private Function putView(ByVal av As AtomView) As AtomView
+        Dim layer As New LayeredAtomView
+        layer.component = av
+        If bottomAtomView Is Nothing Then
+            bottomAtomView = layer
+        Else
+            Dim p As LayeredAtomView = bottomAtomView
+            Do While p.nextComponent IsNot Nothing
+                p = p.nextComponent
+            Loop
+            p.nextComponent = layer
+        End If
+        Me.Controls.Add(av)
+        av.BringToFront()
+        renumberLayers()
+        Me.metaFileValid = False
+        Me.validateSettings(True)
+        Return av
+    End Function
+
+    ''' <summary>
+    ''' Takes a view off the canvas and out of the layer chain and the selection.
+    ''' </summary>
+    Private Sub removeView(ByVal av As AtomView)
+        av.Selected = False
+        unlinkLayer(av)
+        Me.Controls.Remove(av)
+        renumberLayers()
+        Me.metaFileValid = False
+        Me.validateSettings(True)
+    End Sub
+
+    Private Sub unlinkLayer(ByVal av As AtomView)
+        If bottomAtomView Is Nothing Then Exit Sub
+        If bottomAtomView.component Is av Then
+            bottomAtomView = bottomAtomView.nextComponent
+            Exit Sub
+        End If
+        Dim p As LayeredAtomView = bottomAtomView
+        Do While p.nextComponent IsNot Nothing
+            If p.nextComponent.component Is av Then
+                p.nextComponent = p.nextComponent.nextComponent
+                Exit Sub
+            End If
+            p = p.nextComponent
+        Loop
+    End Sub
+
+    ''' <summary>
+    ''' orderedID counts the layers from 1 at the bottom.
+    ''' </summary>
+    Private Sub renumberLayers()
+        Dim n As Integer
+        For Each av As AtomView In layeredAtomViews
+            n += 1
+            av.setOrderedID(n)
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Brings a view to the front (top of the chain) or sends it to the back.
+    ''' </summary>
+    Friend Sub changeOrder(ByVal av As AtomView, ByVal toFront As Boolean)
+        unlinkLayer(av)
+        If toFront Or bottomAtomView Is Nothing Then
+            Me.Controls.Remove(av)
+            putView(av)
+        Else
+            Dim layer As New LayeredAtomView
+            layer.component = av
+            layer.nextComponent = bottomAtomView
+            bottomAtomView = layer
+            av.SendToBack()
+            renumberLayers()
+        End If
+        Me.metaFileValid = False
+        Me.validateSettings(True)
+    End Sub
+
+    Private Function newAtom(ByVal nodeName As String) As AtomBase
+        Select Case nodeName
+            Case "Text" : Return New AtomText
+            Case "BarCode" : Return New AtomBarcode
+            Case "Shape" : Return New AtomShape
+            Case "Line" : Return New AtomLine
+            Case "Image" : Return New AtomImage
+        End Select
+        Return Nothing
+    End Function
+
+    ''' <summary>
+    ''' Adds a new item at the default location (the design space moves it into view), records it
+    ''' for undo and selects it alone.
+    ''' </summary>
+    Private Sub addAtom(ByVal a As AtomBase)
+        Dim av As AtomView = putView(wrapAtom(a))
+        RaiseEvent NewComponentAdded(a)
+        a.metaFileValid = False
+        a.validateSettings()
+        addUndo(actionTypes.canvasAddAtomView, av, Nothing)
+        clearSelection()
+        av.Selected = True
+        RaiseEvent ActionOccured(a.Name & " added")
+    End Sub
+
+    Friend Sub clearSelection()
+        For Each av As AtomView In copyOf(selectedAtomViews())
+            av.Selected = False
+        Next
+    End Sub
+
+    Private Function copyOf(ByVal c As Collection) As Collection
+        Dim r As New Collection
+        For Each o As Object In c
+            r.Add(o)
+        Next
+        Return r
+    End Function
+
+    Friend Sub deleteSelected()
+        For Each av As AtomView In copyOf(selectedAtomViews())
+            removeView(av)
+            addUndo(actionTypes.canvasRemoveAtomView, av, Nothing)
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' The selection goes into xmlClipboard as a SOAP-ENV Body of item nodes.
+    ''' </summary>
+    Friend Sub copySelected()
+        Dim d As New System.Xml.XmlDocument
+        xmlClipboard = d.CreateElement("SOAP-ENV", "Body", "http://schemas.xmlsoap.org/soap/envelope/")
+        For Each av As AtomView In layeredAtomViews
+            If av.Selected Then av.AtomBase1.getSerializeNode(xmlClipboard, True)
+        Next
+    End Sub
+
+    Friend Sub pasteClipboard()
+        If xmlClipboard IsNot Nothing Then paste(xmlClipboard)
+    End Sub
+
+    ''' <summary>
+    ''' Aligns each selected view to the setter (else the first selected): Top, HMiddle, Bottom,
+    ''' Left, VMiddle, Right or Center. Each moved view's state is saved for undo.
+    ''' </summary>
+    Friend Sub alignSelected(ByVal how As String)
+        If selectedAtomViews.Count < 2 Then Exit Sub
+        Dim r As AtomBase
+        If AtomView.ddsetter IsNot Nothing AndAlso AtomView.ddsetter.Selected Then r = AtomView.ddsetter.AtomBase1 Else r = CType(selectedAtomViews(1), AtomView).AtomBase1
+        For Each av As AtomView In copyOf(selectedAtomViews())
+            Dim a As AtomBase = av.AtomBase1
+            If a Is r Then Continue For
+            Dim x As Single = a.componentLeft
+            Dim y As Single = a.componentTop
+            If how = "Top" Then y = r.componentTop
+            If how = "HMiddle" Or how = "Center" Then y = r.componentTop + (r.componentHeight - a.componentHeight) / 2
+            If how = "Bottom" Then y = r.componentTop + r.componentHeight - a.componentHeight
+            If how = "Left" Then x = r.componentLeft
+            If how = "VMiddle" Or how = "Center" Then x = r.componentLeft + (r.componentWidth - a.componentWidth) / 2
+            If how = "Right" Then x = r.componentLeft + r.componentWidth - a.componentWidth
+            saveComponentState(a)
+            a.componentLocation = New exactPoint(x, y)
+        Next
+        helpAlign()
     End Sub
 
     Private Sub miAddBarCode_Click(ByVal sender As Object, ByVal e As System.EventArgs)
-        Throw New NotImplementedException("issue 4")
+        addAtom(New AtomBarcode)
     End Sub
 
     Private Sub miAAtomText_Click(ByVal sender As Object, ByVal e As System.EventArgs)
-        Throw New NotImplementedException("issue 4")
+        addAtom(New AtomText)
     End Sub
 
     Private Sub miAAtomImage_Click(ByVal sender As Object, ByVal e As System.EventArgs)
-        Throw New NotImplementedException("issue 4")
+        addAtom(New AtomImage)
     End Sub
 
     Private Sub miAAtomLine_Click(ByVal sender As Object, ByVal e As System.EventArgs)
-        Throw New NotImplementedException("issue 4")
+        addAtom(New AtomLine)
     End Sub
 
     Private Sub miAAtomShapeEllipse_Click(ByVal sender As Object, ByVal e As System.EventArgs)
-        Throw New NotImplementedException("issue 4")
+        addAtom(New AtomShape(EnumShapes.Ellipse))
     End Sub
 
     Private Sub miAAtomShapeRectangle_Click(ByVal sender As Object, ByVal e As System.EventArgs)
-        Throw New NotImplementedException("issue 4")
+        addAtom(New AtomShape(EnumShapes.Rectangle))
     End Sub
 
     Private Sub miAlignCenter_Click(ByVal sender As Object, ByVal e As System.EventArgs)
-        Throw New NotImplementedException("issue 4")
+        alignSelected("Center")
     End Sub
 
     Private Sub miAlignHorizontalTop_Click(ByVal sender As Object, ByVal e As System.EventArgs)
-        Throw New NotImplementedException("issue 4")
+        alignSelected("Top")
     End Sub
 
     Private Sub miAlignHorizontalMiddle_Click(ByVal sender As Object, ByVal e As System.EventArgs)
-        Throw New NotImplementedException("issue 4")
+        alignSelected("HMiddle")
     End Sub
 
     Private Sub miAlignHorizontalBottom_Click(ByVal sender As Object, ByVal e As System.EventArgs)
-        Throw New NotImplementedException("issue 4")
+        alignSelected("Bottom")
     End Sub
 
     Private Sub miAlignVerticalLeft_Click(ByVal sender As Object, ByVal e As System.EventArgs)
-        Throw New NotImplementedException("issue 4")
+        alignSelected("Left")
     End Sub
 
     Private Sub miAlignVerticalMiddle_Click(ByVal sender As Object, ByVal e As System.EventArgs)
-        Throw New NotImplementedException("issue 4")
+        alignSelected("VMiddle")
     End Sub
 
     Private Sub miAlignVerticalRight_Click(ByVal sender As Object, ByVal e As System.EventArgs)
-        Throw New NotImplementedException("issue 4")
+        alignSelected("Right")
     End Sub
 
     Private Sub miPaste_Click(ByVal sender As Object, ByVal e As System.EventArgs)
-        Throw New NotImplementedException("issue 4")
+        pasteClipboard()
     End Sub
 
+    ''' <summary>
+    ''' With one item selected, its property window opens.
+    ''' </summary>
     Private Sub miProperties_Click(ByVal sender As Object, ByVal e As System.EventArgs)
-        Throw New NotImplementedException("issue 4")
+        If selectedAtomViews.Count = 1 Then CType(selectedAtomViews(1), AtomView).AtomBase1.showPropertyWindow()
     End Sub
+#End Region
+
+#Region "Painting and the mouse on the label"
+    ''' <summary>
+    ''' The label background, its grid lines (each centimetre or quarter inch) and its outline,
+    ''' kept in mBackGroundBMP until updateBackground marks it stale.
+    ''' </summary>
+    Protected Overrides Sub OnPaintBackground(ByVal e As System.Windows.Forms.PaintEventArgs)
+        If Me.Width < 1 Or Me.Height < 1 Then Exit Sub
+        If mChangeBackground Or mBackGroundBMP Is Nothing OrElse mBackGroundBMP.Size <> Me.Size Then
+            If mBackGroundBMP IsNot Nothing Then mBackGroundBMP.Dispose()
+            mBackGroundBMP = New Bitmap(Me.Width, Me.Height)
+            Dim g As Graphics = Graphics.FromImage(mBackGroundBMP)
+            g.Clear(Me.BackColor)
+            If showGridLines Then
+                Dim stepPx As Single = e.Graphics.DpiX * Zoom
+                If Units = supportedUnits.cm Then stepPx = stepPx / 2.54F Else stepPx = stepPx / 4
+                Dim p As New Pen(Color.LightGray)
+                p.DashStyle = Drawing.Drawing2D.DashStyle.Dot
+                Dim x As Single = stepPx
+                Do While x < Me.Width And stepPx >= 2
+                    g.DrawLine(p, x, 0, x, Me.Height)
+                    x += stepPx
+                Loop
+                Dim y As Single = stepPx
+                Do While y < Me.Height And stepPx >= 2
+                    g.DrawLine(p, 0, y, Me.Width, y)
+                    y += stepPx
+                Loop
+                p.Dispose()
+            End If
+            g.DrawRectangle(Pens.Black, 0, 0, Me.Width - 1, Me.Height - 1)
+            g.Dispose()
+            mChangeBackground = False
+        End If
+        e.Graphics.DrawImage(mBackGroundBMP, 0, 0)
+    End Sub
+
+    Protected Overrides Sub OnPaint(ByVal e As System.Windows.Forms.PaintEventArgs)
+        MyBase.OnPaint(e)
+        If bDrawingFocusRectange Then
+            Dim p As New Pen(Color.Black)
+            p.DashStyle = Drawing.Drawing2D.DashStyle.Dash
+            e.Graphics.DrawRectangle(p, selectionRectangle.X, selectionRectangle.Y, selectionRectangle.Width, selectionRectangle.Height)
+            p.Dispose()
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' A press on an empty spot clears the selection (unless Ctrl is held) and starts a focus
+    ''' rectangle.
+    ''' </summary>
+    Private Sub AtomCanvas_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles MyBase.MouseDown
+        If e.Button <> MouseButtons.Left Then Exit Sub
+        If (Control.ModifierKeys And Keys.Control) <> Keys.Control Then clearSelection()
+        bDrawingFocusRectange = True
+        startCornerX = e.X
+        startCornerY = e.Y
+        selectionRectangle = New RectangleF(e.X, e.Y, 0, 0)
+    End Sub
+
+    Private Sub AtomCanvas_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles MyBase.MouseMove
+        If bDrawingFocusRectange Then
+            selectionRectangle = RectangleF.FromLTRB(Math.Min(startCornerX, e.X), Math.Min(startCornerY, e.Y), Math.Max(startCornerX, e.X), Math.Max(startCornerY, e.Y))
+            Me.Invalidate()
+        End If
+        mouseMovingAt(e.X, e.Y)
+    End Sub
+
+    ''' <summary>
+    ''' The focus rectangle selects every view it covers.
+    ''' </summary>
+    Private Sub AtomCanvas_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles MyBase.MouseUp
+        If Not bDrawingFocusRectange Then Exit Sub
+        bDrawingFocusRectange = False
+        For Each av As AtomView In layeredAtomViews
+            If selectionRectangle.Contains(New RectangleF(av.Left, av.Top, av.Width, av.Height)) Then av.Selected = True
+        Next
+        Me.Invalidate()
+    End Sub
+
+    ''' <summary>
+    ''' Raises MouseMovingInCanvas with the cursor and the hovered item in the label's units; x
+    ''' and y are canvas pixels.
+    ''' </summary>
+    Friend Sub mouseMovingAt(ByVal x As Single, ByVal y As Single)
+        Dim g As Graphics = Me.CreateGraphics
+        Dim ux As Single = PointsToUnits(x * 72 / g.DpiX / Zoom)
+        Dim uy As Single = PointsToUnits(y * 72 / g.DpiY / Zoom)
+        g.Dispose()
+        Dim av As AtomView = getComponentOverLocation(x, y)
+        If av Is Nothing Then
+            RaiseEvent MouseMovingInCanvas(Me.Name, ux, uy, 0, 0, 0, 0, False)
+        Else
+            With av.AtomBase1
+                RaiseEvent MouseMovingInCanvas(.Name, ux, uy, PointsToUnits(.componentLeft), PointsToUnits(.componentTop), PointsToUnits(.componentWidth), PointsToUnits(.componentHeight), True)
+            End With
+        End If
+    End Sub
+#End Region
 
 End Class

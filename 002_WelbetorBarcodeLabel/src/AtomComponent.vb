@@ -150,4 +150,52 @@ Partial Public Class AtomComponent
             LinkedDataValues(Index).mStandardValue = Value
         End Set
     End Property
+
+    ''' <summary>
+    ''' The base node with one LinkedDataValue child for each value.
+    ''' </summary>
+    Public Overrides Function getSerializeNode(ByVal parentNode As System.Xml.XmlNode, ByVal copying As Boolean) As System.Xml.XmlNode
+        Dim node As System.Xml.XmlNode = MyBase.getSerializeNode(parentNode, copying)
+        For Each v As LinkedDataValue In mLinkedDataValue
+            Dim el As System.Xml.XmlElement = node.OwnerDocument.CreateElement("LinkedDataValue")
+            el.SetAttribute("valueType", CInt(v.valueType).ToString)
+            el.SetAttribute("tableKey", v.mtableKey)
+            el.SetAttribute("standardValue", v.mStandardValue)
+            el.SetAttribute("prefix", v.mAppendPrefix)
+            el.SetAttribute("suffix", v.mAppendSuffix)
+            el.SetAttribute("column", v.mLinkedValueColumn.ToString)
+            el.SetAttribute("start", v.mLinkedValueStart.ToString)
+            el.SetAttribute("length", v.mLinkedValueLength.ToString)
+            el.SetAttribute("fullCell", v.mLinkedValueFullCell.ToString)
+            el.SetAttribute("formulaStart", v.mFormulaValueStart.Value)
+            el.SetAttribute("formulaStep", v.mFormulaValueStep.Value)
+            node.AppendChild(el)
+        Next
+        Return node
+    End Function
+
+    Public Overrides WriteOnly Property setSerializeNode() As System.Xml.XmlNode
+        Set(ByVal Value As System.Xml.XmlNode)
+            MyBase.setSerializeNode = Value
+            Dim i As Integer = 0
+            For Each el As System.Xml.XmlNode In Value.SelectNodes("LinkedDataValue")
+                i += 1
+                If i > mLinkedDataValue.Count Then mLinkedDataValue.Add(New LinkedDataValue(Me))
+                With LinkedDataValues(i)
+                    .valueType = CType(CInt(el.Attributes("valueType").Value), linkedValueTypes)
+                    .mtableKey = el.Attributes("tableKey").Value
+                    .mStandardValue = el.Attributes("standardValue").Value
+                    .mAppendPrefix = el.Attributes("prefix").Value
+                    .mAppendSuffix = el.Attributes("suffix").Value
+                    .mLinkedValueColumn = CInt(el.Attributes("column").Value)
+                    .mLinkedValueStart = CInt(el.Attributes("start").Value)
+                    .mLinkedValueLength = CInt(el.Attributes("length").Value)
+                    .mLinkedValueFullCell = CBool(el.Attributes("fullCell").Value)
+                    .mFormulaValueStart = New Global.Welbetor.Windows.Forms.precisionNumber(el.Attributes("formulaStart").Value)
+                    .mFormulaValueStep = New Global.Welbetor.Windows.Forms.precisionNumber(el.Attributes("formulaStep").Value)
+                End With
+            Next
+        End Set
+    End Property
 End Class
+

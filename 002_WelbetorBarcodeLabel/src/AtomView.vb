@@ -98,6 +98,7 @@ Public Class AtomView
         AddHandler trdd.MouseDown, AddressOf grabcorner
         AddHandler endPoint.MouseUp, AddressOf releaseStretch
         AddHandler endPoint.MouseDown, AddressOf grabcorner
+        AddHandler propertiesMenu.Popup, AddressOf propertiesMenu_Popup
     End Sub
 
     ''' <summary>
@@ -414,99 +415,211 @@ Public Class AtomView
     End Property
 
     Public Function getCanvas() As AtomCanvas
-        Throw New NotImplementedException("issue 4")
+        If mAtomCanvas Is Nothing AndAlso AtomBase1 IsNot Nothing Then mAtomCanvas = AtomBase1.getCanvas
+        Return mAtomCanvas
     End Function
 
+    Friend Sub setOrderedID(ByVal id As Integer)
+        mOrderedID = id
+    End Sub
+
+    ''' <summary>
+    ''' Turns the view by the angle: a quarter turn swaps width and height, and the anchored
+    ''' handles follow the new size. With rotating set, the item's angle is turned too.
+    ''' </summary>
     Public Sub rotate(ByVal angle As RotationAngles, ByVal rotating As Boolean)
-        Throw New NotImplementedException("issue 4")
+        If angle = RotationAngles._90 Or angle = RotationAngles._270 Then
+            AtomBase1.componentSize = New exactSize(AtomBase1.componentHeight, AtomBase1.componentWidth)
+        End If
+        If rotating Then AtomBase1(True) = CType((AtomBase1(False) + angle) Mod 360, RotationAngles)
+        AtomBase1.metaFileValid = False
+        If getCanvas() IsNot Nothing Then getCanvas().validateSettings(True)
     End Sub
 
     Private Sub grabcorner(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
-        Throw New NotImplementedException("issue 4")
+        If e.Button <> MouseButtons.Left Then Exit Sub
+        grabbedComponent = Me
+        inAStretch = True
+        mstretchmode = True
+        originalStateBeforeGrabbingCorner = AtomBase1.getSerializeNode(New XmlDocument().CreateElement("State"), False)
+        lastX = Control.MousePosition.X
+        lastY = Control.MousePosition.Y
     End Sub
 
+    ''' <summary>
+    ''' The state from before the grab goes on the undo list when the size changed.
+    ''' </summary>
     Private Sub releaseStretch(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
-        Throw New NotImplementedException("issue 4")
+        If Not inAStretch Then Exit Sub
+        inAStretch = False
+        mstretchmode = False
+        grabbedComponent = Nothing
+        Dim now As XmlNode = AtomBase1.getSerializeNode(New XmlDocument().CreateElement("State"), False)
+        If now.OuterXml <> originalStateBeforeGrabbingCorner.OuterXml Then
+            getCanvas().addUndo(actionTypes.canvasChangeAtomViewState, Me, originalStateBeforeGrabbingCorner)
+        End If
+        AtomBase1.metaFileValid = False
+        getCanvas().validateSettings(True)
+    End Sub
+
+    ''' <summary>
+    ''' Moves the given edges by the mouse movement since the last call (1 = moves, 0 = stays),
+    ''' keeping the size at least minimum and one pixel.
+    ''' </summary>
+    Private Sub stretch(ByVal leftEdge As Integer, ByVal topEdge As Integer, ByVal rightEdge As Integer, ByVal bottomEdge As Integer)
+        If Not inAStretch Or Not isStretchable Then Exit Sub
+        Dim g As Graphics = Me.CreateGraphics
+        Dim dx As Single = (Control.MousePosition.X - lastX) * 72 / g.DpiX / AtomBase1.Zoom
+        Dim dy As Single = (Control.MousePosition.Y - lastY) * 72 / g.DpiY / AtomBase1.Zoom
+        Dim onePixel As Single = 72 / g.DpiX / AtomBase1.Zoom
+        g.Dispose()
+        If dx = 0 And dy = 0 Then Exit Sub
+        With AtomBase1
+            Dim w As Single = .componentWidth + dx * (rightEdge - leftEdge)
+            Dim h As Single = .componentHeight + dy * (bottomEdge - topEdge)
+            If w < Math.Max(.minWidth, onePixel) Or h < Math.Max(.minHeight, onePixel) Then Exit Sub
+            .componentLocation = New exactPoint(.componentLeft + dx * leftEdge, .componentTop + dy * topEdge)
+            .componentSize = New exactSize(w, h)
+        End With
+        lastX = Control.MousePosition.X
+        lastY = Control.MousePosition.Y
+        stretchHelper()
     End Sub
 
     Private Sub b_stretch(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
-        Throw New NotImplementedException("issue 4")
+        stretch(0, 0, 0, 1)
     End Sub
 
     Private Sub bl_stretch(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
-        Throw New NotImplementedException("issue 4")
+        stretch(1, 0, 0, 1)
     End Sub
 
     Private Sub br_stretch(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
-        Throw New NotImplementedException("issue 4")
+        stretch(0, 0, 1, 1)
     End Sub
 
     Private Sub l_stretch(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
-        Throw New NotImplementedException("issue 4")
+        stretch(1, 0, 0, 0)
     End Sub
 
     Private Sub r_stretch(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
-        Throw New NotImplementedException("issue 4")
+        stretch(0, 0, 1, 0)
     End Sub
 
     Private Sub t_stretch(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
-        Throw New NotImplementedException("issue 4")
+        stretch(0, 1, 0, 0)
     End Sub
 
     Private Sub tl_stretch(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
-        Throw New NotImplementedException("issue 4")
+        stretch(1, 1, 0, 0)
     End Sub
 
     Private Sub tr_stretch(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
-        Throw New NotImplementedException("issue 4")
+        stretch(0, 1, 1, 0)
     End Sub
 
+#Region "Mouse on the item"
+    ''' <summary>
+    ''' A click selects the view alone; Ctrl-click adds it to the selection or takes it out. A
+    ''' press starts a drag of every selected view.
+    ''' </summary>
+    Private Sub AtomBase1_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles AtomBase1.MouseDown
+        If getCanvas() Is Nothing OrElse AtomBase1 Is getCanvas() Then Exit Sub
+        multiSelect = (Control.ModifierKeys And Keys.Control) = Keys.Control
+        If multiSelect And e.Button = MouseButtons.Left Then
+            Selected = Not Selected
+        ElseIf Not Selected Then
+            getCanvas().clearSelection()
+            Selected = True
+        End If
+        If e.Button = MouseButtons.Left And Selected And isDraggable Then
+            mdragmode = True
+            lastX = Control.MousePosition.X
+            lastY = Control.MousePosition.Y
+        End If
+    End Sub
+
+    Private Sub AtomBase1_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles AtomBase1.MouseMove
+        If getCanvas() Is Nothing OrElse AtomBase1 Is getCanvas() Then Exit Sub
+        If mdragmode And e.Button = MouseButtons.Left Then
+            getCanvas().moveSelected(Control.MousePosition.X - lastX, Control.MousePosition.Y - lastY)
+            lastX = Control.MousePosition.X
+            lastY = Control.MousePosition.Y
+        End If
+        getCanvas().mouseMovingAt(Me.Left + e.X, Me.Top + e.Y)
+    End Sub
+
+    Private Sub AtomBase1_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles AtomBase1.MouseUp
+        If getCanvas() Is Nothing OrElse AtomBase1 Is getCanvas() Then Exit Sub
+        If mdragmode Then
+            mdragmode = False
+            getCanvas().dropSelected(Control.MousePosition.X - lastX, Control.MousePosition.Y - lastY)
+        End If
+    End Sub
+
+    Private Sub AtomBase1_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles AtomBase1.DoubleClick
+        If getCanvas() Is Nothing OrElse AtomBase1 Is getCanvas() Then Exit Sub
+        AtomBase1.showPropertyWindow()
+    End Sub
+#End Region
+
     Private Sub miAlignHorizontalTop_Click(ByVal sender As Object, ByVal e As System.EventArgs)
-        Throw New NotImplementedException("issue 4")
+        getCanvas().alignSelected("Top")
     End Sub
 
     Private Sub miAlignHorizontalMiddle_Click(ByVal sender As Object, ByVal e As System.EventArgs)
-        Throw New NotImplementedException("issue 4")
+        getCanvas().alignSelected("HMiddle")
     End Sub
 
     Private Sub miAlignHorizontalBottom_Click(ByVal sender As Object, ByVal e As System.EventArgs)
-        Throw New NotImplementedException("issue 4")
+        getCanvas().alignSelected("Bottom")
     End Sub
 
     Private Sub miAlignVerticalLeft_Click(ByVal sender As Object, ByVal e As System.EventArgs)
-        Throw New NotImplementedException("issue 4")
+        getCanvas().alignSelected("Left")
     End Sub
 
     Private Sub miAlignVerticalMiddle_Click(ByVal sender As Object, ByVal e As System.EventArgs)
-        Throw New NotImplementedException("issue 4")
+        getCanvas().alignSelected("VMiddle")
     End Sub
 
     Private Sub miAlignVerticalRight_Click(ByVal sender As Object, ByVal e As System.EventArgs)
-        Throw New NotImplementedException("issue 4")
+        getCanvas().alignSelected("Right")
     End Sub
 
+    ''' <summary>
+    ''' Copies the selection, or this view when it is not selected.
+    ''' </summary>
     Private Sub miCopy_Click(ByVal sender As Object, ByVal e As System.EventArgs)
-        Throw New NotImplementedException("issue 4")
+        If Not Selected Then
+            getCanvas().clearSelection()
+            Selected = True
+        End If
+        getCanvas().copySelected()
     End Sub
 
     Private Sub miPaste_Click(ByVal sender As Object, ByVal e As System.EventArgs)
-        Throw New NotImplementedException("issue 4")
+        getCanvas().pasteClipboard()
     End Sub
 
     Private Sub miDelete_Click(ByVal sender As Object, ByVal e As System.EventArgs)
-        Throw New NotImplementedException("issue 4")
+        If Not Selected Then
+            getCanvas().clearSelection()
+            Selected = True
+        End If
+        getCanvas().deleteSelected()
     End Sub
 
     Private Sub miOrderBringtoFront_Click(ByVal sender As Object, ByVal e As System.EventArgs)
-        Throw New NotImplementedException("issue 4")
+        getCanvas().changeOrder(Me, True)
     End Sub
 
     Private Sub miOrderSendtoBack_Click(ByVal sender As Object, ByVal e As System.EventArgs)
-        Throw New NotImplementedException("issue 4")
+        getCanvas().changeOrder(Me, False)
     End Sub
 
     Private Sub miProperties_Click(ByVal sender As Object, ByVal e As System.EventArgs)
-        Throw New NotImplementedException("issue 4")
+        AtomBase1.showPropertyWindow()
     End Sub
 
 End Class

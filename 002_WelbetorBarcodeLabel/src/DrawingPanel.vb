@@ -256,8 +256,88 @@ Partial Public Class DrawingPanel
 
 #End Region
 
+    Public Sub New()
+        MyBase.New()
+        InitializeComponent()
+        mZoomRatio = 1
+        LabelComponent1 = New LabelComponent(Me)
+        AtomCanvas1 = LabelComponent1.AtomCanvas1
+        AtomCanvas1.ParentAtomView.BackColor = Color.Transparent
+        Me.Controls.Add(AtomCanvas1.ParentAtomView)
+        AddHandler Me.Resize, AddressOf DesignSpace_Resize
+    End Sub
+
+    ''' <summary>
+    ''' The rulers run along the top and left, the scroll bars along the right and bottom, and the
+    ''' label sits between them, a small gap from the rulers' zero, shifted by the scroll values.
+    ''' </summary>
     Private Sub DesignSpace_Resize(ByVal sender As Object, ByVal e As System.EventArgs)
-        Throw New NotImplementedException("issue 4")
+        If AtomCanvas1 Is Nothing Then Exit Sub
+        Const gap As Integer = 8
+        Dim x0 As Integer = rulerHorizontal.Left
+        Dim y0 As Integer = rulerVertical.Top
+        Dim bar As Integer = VScrollBar1.Width
+        Dim visibleW As Integer = Math.Max(Me.Width - x0 - bar, 1)
+        Dim visibleH As Integer = Math.Max(Me.Height - y0 - bar, 1)
+        rulerHorizontal.Width = visibleW
+        rulerVertical.Height = visibleH
+        VScrollBar1.SetBounds(Me.Width - bar, y0, bar, visibleH)
+        HScrollBar1.SetBounds(x0, Me.Height - bar, visibleW, bar)
+        AtomCanvas1.maxDisplayableCanvasWidth = visibleW
+        AtomCanvas1.maxDisplayableCanvasHeight = visibleH
+        setScrollRange(HScrollBar1, AtomCanvas1.Width + 2 * gap, visibleW)
+        setScrollRange(VScrollBar1, AtomCanvas1.Height + 2 * gap, visibleH)
+        rulerHorizontal.Origin = gap - HScrollBar1.Value
+        rulerVertical.Origin = gap - VScrollBar1.Value
+        rulerHorizontal.Zoom = mZoomRatio
+        rulerVertical.Zoom = mZoomRatio
+        With AtomCanvas1.ParentAtomView
+            .Location = New Point(x0 + gap - HScrollBar1.Value - AtomCanvas1.Left, y0 + gap - VScrollBar1.Value - AtomCanvas1.Top)
+            .SendToBack()
+        End With
+        rulerHorizontal.Invalidate()
+        rulerVertical.Invalidate()
+    End Sub
+
+    ''' <summary>
+    ''' A bar whose content fits is turned off and set back to 0.
+    ''' </summary>
+    Private Sub setScrollRange(ByVal bar As ScrollBar, ByVal content As Integer, ByVal visible As Integer)
+        If content <= visible Then
+            bar.Value = 0
+            bar.Enabled = False
+        Else
+            bar.Enabled = True
+            bar.Minimum = 0
+            bar.Maximum = content
+            bar.LargeChange = visible
+            bar.SmallChange = Math.Max(visible \ 10, 1)
+            If bar.Value > content - visible Then bar.Value = content - visible
+        End If
+    End Sub
+
+    Private Sub ScrollBar_Scroll(ByVal sender As Object, ByVal e As System.Windows.Forms.ScrollEventArgs) Handles HScrollBar1.Scroll, VScrollBar1.Scroll
+        DesignSpace_Resize(sender, e)
+    End Sub
+
+    Private Sub butRulerUnits_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles butRulerUnits.Click
+        If units = supportedUnits.cm Then units = supportedUnits.inch Else units = supportedUnits.cm
+    End Sub
+
+    Private Sub AtomCanvas1_LabelNumberChanged() Handles AtomCanvas1.LabelNumberChanged
+        RaiseEvent LabelNumberChanged()
+    End Sub
+
+    Private Sub AtomCanvas1_MouseMovingInCanvas(ByVal objName As String, ByVal x As Single, ByVal y As Single, ByVal hovingComponentLeft As Single, ByVal hovingComponentTop As Single, ByVal hovingComponentWidth As Single, ByVal hovingComponentHeight As Single, ByVal onSubAtomView As Boolean) Handles AtomCanvas1.MouseMovingInCanvas
+        RaiseEvent MouseMovingInCanvas(objName, x, y, hovingComponentLeft, hovingComponentTop, hovingComponentWidth, hovingComponentHeight, onSubAtomView)
+    End Sub
+
+    ''' <summary>
+    ''' A change of the label's size also redoes the layout.
+    ''' </summary>
+    Private Sub AtomCanvas1_StateChage() Handles AtomCanvas1.StateChage
+        DesignSpace_Resize(Me, EventArgs.Empty)
+        RaiseEvent StateChanged()
     End Sub
 
     Public Sub openDesignSpace()

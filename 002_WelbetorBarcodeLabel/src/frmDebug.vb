@@ -169,7 +169,69 @@ Partial Public Class frmDebug
     End Sub
 
     Public Sub New(ByVal document As frmMainDocument)
-        Throw New NotImplementedException("issue 4")
+        MyBase.New()
+        InitializeComponent()
+        mFrmDocument = document
+        Me.Text = "Debug - " & document.Text
+    End Sub
+
+    Private ReadOnly Property canvas() As AtomCanvas
+        Get
+            Return mFrmDocument.DesignSpace1.AtomCanvas1
+        End Get
+    End Property
+
+    ''' <summary>
+    ''' One line for each entry: the action and the item, last entry last.
+    ''' </summary>
+    Private Sub listEntries(ByVal entries As Collection)
+        Dim s As New System.Text.StringBuilder
+        For Each entry() As Object In entries
+            s.AppendLine(CType(entry(0), actionTypes).ToString & ": " & CType(entry(1), AtomView).AtomBase1.Name)
+        Next
+        txUndoRedo.Text = s.ToString
+    End Sub
+
+    Private Sub butListUndo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butListUndo.Click
+        listEntries(canvas.undoList)
+    End Sub
+
+    Private Sub butListRedo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butListRedo.Click
+        listEntries(canvas.redoList)
+    End Sub
+
+    Private Sub butShowSelected_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butShowSelected.Click
+        Dim s As New System.Text.StringBuilder
+        For Each av As AtomView In canvas.selectedAtomViews
+            s.AppendLine(av.AtomBase1.Name & IIf(av.setter, " (setter)", ""))
+        Next
+        txUndoRedo.Text = s.ToString
+    End Sub
+
+    ''' <summary>
+    ''' The paint order, bottom layer first.
+    ''' </summary>
+    Private Sub showOrder_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles showOrder.Click
+        Dim s As New System.Text.StringBuilder
+        For Each av As AtomView In canvas.layeredAtomViews
+            s.AppendLine(av.orderedID & ": " & av.AtomBase1.Name)
+        Next
+        txUndoRedo.Text = s.ToString
+    End Sub
+
+    ''' <summary>
+    ''' Draws the selected items through drawSelf at their places on the label.
+    ''' </summary>
+    Private Sub paintSelected_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles paintSelected.Click
+        Dim bmp As New Bitmap(PictureBox1.Width, PictureBox1.Height)
+        Dim g As Graphics = Graphics.FromImage(bmp)
+        g.Clear(Color.White)
+        g.PageUnit = GraphicsUnit.Point
+        For Each av As AtomView In canvas.selectedAtomViews
+            av.AtomBase1.drawSelf(g, av.AtomBase1.componentLeft, av.AtomBase1.componentTop, False)
+        Next
+        g.Dispose()
+        PictureBox1.Image = bmp
     End Sub
 
 End Class

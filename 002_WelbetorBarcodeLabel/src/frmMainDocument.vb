@@ -104,4 +104,33 @@ Partial Public Class frmMainDocument
 
     End Property
 
+    Private Sub DesignSpace1_MouseMovingInCanvas(ByVal objName As String, ByVal x As Single, ByVal y As Single, ByVal hovingComponentLeft As Single, ByVal hovingComponentTop As Single, ByVal hovingComponentWidth As Single, ByVal hovingComponentHeight As Single, ByVal onSubAtomView As Boolean) Handles DesignSpace1.MouseMovingInCanvas
+        sbPnlCursorLocationX.Text = "X: " & Format(x, "0.000000")
+        sbPnlCursorLocationY.Text = "Y: " & Format(y, "0.000000")
+        sbPnlObjName.Text = "Object Name: " & objName
+        sbPnlCursorLeft.Text = "Left: " & Format(hovingComponentLeft, "0.000000")
+        sbPnlCursorTop.Text = "Top: " & Format(hovingComponentTop, "0.000000")
+        sbPnlObjWidth.Text = "Width: " & Format(hovingComponentWidth, "0.000000")
+        sbPnlObjHeight.Text = "Height: " & Format(hovingComponentHeight, "0.000000")
+    End Sub
+
+    ''' <summary>
+    ''' The design space fills the window above the status bar.
+    ''' </summary>
+    Private Sub frmMainDocument_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Resize
+        DesignSpace1.SetBounds(0, DesignSpace1.Top, Me.ClientSize.Width, Math.Max(StatusBar1.Top - DesignSpace1.Top, 1))
+    End Sub
+
+    Private Sub DesignSpace1_LabelNumberChanged() Handles DesignSpace1.LabelNumberChanged
+        setMDIStatusPanelMessage("Label " & DesignSpace1.AtomCanvas1.currentLabelNumber)
+    End Sub
+
+    ''' <summary>
+    ''' Any change leaves the document unsaved, and the main window's Undo and Redo follow it.
+    ''' </summary>
+    Private Sub DesignSpace1_StateChanged() Handles DesignSpace1.StateChanged
+        bAllChangesSaved = False
+        If TypeOf Me.MdiParent Is WelbetorApp Then CType(Me.MdiParent, WelbetorApp).updateUndoRedo()
+    End Sub
+
 End Class
