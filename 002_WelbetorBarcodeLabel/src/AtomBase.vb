@@ -555,8 +555,24 @@ Partial Public Class AtomBase
         Throw New NotImplementedException("issue 4")
     End Sub
 
+    ''' <summary>
+    ''' Each item kind keeps its own window: it is made the first time and reused after, so a new
+    ''' window offered later is disposed unused.
+    ''' </summary>
     Protected Sub showPropertyWindow(ByRef window As frmPropertyBaseComponent, ByVal newWindow As frmPropertyBaseComponent, ByVal title As String)
-        Throw New NotImplementedException("issue 5")
+        If window Is Nothing Then
+            window = newWindow
+            window.myAtomBase = Me
+        ElseIf newWindow IsNot window Then
+            newWindow.Dispose()
+        End If
+        window.Text = title
+        window.ShowDialog()
+    End Sub
+
+    Public Sub New()
+        MyBase.New()
+        InitializeComponent()
     End Sub
 #End Region
 

@@ -19,6 +19,84 @@ Partial Public Class AtomText
     End Sub
 
 #End Region
+    Public Sub New()
+        MyBase.New()
+        InitializeComponent()
+        mFont = New Font("Arial", 12)
+        AddHandler Me.KeyDown, AddressOf AtomText_KeyDown
+    End Sub
+
+    Public Overrides Sub showPropertyWindow()
+        If Me.Visible Then Me.showPropertyWindow(propertyWindow_AtomBase, New frmPropertyText, Me.Name)
+    End Sub
+
+    ''' <summary>
+    ''' The value as drawn, wrapped to the width when the text auto-sizes vertically, and its size
+    ''' in points. getSizeAndValue measures in pixels.
+    ''' </summary>
+    Friend Function measureValue(ByVal g As Graphics, ByRef ts As SizeF) As String
+        Dim newValue As String = Me.ValueToDraw
+        Dim unit As GraphicsUnit = g.PageUnit
+        g.PageUnit = GraphicsUnit.Pixel
+        If AutoSizeVertically Then
+            getSizeAndValue(g, ts, newValue, 2)
+        Else
+            getSizeAndValue(g, ts, newValue, 1)
+        End If
+        ts = New SizeF(RulerConverter.UnitsToPoints(ts.Width / g.DpiX, supportedUnits.inch), RulerConverter.UnitsToPoints(ts.Height / g.DpiY, supportedUnits.inch))
+        g.PageUnit = unit
+        Return newValue
+    End Function
+
+    Public Overrides Sub drawSelf(ByVal g As System.Drawing.Graphics, ByVal xOffset As Single, ByVal yOffset As Single, ByVal printing As Boolean)
+        Dim ts As SizeF
+        Dim s As String = measureValue(g, ts)
+        Dim state As Drawing2D.GraphicsState = AtomDrawing.beginPoints(g, xOffset, yOffset)
+        Dim sf As New StringFormat(StringFormat.GenericTypographic)
+        sf.FormatFlags = sf.FormatFlags Or StringFormatFlags.NoWrap
+        Select Case Justification
+            Case TextJustificationTypes.Center
+                sf.Alignment = StringAlignment.Center
+            Case TextJustificationTypes.Right
+                sf.Alignment = StringAlignment.Far
+        End Select
+        Dim brush As New SolidBrush(FontColor)
+        g.DrawString(s, mFont, brush, AtomDrawing.turnedBox(g, Me, xOffset, yOffset), sf)
+        brush.Dispose()
+        sf.Dispose()
+        g.Restore(state)
+    End Sub
+
+    ''' <summary>
+    ''' Auto-sizing horizontally, the width follows the unwrapped text; vertically, the text wraps
+    ''' to the width and the height follows it; otherwise the item shrinks to its text.
+    ''' </summary>
+    Public Overrides Sub validateSettings()
+        If ParentAtomView Is Nothing Then Return
+        Dim g As Graphics = Me.CreateGraphics
+        Dim ts As SizeF
+        measureValue(g, ts)
+        g.Dispose()
+        Dim turned As Boolean = (Me.Angle(False) = RotationAngles._90 Or Me.Angle(False) = RotationAngles._270)
+        Dim w As Single = Me.componentWidth, h As Single = Me.componentHeight
+        If turned Then
+            w = Me.componentHeight
+            h = Me.componentWidth
+        End If
+        If AutoSizeVertically Then
+            h = ts.Height
+        ElseIf AutoSizeHorizontally Then
+            w = ts.Width
+            If h < ts.Height Then h = ts.Height
+        Else
+            w = ts.Width
+            h = ts.Height
+        End If
+        If w < 1 Then w = 1
+        If h < 1 Then h = 1
+        If turned Then Me.componentSize = New exactSize(h, w) Else Me.componentSize = New exactSize(w, h)
+        Me.metaFileValid = True
+    End Sub
     ''' <summary>
     ''' A run of typing that is still open is saved when the component is selected again. Clearing
     ''' appendMode makes the next keystroke replace the text rather than append to it.
@@ -594,7 +672,40 @@ Partial Public Class AtomShape
     End Property
 
     Public Sub New(ByVal shape As EnumShapes)
-        Throw New NotImplementedException("issue 5")
+        MyBase.New()
+        InitializeComponent()
+        mShapeType = shape
+        mShapeColor = Color.Transparent
+        mborderColor = Color.Black
+        mborderwidth = 1
+    End Sub
+
+    Public Overrides Sub showPropertyWindow()
+        If Me.Visible Then Me.showPropertyWindow(propertyWindow_AtomBase, New frmPropertyShape, Me.Name)
+    End Sub
+
+    ''' <summary>
+    ''' The border lies inside the item's box, so a wide border does not grow the shape.
+    ''' </summary>
+    Public Overrides Sub drawSelf(ByVal g As System.Drawing.Graphics, ByVal xOffset As Single, ByVal yOffset As Single, ByVal printing As Boolean)
+        Dim state As Drawing2D.GraphicsState = AtomDrawing.beginPoints(g, xOffset, yOffset)
+        Dim box As New RectangleF(xOffset, yOffset, componentWidth, componentHeight)
+        If shapeColor.A > 0 Then
+            Dim brush As New SolidBrush(shapeColor)
+            If shapeType = EnumShapes.Ellipse Then g.FillEllipse(brush, box) Else g.FillRectangle(brush, box)
+            brush.Dispose()
+        End If
+        If borderWidth > 0 Then
+            box.Inflate(-borderWidth / 2, -borderWidth / 2)
+            Dim pen As New Pen(borderColor, borderWidth)
+            If shapeType = EnumShapes.Ellipse Then
+                g.DrawEllipse(pen, box)
+            Else
+                g.DrawRectangle(pen, box.X, box.Y, box.Width, box.Height)
+            End If
+            pen.Dispose()
+        End If
+        g.Restore(state)
     End Sub
 
 End Class
@@ -625,6 +736,44 @@ Partial Public Class AtomLine
     Public mlineThickness As Single
     Public mlineAngle As Single
 
+    Public Sub New()
+        MyBase.New()
+        InitializeComponent()
+        mLineColor = Color.Black
+        mlineThickness = 1
+    End Sub
+
+    Public Overrides Sub showPropertyWindow()
+        If Me.Visible Then Me.showPropertyWindow(propertyWindow_AtomBase, New frmPropertyLine, Me.Name)
+    End Sub
+
+    ''' <summary>
+    ''' Where an end handle sits in the item's box, in points, read from its anchor: a handle
+    ''' anchored to no side of an axis sits in the middle of it.
+    ''' </summary>
+    Private Function handlePoint(ByVal handle As Control, ByVal defaultAnchor As AnchorStyles, ByVal xOffset As Single, ByVal yOffset As Single) As PointF
+        Dim a As AnchorStyles = defaultAnchor
+        If ParentAtomView IsNot Nothing Then a = handle.Anchor
+        Dim p As New PointF(xOffset + componentWidth / 2, yOffset + componentHeight / 2)
+        If (a And AnchorStyles.Left) <> 0 Then p.X = xOffset
+        If (a And AnchorStyles.Right) <> 0 Then p.X = xOffset + componentWidth
+        If (a And AnchorStyles.Top) <> 0 Then p.Y = yOffset
+        If (a And AnchorStyles.Bottom) <> 0 Then p.Y = yOffset + componentHeight
+        Return p
+    End Function
+
+    Public Overrides Sub drawSelf(ByVal g As System.Drawing.Graphics, ByVal xOffset As Single, ByVal yOffset As Single, ByVal printing As Boolean)
+        Dim state As Drawing2D.GraphicsState = AtomDrawing.beginPoints(g, xOffset, yOffset)
+        Dim startHandle, endHandle As Control
+        If ParentAtomView IsNot Nothing Then
+            startHandle = ParentAtomView.startPoint
+            endHandle = ParentAtomView.endPoint
+        End If
+        Dim pen As New Pen(lineColor, lineThickness)
+        g.DrawLine(pen, handlePoint(startHandle, AnchorStyles.Left Or AnchorStyles.Top, xOffset, yOffset), handlePoint(endHandle, AnchorStyles.Bottom Or AnchorStyles.Right, xOffset, yOffset))
+        pen.Dispose()
+        g.Restore(state)
+    End Sub
     Public Overrides ReadOnly Property NodeName() As String
         Get
             Return Me.mNodeName
@@ -752,6 +901,19 @@ Partial Public Class AtomImage
     End Sub
 #End Region
 
+    Public Sub New()
+        MyBase.New()
+        InitializeComponent()
+        ' The picture is drawn by drawSelf; the box only takes the double-click over the whole item.
+        Me.PictureBox1.Dock = DockStyle.Fill
+        Me.PictureBox1.BackColor = Color.Transparent
+        AddHandler PictureBox1.DoubleClick, AddressOf PictureBox1_DoubleClick
+    End Sub
+
+    Public Overrides Sub showPropertyWindow()
+        If Me.Visible Then Me.showPropertyWindow(propertyWindow_AtomBase, New frmPropertyImage, Me.Name)
+    End Sub
+
     ''' <exclude />
     Private Sub PictureBox1_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs)
         Debugger.traceOut("IN-AtomImage:PictureBox1_DoubleClick")
@@ -796,8 +958,8 @@ Partial Public Class AtomImage
                 img = Image.FromFile(Value)
                 tryedToLoadButFailed = False
                 ' The original size is recorded in points and is taken before any rescaling.
-                originalHeight = img.GetBounds(GraphicsUnit.Point).Height
-                originalWidth = img.GetBounds(GraphicsUnit.Point).Width
+                originalHeight = RulerConverter.UnitsToPoints(img.Height / img.VerticalResolution, supportedUnits.inch)
+                originalWidth = RulerConverter.UnitsToPoints(img.Width / img.HorizontalResolution, supportedUnits.inch)
                 ' skipResize keeps the current component size, as wanted when the size comes from
                 ' elsewhere.
                 If skipResize = False Then Me.scaleOriginalDimensions()
@@ -808,12 +970,97 @@ Partial Public Class AtomImage
     End Property
 
     Dim lastAngle As RotationAngles
+    ''' <summary>
+    ''' True when the file exists and loads as an image; otherwise the user is told why.
+    ''' </summary>
     Public Function checkPictureOK(ByVal path As String) As Boolean
-        Throw New NotImplementedException("issue 5")
+        If path = "" OrElse System.IO.File.Exists(path) = False Then
+            MsgBox("#1031:Image file not found:" & path, MsgBoxStyle.Exclamation, "Error")
+            Return False
+        End If
+        Try
+            Image.FromFile(path).Dispose()
+        Catch ex As Exception
+            MsgBox("#1031:Not a picture that can be loaded:" & path, MsgBoxStyle.Exclamation, "Error")
+            Return False
+        End Try
+        Return True
     End Function
 
+    ''' <summary>
+    ''' The item takes the picture's own size in points, turned with the item.
+    ''' </summary>
     Public Sub scaleOriginalDimensions()
-        Throw New NotImplementedException("issue 5")
+        If img Is Nothing Then Return
+        Dim w As Single = originalWidth, h As Single = originalHeight
+        If Me.Angle(False) = RotationAngles._90 Or Me.Angle(False) = RotationAngles._270 Then
+            w = originalHeight
+            h = originalWidth
+        End If
+        If ParentAtomView Is Nothing Then
+            Me.componentWidth = w
+            Me.componentHeight = h
+        Else
+            Me.componentSize = New exactSize(w, h)
+        End If
+        metaFileValid = False
+    End Sub
+
+    Public Overrides Sub drawSelf(ByVal g As System.Drawing.Graphics, ByVal xOffset As Single, ByVal yOffset As Single, ByVal printing As Boolean)
+        If img Is Nothing Then Return
+        Dim state As Drawing2D.GraphicsState = AtomDrawing.beginPoints(g, xOffset, yOffset)
+        g.DrawImage(img, AtomDrawing.turnedBox(g, Me, xOffset, yOffset))
+        g.Restore(state)
     End Sub
 
 End Class
+''' <summary>
+''' Shared steps of the items' drawSelf: offsets arrive in the caller's page unit, items draw in
+''' points.
+''' </summary>
+Friend Module AtomDrawing
+    ''' <summary>
+    ''' Saves g's state for the caller's Restore, switches g to points and turns the offsets into
+    ''' points.
+    ''' </summary>
+    Friend Function beginPoints(ByVal g As Graphics, ByRef xOffset As Single, ByRef yOffset As Single) As Drawing2D.GraphicsState
+        Dim state As Drawing2D.GraphicsState = g.Save()
+        Select Case g.PageUnit
+            Case GraphicsUnit.Display
+                xOffset = RulerConverter.UnitsToPoints(xOffset, supportedUnits.display)
+                yOffset = RulerConverter.UnitsToPoints(yOffset, supportedUnits.display)
+            Case GraphicsUnit.Inch
+                xOffset *= 72
+                yOffset *= 72
+            Case GraphicsUnit.Millimeter
+                xOffset = xOffset * 72 / 25.4F
+                yOffset = yOffset * 72 / 25.4F
+            Case GraphicsUnit.Document
+                xOffset = xOffset * 72 / 300
+                yOffset = yOffset * 72 / 300
+            Case GraphicsUnit.Point
+            Case Else
+                xOffset = RulerConverter.UnitsToPoints(xOffset / g.DpiX, supportedUnits.inch)
+                yOffset = RulerConverter.UnitsToPoints(yOffset / g.DpiY, supportedUnits.inch)
+        End Select
+        g.PageUnit = GraphicsUnit.Point
+        Return state
+    End Function
+
+    ''' <summary>
+    ''' Turns g about the item's centre by its angle (counter-clockwise) and returns the item's box
+    ''' in the turned space: at 90 and 270 degrees its width and height trade places.
+    ''' </summary>
+    Friend Function turnedBox(ByVal g As Graphics, ByVal item As AtomBase, ByVal xOffset As Single, ByVal yOffset As Single) As RectangleF
+        Dim w As Single = item.componentWidth, h As Single = item.componentHeight
+        Dim angle As RotationAngles = item.Angle(False)
+        g.TranslateTransform(xOffset + w / 2, yOffset + h / 2)
+        g.RotateTransform(-CSng(angle))
+        If angle = RotationAngles._90 Or angle = RotationAngles._270 Then
+            Dim t As Single = w
+            w = h
+            h = t
+        End If
+        Return New RectangleF(-w / 2, -h / 2, w, h)
+    End Function
+End Module

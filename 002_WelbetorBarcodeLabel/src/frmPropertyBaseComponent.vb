@@ -12,7 +12,7 @@ Partial Public Class frmPropertyBaseComponent
     ''' Must be set before the form is shown; while it is Nothing, no values are loaded and the
     ''' canvas is not refreshed.
     ''' </summary>
-    Protected myAtomBase As AtomBase
+    Protected Friend myAtomBase As AtomBase
 
     Public Sub New()
         MyBase.New()
