@@ -639,11 +639,6 @@ Partial Public Class AtomBase
     End Property
 #End Region
 
-    Public Sub New()
-        MyBase.New()
-        InitializeComponent()
-    End Sub
-
     ''' <summary>
     ''' A new ID for each item put on a canvas; the canvas itself is 1.
     ''' </summary>
