@@ -100,15 +100,15 @@ Public Class NumberBox
         End Set
     End Property
 
-    Public Sub New()
-        MyBase.New()
-        InitializeComponent()
-    End Sub
-
     Private Sub dataTextBoxField_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles dataTextBoxField.TextChanged
         changed = True
         ' Also raised when Text or Value is assigned in code.
         RaiseEvent ValueChanged(sender, e)
+    End Sub
+
+    Public Sub New()
+        MyBase.New()
+        InitializeComponent()
     End Sub
 End Class
 Public Class Debugger
