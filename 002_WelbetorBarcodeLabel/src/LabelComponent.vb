@@ -36,6 +36,26 @@ Partial Public Class LabelComponent
       End Set
     End Property
 
+    ''' <summary>
+    ''' The items whose values link to the changed table revalidate, and the label redraws.
+    ''' </summary>
+    Private Sub externalDataSet_LinkedDataChanged(ByVal tableID As String) Handles externalDataSet.LinkedDataChanged
+        If AtomCanvas1 Is Nothing Then Exit Sub
+        For Each av As AtomView In AtomCanvas1.containedAtomViews()
+            If TypeOf av.AtomBase1 Is AtomComponent Then
+                Dim c As AtomComponent = CType(av.AtomBase1, AtomComponent)
+                For i As Integer = 1 To c.LinkedDataValuesCount
+                    If c.LinkedDataValues(i).valueType = linkedValueTypes.linked And c.LinkedDataValues(i).mtableKey = tableID Then
+                        c.metaFileValid = False
+                        c.validateSettings()
+                        Exit For
+                    End If
+                Next
+            End If
+        Next
+        AtomCanvas1.RefreshAll()
+    End Sub
+
 End Class
 
    ''' <summary>

@@ -429,11 +429,57 @@ linkFailed:
     End Get
   End Property
 
+  ''' <summary>
+  ''' Reads the settings back and relinks; embedded rows are read from the node itself.
+  ''' </summary>
   Public WriteOnly Property setSerializeNode() As System.Xml.XmlNode Implements Iserialization.setSerializeNode
     Set(ByVal Value As System.Xml.XmlNode)
-      Throw New NotImplementedException("issue 7")
+      With Value.Attributes
+        mtableID = .Item("ID").Value
+        mExternalDataType = CInt(.Item("Type").Value)
+        mExternalDataFileSpec = .Item("FileSpec").Value
+        mExternalServerName = .Item("Server").Value
+        mExternalDatabaseName = .Item("Database").Value
+        mExternalDataTableName = .Item("Table").Value
+        mExternalDataHasHeader = CBool(.Item("HasHeader").Value)
+        mExternalTabDelimited = CBool(.Item("TabDelimited").Value)
+        UserId = .Item("User").Value
+        Password = New SymmetricEncrypt().Decrypto(.Item("Password").Value)
+        IsIntegrated = CBool(.Item("Integrated").Value)
+      End With
+      Dim rows As System.Xml.XmlNode = Value.SelectSingleNode("EmbeddedData")
+      If Not rows Is Nothing Then
+        dataSetForEmeddedData = New DataSet("Table")
+        dataSetForEmeddedData.ReadXml(New StringReader(rows.InnerText), XmlReadMode.ReadSchema)
+      End If
+      linkExternalData(False)
     End Set
   End Property
+
+  ''' <summary>
+  ''' Appends this link's node to parentNode; embedded rows go in with their schema.
+  ''' </summary>
+  Public Function getSerializeNode(ByVal parentNode As System.Xml.XmlNode) As System.Xml.XmlNode
+    Dim node As System.Xml.XmlElement = parentNode.OwnerDocument.CreateElement(mNodeName)
+    node.SetAttribute("ID", mtableID)
+    node.SetAttribute("Type", CStr(CInt(mExternalDataType)))
+    node.SetAttribute("FileSpec", mExternalDataFileSpec)
+    node.SetAttribute("Server", mExternalServerName)
+    node.SetAttribute("Database", mExternalDatabaseName)
+    node.SetAttribute("Table", mExternalDataTableName)
+    node.SetAttribute("HasHeader", CStr(mExternalDataHasHeader))
+    node.SetAttribute("TabDelimited", CStr(mExternalTabDelimited))
+    node.SetAttribute("User", UserId)
+    node.SetAttribute("Password", New SymmetricEncrypt().Encrypto(Password & ""))
+    node.SetAttribute("Integrated", CStr(IsIntegrated))
+    If isEmbeddedInDocument() Then
+      Dim sw As New StringWriter
+      dataSetForEmeddedData.WriteXml(sw, XmlWriteMode.WriteSchema)
+      node.AppendChild(parentNode.OwnerDocument.CreateElement("EmbeddedData")).InnerText = sw.ToString
+    End If
+    parentNode.AppendChild(node)
+    Return node
+  End Function
 
   Public ReadOnly Property numberofRows() As Integer
     Get
@@ -555,12 +601,176 @@ linkFailed:
       End If
     End Function
   End Class
-    Public Sub linkExternalData(ByVal GUIMode As Boolean)
-        Throw New NotImplementedException("issue 7")
-    End Sub
 
-    Public Sub unLinkExternalData()
-        Throw New NotImplementedException("issue 7")
-    End Sub
+#Region "Linking"
+  Private mExternalDatabaseName As String
+  Private mEmbedData As Boolean
+
+  ''' <summary>
+  ''' The settings of the link dialog. The source is the file, or for SQL Server, Oracle and ODBC
+  ''' DSN the server or DSN name.
+  ''' </summary>
+  Public Sub setLinkSettings(ByVal type As ExternalDataTypes, ByVal source As String, ByVal databaseName As String, ByVal tableName As String, ByVal hasHeader As Boolean, ByVal tabDelimited As Boolean, ByVal user As String, ByVal pass As String, ByVal integrated As Boolean, ByVal embed As Boolean)
+    If isServerType(type) Then
+      mExternalServerName = source
+      mExternalDataFileSpec = ""
+    Else
+      mExternalServerName = ""
+      mExternalDataFileSpec = source
+    End If
+    mExternalDataType = type
+    mExternalDatabaseName = databaseName
+    mExternalDataTableName = tableName
+    mExternalDataHasHeader = hasHeader
+    mExternalTabDelimited = tabDelimited
+    UserId = user
+    Password = pass
+    IsIntegrated = integrated
+    mEmbedData = embed
+  End Sub
+
+  Public ReadOnly Property ExternalDatabaseName() As String
+    Get
+      Return mExternalDatabaseName
+    End Get
+  End Property
+
+  Public ReadOnly Property ExternalTabDelimited() As Boolean
+    Get
+      Return mExternalTabDelimited
+    End Get
+  End Property
+
+  Public Shared Function isServerType(ByVal type As ExternalDataTypes) As Boolean
+    Return type = ExternalDataTypes.SQLServer Or type = ExternalDataTypes.Oracle Or type = ExternalDataTypes.ODBC_DSN
+  End Function
+
+  Private Function isEmbeddedInDocument() As Boolean
+    Return mExternalDataType = ExternalDataTypes.Embedded And mExternalDataFileSpec = "Embedded" And dataSetForEmeddedData.Tables.Count > 0
+  End Function
+
+  ''' <summary>
+  ''' The connection for the OLE DB and ODBC types; the values go in through the connection
+  ''' string builders.
+  ''' </summary>
+  Public Shared Function makeConnection(ByVal type As ExternalDataTypes, ByVal source As String, ByVal databaseName As String, ByVal user As String, ByVal pass As String, ByVal integrated As Boolean, ByVal hasHeader As Boolean) As genericConnection
+    If type = ExternalDataTypes.ODBC_DSN Or type = ExternalDataTypes.ODBC_FileDSN Then
+      Dim odbcBuilder As New OdbcConnectionStringBuilder
+      If type = ExternalDataTypes.ODBC_DSN Then odbcBuilder("DSN") = source Else odbcBuilder("FILEDSN") = source
+      If user <> "" Then
+        odbcBuilder("UID") = user
+        odbcBuilder("PWD") = pass
+      End If
+      Return New genericConnection(New OdbcConnection(odbcBuilder.ConnectionString))
+    End If
+    Dim oleBuilder As New OleDbConnectionStringBuilder
+    oleBuilder.DataSource = source
+    Select Case type
+      Case ExternalDataTypes.Access : oleBuilder.Provider = "Microsoft.Jet.OLEDB.4.0"
+      Case ExternalDataTypes.Excel
+        oleBuilder.Provider = "Microsoft.Jet.OLEDB.4.0"
+        oleBuilder("Extended Properties") = "Excel 8.0;HDR=" & IIf(hasHeader, "Yes", "No")
+      Case ExternalDataTypes.SQLServer
+        oleBuilder.Provider = "SQLOLEDB"
+        oleBuilder("Initial Catalog") = databaseName
+      Case ExternalDataTypes.Oracle : oleBuilder.Provider = "MSDAORA"
+    End Select
+    If integrated Then
+      oleBuilder("Integrated Security") = "SSPI"
+    ElseIf user <> "" Then
+      oleBuilder("User ID") = user
+      oleBuilder("Password") = pass
+    End If
+    Return New genericConnection(New OleDbConnection(oleBuilder.ConnectionString))
+  End Function
+
+  ''' <summary>
+  ''' Links the table the settings name. GUIMode is True when the link dialog asks.
+  ''' </summary>
+  Public Sub linkExternalData(ByVal GUIMode As Boolean)
+    Me.GUIMode = GUIMode
+    ErrorLinkingExternalData_UserCanceledRequest_FormClose = False
+    Select Case mExternalDataType
+      Case ExternalDataTypes.None
+        Exit Sub
+      Case ExternalDataTypes.Embedded
+        If mExternalDataFileSpec = "Embedded" Then
+          If dataSetForEmeddedData.Tables.Count > 0 Then linkedDataTable = dataSetForEmeddedData.Tables(dataSetForEmeddedData.Tables.Count - 1)
+        Else
+          linkData(mExternalDataFileSpec, Nothing, mEmbedData)
+        End If
+        broadcastChanges()
+      Case ExternalDataTypes.CSV, ExternalDataTypes.Text
+        linkTextFile()
+      Case Else
+        Dim myConnection As genericConnection
+        Dim quote() As String = {"[", "]"}
+        If mExternalDataType = ExternalDataTypes.Oracle Or mExternalDataType = ExternalDataTypes.ODBC_DSN Or mExternalDataType = ExternalDataTypes.ODBC_FileDSN Then quote = New String() {"""", """"}
+        Try
+          myConnection = makeConnection(mExternalDataType, IIf(isServerType(mExternalDataType), mExternalServerName, mExternalDataFileSpec), mExternalDatabaseName, UserId, Password, IsIntegrated, mExternalDataHasHeader)
+        Catch e As Exception
+          MsgBox("#1057:Unable to connect to external datasource:" & vbCr & e.Message, MsgBoxStyle.OkOnly + MsgBoxStyle.Critical, "Error")
+          Exit Sub
+        End Try
+        ' The table name cannot be a parameter, so it goes in as a quoted identifier.
+        linkData("SELECT * FROM " & quote(0) & Replace(mExternalDataTableName & "", quote(1), quote(1) & quote(1)) & quote(1), myConnection, mEmbedData)
+        If mEmbedData And mExternalDataType = ExternalDataTypes.Embedded Then mExternalDataFileSpec = "Embedded"
+    End Select
+  End Sub
+
+  ''' <summary>
+  ''' CSV is comma separated; Text is tab separated when TabDelimited is set. Without a header row
+  ''' the columns keep the ADO.NET default names Column1, Column2...
+  ''' </summary>
+  Private Sub linkTextFile()
+    Dim table As New DataTable(Path.GetFileNameWithoutExtension(mExternalDataFileSpec & ""))
+    Try
+      Using parser As New Microsoft.VisualBasic.FileIO.TextFieldParser(mExternalDataFileSpec)
+        parser.TextFieldType = FileIO.FieldType.Delimited
+        parser.SetDelimiters(IIf(mExternalDataType = ExternalDataTypes.Text And mExternalTabDelimited, vbTab, ","))
+        Dim firstLine As Boolean = True
+        While Not parser.EndOfData
+          Dim fields() As String = parser.ReadFields()
+          If firstLine And mExternalDataHasHeader Then
+            For Each f As String In fields
+              table.Columns.Add(f)
+            Next
+          Else
+            While table.Columns.Count < fields.Length
+              table.Columns.Add()
+            End While
+            table.Rows.Add(fields)
+          End If
+          firstLine = False
+        End While
+      End Using
+    Catch e As Exception
+      MsgBox("#1057:Unable to connect to external datasource:" & vbCr & e.Message, MsgBoxStyle.OkOnly + MsgBoxStyle.Critical, "Error")
+      Exit Sub
+    End Try
+    linkedDataTable = table
+    If mEmbedData Then
+      mExternalDataType = ExternalDataTypes.Embedded
+      mExternalDataFileSpec = "Embedded"
+      dataSetForEmeddedData.Tables.Clear()
+      dataSetForEmeddedData.Tables.Add(linkedDataTable)
+    End If
+    broadcastChanges()
+  End Sub
+
+  ''' <summary>
+  ''' Drops the linked table and its settings; the items linked to it fall back to their constants.
+  ''' </summary>
+  Public Sub unLinkExternalData()
+    If Not (linkedDataTable Is Nothing) Then linkedDataTable.Dispose()
+    linkedDataTable = Nothing
+    dataSetForEmeddedData.Tables.Clear()
+    mExternalDataType = ExternalDataTypes.None
+    mExternalDataFileSpec = ""
+    mExternalServerName = ""
+    mExternalDataTableName = ""
+    broadcastChanges()
+  End Sub
+#End Region
 
 End Class

@@ -5,18 +5,34 @@ Public Class LinkedDataSet
     Private mLinkedData As New Collection
     Private Const mNodeName As String = "LinkedDataSet"
 
+    ''' <summary>
+    ''' Raised by broadcastChanges when the rows of a table change; the label redraws the items
+    ''' linked to it.
+    ''' </summary>
+    Public Event LinkedDataChanged(ByVal tableID As String)
+
     Public Sub New()
     End Sub
 
+    ''' <summary>
+    ''' 1-based; an index out of range gives Nothing.
+    ''' </summary>
     Default Public ReadOnly Property Item(ByVal index As Integer) As LinkedData
         Get
-            Throw New NotImplementedException("issue 7")
+            If index < 1 Or index > mLinkedData.Count Then Return Nothing
+            Return CType(mLinkedData.Item(index), LinkedData)
         End Get
     End Property
 
+    ''' <summary>
+    ''' The LinkedData whose LinkedDataID is linkedDataID, or Nothing.
+    ''' </summary>
     Default Public ReadOnly Property Item(ByVal linkedDataID As String) As LinkedData
         Get
-            Throw New NotImplementedException("issue 7")
+            For Each d As LinkedData In mLinkedData
+                If d.LinkedDataID = linkedDataID Then Return d
+            Next
+            Return Nothing
         End Get
     End Property
 
@@ -32,11 +48,33 @@ Public Class LinkedDataSet
         End Get
     End Property
 
+    ''' <summary>
+    ''' Appends this set's node, with a node for each LinkedData, to parentNode.
+    ''' </summary>
+    Public Function getSerializeNode(ByVal parentNode As System.Xml.XmlNode) As System.Xml.XmlNode
+        Dim node As System.Xml.XmlNode = parentNode.AppendChild(parentNode.OwnerDocument.CreateElement(mNodeName))
+        For Each d As LinkedData In mLinkedData
+            d.getSerializeNode(node)
+        Next
+        Return node
+    End Function
+
+    ''' <summary>
+    ''' Adds the LinkedData saved in node; a LinkedDataSet node adds each of its children.
+    ''' </summary>
     Public Sub addFromBluePrint(ByVal node As System.Xml.XmlNode)
-        Throw New NotImplementedException("issue 7")
+        If node.LocalName = mNodeName Then
+            For Each child As System.Xml.XmlNode In node.ChildNodes
+                addFromBluePrint(child)
+            Next
+            Exit Sub
+        End If
+        Dim d As New LinkedData(Me)
+        mLinkedData.Add(d)
+        d.setSerializeNode = node
     End Sub
 
     Public Sub broadcastChanges(ByVal tableID As String)
-        Throw New NotImplementedException("issue 7")
+        RaiseEvent LinkedDataChanged(tableID)
     End Sub
 End Class

@@ -65,7 +65,6 @@ Partial Class frmLinkExternalSource
         Me.butClose = New System.Windows.Forms.Button()
         Me.ToolTip1 = New System.Windows.Forms.ToolTip(Me.components)
         Me.btnCancel = New System.Windows.Forms.Button()
-        Me.OleDbConnection1 = New System.Data.OleDb.OleDbConnection()
         CType(Me.DataGrid1, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.GroupBox1.SuspendLayout()
         Me.SuspendLayout()

@@ -80,7 +80,7 @@ Partial Public Class frmPropertyComponent
         If 0 < Me.cmboColList.Items.Count Then
             Exit Sub
         End If
-        If Me.myAtomBase.getCanvas.externalData.linkedDataTable Is Nothing Then
+        If Me.myAtomBase.getCanvas.externalData Is Nothing OrElse Me.myAtomBase.getCanvas.externalData.linkedDataTable Is Nothing Then
             MsgBox("#1021:No DataSource defined for this document.(enter menu Data |...)", MsgBoxStyle.OKOnly, "Error")
             Exit Sub
         End If
