@@ -435,17 +435,17 @@ linkFailed:
   Public WriteOnly Property setSerializeNode() As System.Xml.XmlNode Implements Iserialization.setSerializeNode
     Set(ByVal Value As System.Xml.XmlNode)
       With Value.Attributes
-        mtableID = .Item("ID").Value
-        mExternalDataType = CInt(.Item("Type").Value)
-        mExternalDataFileSpec = .Item("FileSpec").Value
-        mExternalServerName = .Item("Server").Value
-        mExternalDatabaseName = .Item("Database").Value
-        mExternalDataTableName = .Item("Table").Value
-        mExternalDataHasHeader = CBool(.Item("HasHeader").Value)
-        mExternalTabDelimited = CBool(.Item("TabDelimited").Value)
-        UserId = .Item("User").Value
-        Password = New SymmetricEncrypt().Decrypto(.Item("Password").Value)
-        IsIntegrated = CBool(.Item("Integrated").Value)
+        mtableID = .ItemOf("ID").Value
+        mExternalDataType = CInt(.ItemOf("Type").Value)
+        mExternalDataFileSpec = .ItemOf("FileSpec").Value
+        mExternalServerName = .ItemOf("Server").Value
+        mExternalDatabaseName = .ItemOf("Database").Value
+        mExternalDataTableName = .ItemOf("Table").Value
+        mExternalDataHasHeader = CBool(.ItemOf("HasHeader").Value)
+        mExternalTabDelimited = CBool(.ItemOf("TabDelimited").Value)
+        UserId = .ItemOf("User").Value
+        Password = New SymmetricEncrypt().Decrypto(.ItemOf("Password").Value)
+        IsIntegrated = CBool(.ItemOf("Integrated").Value)
       End With
       Dim rows As System.Xml.XmlNode = Value.SelectSingleNode("EmbeddedData")
       If Not rows Is Nothing Then
