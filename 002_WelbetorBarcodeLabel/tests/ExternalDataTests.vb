@@ -39,18 +39,59 @@ Public Class ExternalDataTests
         Return "WelbetorTest"
     End Function
 
+    ''' <summary>
+    ''' A document window as the main window shows it, with a text item whose value links to the
+    ''' Name column of the document's first table, linked to the given kind.
+    ''' </summary>
+    Private Shared Function linkedLabel(ByVal app As WelbetorApp, ByVal kind As LinkedData.ExternalDataTypes, ByVal header As Boolean, ByVal tabs As Boolean, ByRef item As AtomComponent) As AtomCanvas
+        Dim doc As New frmMainDocument
+        doc.MdiParent = app
+        app.Show()
+        doc.Show()
+        Dim canvas As AtomCanvas = doc.DesignSpace1.AtomCanvas1
+        canvas.miAAtomText.PerformClick()
+        item = CType(CType(canvas.selectedAtomViews()(1), AtomView).AtomBase1, AtomComponent)
+        Dim dataSet As LinkedDataSet = doc.DesignSpace1.LabelComponent1.externalDataSet
+        dataSet.AllLinkedData.Add(New LinkedData(dataSet))
+        dataSet(1).setLinkSettings(kind, makeSource(kind), "", "Stock Items", header, tabs, "", "", False, False)
+        dataSet(1).linkExternalData(True)
+        item.LinkedDataValues(1).valueType = linkedValueTypes.linked
+        item.LinkedDataValues(1).mLinkedValueColumn = 1
+        item.LinkedDataValues(1).mtableKey = dataSet(1).LinkedDataID
+        Return canvas
+    End Function
+
     <Theory>
     <InlineData(LinkedData.ExternalDataTypes.CSV, True, False)>
     <InlineData(LinkedData.ExternalDataTypes.Text, False, True)>
     <InlineData(LinkedData.ExternalDataTypes.Embedded, True, False)>
     <InlineData(LinkedData.ExternalDataTypes.ODBC_DSN, True, False)>
-    Public Sub LinksEachKindAndReadsARow(ByVal kind As LinkedData.ExternalDataTypes, ByVal header As Boolean, ByVal tabs As Boolean)
-        Dim data As New LinkedData(New LinkedDataSet)
-        data.setLinkSettings(kind, makeSource(kind), "", "Stock Items", header, tabs, "", "", False, False)
-        data.linkExternalData(True)
-        Assert.Equal(3, data.numberofRows)
-        Assert.Equal("Pear, green", data.linkedDataTable.Rows(1)(1))
+    Public Sub LinksEachKindAndAnItemReadsTheLabelsRow(ByVal kind As LinkedData.ExternalDataTypes, ByVal header As Boolean, ByVal tabs As Boolean)
+        Using app As New WelbetorApp
+            Dim item As AtomComponent = Nothing
+            Dim canvas As AtomCanvas = linkedLabel(app, kind, header, tabs, item)
+            canvas.currentLabelNumber = 2
+            Assert.Equal("Pear, green", item.Value)
+        End Using
     End Sub
+
+    <Fact>
+    Public Sub NextAndPreviousLabelStayWithinTheRows()
+        Using app As New WelbetorApp
+            Dim item As AtomComponent = Nothing
+            Dim canvas As AtomCanvas = linkedLabel(app, LinkedData.ExternalDataTypes.CSV, True, False, item)
+            For i As Integer = 1 To 4
+                app.miDataNextLabel.PerformClick()
+            Next
+            Assert.Equal(3, canvas.currentLabelNumber)
+            Assert.Equal("Plum", item.Value)
+            For i As Integer = 1 To 4
+                app.miDataPreviousLabel.PerformClick()
+            Next
+            Assert.Equal(1, canvas.currentLabelNumber)
+        End Using
+    End Sub
+
     <Fact>
     Public Sub EmbeddedRowsTravelInTheDocumentNode()
         Dim dataSet As New LinkedDataSet
