@@ -77,8 +77,4 @@ Public Class LinkedDataSet
     Public Sub broadcastChanges(ByVal tableID As String)
         RaiseEvent LinkedDataChanged(tableID)
     End Sub
-
-    Public Function getSerializeNode(ByVal parentNode As System.Xml.XmlNode) As System.Xml.XmlNode
-        Throw New NotImplementedException("issue 7")
-    End Function
 End Class
