@@ -109,6 +109,8 @@ Partial Public Class frmLinkExternalSource
         MyBase.New()
         InitializeComponent()
         externalData = data
+        ' The designer places Embed Data over the grid, behind it.
+        ckEmbedData.BringToFront()
         For i As Integer = LinkedData.ExternalDataTypes.Embedded To LinkedData.NumberofProVersionExternalDataTypes - 1
             cmboDataSourceType.Items.Add(data.DataTypeNameFromType(i))
         Next
