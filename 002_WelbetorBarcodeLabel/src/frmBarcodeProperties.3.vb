@@ -70,6 +70,7 @@ Partial Public Class frmBarcodeProperties
             actualValues = UnitConverter.PointsToUnits(((mBarcode.Top * 72) / 96), units)
             nbTop.Text = actualValues.ToString
 
+            txDataToEncode.Text = mBarcode.Data
             lblLeftUnits.Text = UnitConverter.UnitsName(units)
             lblTopUnits.Text = UnitConverter.UnitsName(units)
 

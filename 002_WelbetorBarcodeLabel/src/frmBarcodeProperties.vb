@@ -342,7 +342,12 @@ Partial Public Class frmBarcodeProperties
                 mBarcode.Data = txDataToEncode.Text
             End Try
         Else
-            mBarcode.Data = txDataToEncode.Text
+            ' The engine keeps data it cannot encode; the preview then says so.
+            Try
+                mBarcode.Data = txDataToEncode.Text
+            Catch ex As ArgumentException
+                blnInvalidDataToEncode = True
+            End Try
         End If
     End Sub
 
@@ -393,7 +398,7 @@ Partial Public Class frmBarcodeProperties
     ''' Lets the user apply his or her changes to the Barcode without calling Properties.Ok.
     ''' </summary>
     ''' <remarks></remarks>
-    Private Sub butApply_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Friend Sub butApply_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butApply.Click
         ' Cleared at the start of each Apply, so the flag reflects only the data check from this
         ' pass.
         blnInvalidDataToEncode = False
@@ -499,7 +504,7 @@ Partial Public Class frmBarcodeProperties
     ''' <summary>
     ''' Only visibility changes here. The Checked state of ckShowCheckDigit is left as it was.
     ''' </summary>
-    Private Sub ckUseCheckDigit_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ckUseCheckDigit_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ckUseCheckDigit.CheckedChanged
         Try
             If (ckUseCheckDigit.Checked) Then
                 ckShowCheckDigit.Visible = True
@@ -512,7 +517,7 @@ Partial Public Class frmBarcodeProperties
         End Try
     End Sub
 
-    Private Sub cmbAngle_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cmbAngle_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbAngle.SelectedIndexChanged
         updateComponentPreviewAngle()
     End Sub
 

@@ -21,6 +21,7 @@ Partial Public Class frmPropertyBaseComponent
         AddHandler butCancel.Click, AddressOf butCancel_Click
         AddHandler butOK.Click, AddressOf butOK_Click
         AddHandler cmbAngle.SelectedIndexChanged, AddressOf cmbAngle_SelectedIndexChanged
+        AddHandler Me.Closing, AddressOf frmPropertyBaseComponent_Closing
     End Sub
 
     Private Sub frmPropertyBaseComponent_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs)
@@ -42,6 +43,7 @@ Partial Public Class frmPropertyBaseComponent
             ' Reload on every show, so values that were typed but not applied are replaced by the
             ' component's current ones.
             If Me.Visible Then
+                dresult = DialogResult.Cancel
                 Me.ReInitializePropertyPageValues(True)
             End If
         End If
@@ -87,19 +89,49 @@ Partial Public Class frmPropertyBaseComponent
         End If
     End Sub
     Private Sub butApply_Click(ByVal sender As Object, ByVal e As System.EventArgs)
-        Throw New NotImplementedException("issue 5")
+        If myAtomBase Is Nothing Then Return
+        ApplyPropertyPageValues()
+        myAtomBase.metaFileValid = False
+        myAtomBase.validateSettings()
+        If myAtomBase.getCanvas IsNot Nothing Then
+            myAtomBase.getCanvas.validateSettings(False)
+            myAtomBase.getCanvas.Refresh()
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Puts the pages' values onto the item; each derived window adds its own pages. The angle
+    ''' goes first, as turning the view trades its width and height, which the boxes already show.
+    ''' </summary>
+    Public Overridable Sub ApplyPropertyPageValues()
+        With myAtomBase
+            If IsNumeric(cmbAngle.Text) Then .Angle(False) = CType(CInt(cmbAngle.Text), RotationAngles)
+            .componentLocation = New exactPoint(.UnitsToPoints(CSng(nbLeft.Text)), .UnitsToPoints(CSng(nbTop.Text)))
+            .componentSize = New exactSize(.UnitsToPoints(CSng(nbWidth.Text)), .UnitsToPoints(CSng(nbHeight.Text)))
+        End With
     End Sub
 
     Private Sub butCancel_Click(ByVal sender As Object, ByVal e As System.EventArgs)
-        Throw New NotImplementedException("issue 5")
+        dresult = DialogResult.Cancel
+        Me.Close()
     End Sub
 
     Private Sub butOK_Click(ByVal sender As Object, ByVal e As System.EventArgs)
-        Throw New NotImplementedException("issue 5")
+        butApply_Click(sender, e)
+        dresult = DialogResult.OK
+        Me.Close()
     End Sub
 
+    ''' <summary>
+    ''' A quarter turn trades the width and height shown.
+    ''' </summary>
     Private Sub cmbAngle_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs)
-        Throw New NotImplementedException("issue 5")
+        If IsNumeric(lastAngle) And IsNumeric(cmbAngle.Text) AndAlso (CInt(lastAngle) - CInt(cmbAngle.Text)) Mod 180 <> 0 Then
+            Dim w As String = nbWidth.Text
+            nbWidth.Text = nbHeight.Text
+            nbHeight.Text = w
+        End If
+        lastAngle = cmbAngle.Text
     End Sub
 
 End Class

@@ -182,8 +182,29 @@ Partial Public Class frmPropertyComponent
         End If
     End Sub
 
-    Private Sub TabControl1_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs)
-        Throw New NotImplementedException("issue 5")
+    ''' <summary>
+    ''' The first time the value page shows after the window opens, its constant is ready to be
+    ''' typed over.
+    ''' </summary>
+    Private Sub TabControl1_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TabControl1.SelectedIndexChanged
+        If Me.TabControl1.SelectedTab Is Me.tpValue Then
+            tx_SV_StandardValue.AcceptsReturn = allowHardReturnsInStandardValue
+            If firstRun Then
+                firstRun = False
+                tx_SV_StandardValue.Focus()
+                tx_SV_StandardValue.SelectAll()
+            End If
+        End If
+    End Sub
+
+    Public Sub New()
+        MyBase.New()
+        InitializeComponent()
+    End Sub
+
+    Public Overrides Sub ApplyPropertyPageValues()
+        MyBase.ApplyPropertyPageValues()
+        applyAtomComponentHelper(CType(myAtomBase, AtomComponent))
     End Sub
 
 End Class

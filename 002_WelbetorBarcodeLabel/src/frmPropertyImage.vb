@@ -19,6 +19,20 @@ Public Class frmPropertyImage
     End Sub
 
 #End Region
+    Public Sub New()
+        MyBase.New()
+        InitializeComponent()
+    End Sub
+
+    ''' <summary>
+    ''' A new path that fails checkPictureOK leaves the picture as it was.
+    ''' </summary>
+    Public Overrides Sub ApplyPropertyPageValues()
+        MyBase.ApplyPropertyPageValues()
+        Dim img As AtomImage = CType(Me.myAtomBase, AtomImage)
+        If img.pictureLocation(False) <> txImagePath.Text Then img.pictureLocation(False) = txImagePath.Text
+    End Sub
+
     Private Sub butImageBrowser_Click(ByVal sender As System.Object, ByVal e As EventArgs) Handles butImageBrowser.Click
 
         ' The dialog is Shared, so every image property form reuses one instance and its settings.

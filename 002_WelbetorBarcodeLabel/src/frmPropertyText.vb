@@ -109,36 +109,93 @@ Public Class frmPropertyText
         End Get
     End Property
 
+    Public Overrides Sub ApplyPropertyPageValues()
+        MyBase.ApplyPropertyPageValues()
+        applyTextTab(DirectCast(Me.myAtomBase, AtomText), True)
+    End Sub
+
+    ''' <summary>
+    ''' Bold, italic and underline toggle on their own; the three justification buttons (4 to 6)
+    ''' act as one choice.
+    ''' </summary>
     Private Sub tbAspect_ButtonClick(ByVal sender As Object, ByVal e As System.EventArgs)
-        Throw New NotImplementedException("issue 5")
+        Dim clicked As ToolBarButton = CType(e, ToolBarButtonClickEventArgs).Button
+        Dim index As Integer = Me.tbAspect.Buttons.IndexOf(clicked)
+        If index >= 4 Then
+            For i As Integer = 4 To 6
+                Me.tbAspect.Buttons(i).Pushed = (i = index)
+            Next
+        End If
+        updateExampleText()
     End Sub
 
     Private Sub butFontColor_Click(ByVal sender As Object, ByVal e As System.EventArgs)
-        Throw New NotImplementedException("issue 5")
+        Me.ColorDialog1.Color = Me.tmpFontColor
+        If Me.ColorDialog1.ShowDialog(Me) = DialogResult.OK Then
+            Me.tmpFontColor = Me.ColorDialog1.Color
+            updateExampleText()
+        End If
     End Sub
 
     Private Sub cmboFontNames_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs)
-        Throw New NotImplementedException("issue 5")
+        updateExampleText()
     End Sub
 
     Private Sub cmboFontSize_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs)
-        Throw New NotImplementedException("issue 5")
+        updateExampleText()
     End Sub
 
     Private Sub ckAutoSizeText_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs)
-        Throw New NotImplementedException("issue 5")
+        updateExampleText()
     End Sub
 
+    ''' <summary>
+    ''' Lists the installed fonts and selects name; a name not installed is listed as well, so the
+    ''' item keeps it unless another is chosen.
+    ''' </summary>
     Private Sub FillComboBoxFontName(ByVal name As String)
-        Throw New NotImplementedException("issue 5")
+        Me.cmboFontNames.Items.Clear()
+        Dim fonts As New System.Drawing.Text.InstalledFontCollection
+        For Each f As FontFamily In fonts.Families
+            Me.cmboFontNames.Items.Add(f.GetName(0))
+        Next
+        If Not Me.cmboFontNames.Items.Contains(name) Then Me.cmboFontNames.Items.Insert(0, name)
+        Me.cmboFontNames.SelectedItem = name
     End Sub
 
+    ''' <summary>
+    ''' The sample takes the chosen font, size, style, colour and justification.
+    ''' </summary>
     Private Sub updateExampleText()
-        Throw New NotImplementedException("issue 5")
+        Dim style As FontStyle = FontStyle.Regular
+        If Me.tbAspect.Buttons(0).Pushed Then style = style Or FontStyle.Bold
+        If Me.tbAspect.Buttons(1).Pushed Then style = style Or FontStyle.Italic
+        If Me.tbAspect.Buttons(2).Pushed Then style = style Or FontStyle.Underline
+        Dim size As Single = Me.lblExampleText.Font.Size
+        If IsNumeric(Me.cmboFontSize.Text) AndAlso CSng(Me.cmboFontSize.Text) > 0 Then size = CSng(Me.cmboFontSize.Text)
+        Dim name As String = Me.cmboFontNames.Text
+        If name = "" Then name = Me.lblExampleText.Font.Name
+        Me.lblExampleText.Font = New Font(name, size, style)
+        Me.lblExampleText.ForeColor = Me.tmpFontColor
+        Me.lbFontColor.BackColor = Me.tmpFontColor
+        If Me.tbAspect.Buttons(5).Pushed Then
+            Me.lblExampleText.TextAlign = ContentAlignment.MiddleCenter
+        ElseIf Me.tbAspect.Buttons(6).Pushed Then
+            Me.lblExampleText.TextAlign = ContentAlignment.MiddleRight
+        Else
+            Me.lblExampleText.TextAlign = ContentAlignment.MiddleLeft
+        End If
+        hidePreviewWindowIfTextIsTooBig()
     End Sub
 
+    ''' <summary>
+    ''' A sample too big for its box would show only a clipped piece, so it is hidden instead.
+    ''' </summary>
     Private Sub hidePreviewWindowIfTextIsTooBig()
-        Throw New NotImplementedException("issue 5")
+        Dim g As Graphics = Me.lblExampleText.CreateGraphics
+        Dim ts As SizeF = g.MeasureString(Me.lblExampleText.Text, Me.lblExampleText.Font)
+        g.Dispose()
+        Me.lblExampleText.Visible = ts.Width <= Me.lblExampleText.Width And ts.Height <= Me.lblExampleText.Height
     End Sub
 
 End Class
