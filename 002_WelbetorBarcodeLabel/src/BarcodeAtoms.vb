@@ -23,6 +23,7 @@ Partial Public Class AtomText
         MyBase.New()
         InitializeComponent()
         mFont = New Font("Arial", 12)
+        Me.ValueToDraw = "Text"
         AddHandler Me.KeyDown, AddressOf AtomText_KeyDown
     End Sub
 
@@ -95,7 +96,7 @@ Partial Public Class AtomText
         If w < 1 Then w = 1
         If h < 1 Then h = 1
         If turned Then Me.componentSize = New exactSize(h, w) Else Me.componentSize = New exactSize(w, h)
-        Me.metaFileValid = True
+        MyBase.validateSettings()
     End Sub
     ''' <summary>
     ''' A run of typing that is still open is saved when the component is selected again. Clearing
@@ -1048,14 +1049,14 @@ Friend Module AtomDrawing
     End Function
 
     ''' <summary>
-    ''' Turns g about the item's centre by its angle (counter-clockwise) and returns the item's box
+    ''' Turns g about the item's centre by its angle (clockwise, as the engine turns barcodes) and returns the item's box
     ''' in the turned space: at 90 and 270 degrees its width and height trade places.
     ''' </summary>
     Friend Function turnedBox(ByVal g As Graphics, ByVal item As AtomBase, ByVal xOffset As Single, ByVal yOffset As Single) As RectangleF
         Dim w As Single = item.componentWidth, h As Single = item.componentHeight
         Dim angle As RotationAngles = item.Angle(False)
         g.TranslateTransform(xOffset + w / 2, yOffset + h / 2)
-        g.RotateTransform(-CSng(angle))
+        g.RotateTransform(CSng(angle))
         If angle = RotationAngles._90 Or angle = RotationAngles._270 Then
             Dim t As Single = w
             w = h
