@@ -569,23 +569,8 @@ Partial Public Class AtomBase
     End Function
 
     Public Overridable Sub validateSettings()
-        If Not metaFileValid Then
-            updateMetaFile()
-            Me.Invalidate()
-        End If
-    End Sub
-
-    ''' <summary>
-    ''' On screen an item paints through drawSelf, inside its view's handle border, at the zoom.
-    ''' </summary>
-    Protected Overrides Sub OnPaint(ByVal e As System.Windows.Forms.PaintEventArgs)
-        MyBase.OnPaint(e)
-        If ParentAtomView Is Nothing Or doNotDrawMe Or getCanvas Is Me Then Exit Sub
-        Dim state As Drawing.Drawing2D.GraphicsState = e.Graphics.Save()
-        e.Graphics.PageUnit = GraphicsUnit.Point
-        e.Graphics.ScaleTransform(Zoom, Zoom)
-        drawSelf(e.Graphics, ParentAtomView.ldd.Width * 72 / e.Graphics.DpiX / Zoom, ParentAtomView.tdd.Height * 72 / e.Graphics.DpiY / Zoom, False)
-        e.Graphics.Restore(state)
+        If Not metaFileValid Then updateMetaFile()
+        If getCanvas Is Nothing Then Me.Invalidate() Else getCanvas.Invalidate(True)
     End Sub
 
     ''' <summary>

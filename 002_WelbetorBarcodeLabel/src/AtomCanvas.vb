@@ -510,6 +510,7 @@ Partial Public Class AtomCanvas
             av.AtomBase1.componentLocation = New exactPoint(av.AtomBase1.componentLeft + px, av.AtomBase1.componentTop + py)
         Next
         haveSavedInitialState = True
+        Me.Invalidate(True)
     End Sub
 
     Public Sub undo()
@@ -932,8 +933,22 @@ Partial Public Class AtomCanvas
         e.Graphics.DrawImage(mBackGroundBMP, 0, 0)
     End Sub
 
+    ''' <summary>
+    ''' Items paint here through drawSelf, in layer order at the zoom; their views are transparent
+    ''' and show this drawing.
+    ''' </summary>
     Protected Overrides Sub OnPaint(ByVal e As System.Windows.Forms.PaintEventArgs)
         MyBase.OnPaint(e)
+        ' A transparent view paints this with its own offset as a pixel translation; that goes
+        ' into the offsets, as items may change the page unit, which would rescale it.
+        Dim state As Drawing.Drawing2D.GraphicsState = e.Graphics.Save()
+        Dim tx As Single = e.Graphics.Transform.OffsetX
+        Dim ty As Single = e.Graphics.Transform.OffsetY
+        e.Graphics.ResetTransform()
+        e.Graphics.PageUnit = GraphicsUnit.Point
+        e.Graphics.ScaleTransform(Zoom, Zoom)
+        drawSelf(e.Graphics, tx * 72 / e.Graphics.DpiX / Zoom, ty * 72 / e.Graphics.DpiY / Zoom, False)
+        e.Graphics.Restore(state)
         If bDrawingFocusRectange Then
             Dim p As New Pen(Color.Black)
             p.DashStyle = Drawing.Drawing2D.DashStyle.Dash

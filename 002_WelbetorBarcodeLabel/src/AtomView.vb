@@ -419,6 +419,24 @@ Public Class AtomView
         Return mAtomCanvas
     End Function
 
+    ''' <summary>
+    ''' Each handle keeps to the edge or corner its Anchor names, and is centred along an edge it
+    ''' is not anchored to.
+    ''' </summary>
+    Private Sub AtomView_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize
+        For Each h As Label In New Label() {tlDD, tdd, trdd, ldd, rdd, bldd, bdd, brdd, startPoint, endPoint}
+            Dim x As Integer = (Me.Width - h.Width) \ 2
+            Dim y As Integer = (Me.Height - h.Height) \ 2
+            If (h.Anchor And AnchorStyles.Left) <> 0 Xor (h.Anchor And AnchorStyles.Right) <> 0 Then
+                If (h.Anchor And AnchorStyles.Left) <> 0 Then x = 0 Else x = Me.Width - h.Width
+            End If
+            If (h.Anchor And AnchorStyles.Top) <> 0 Xor (h.Anchor And AnchorStyles.Bottom) <> 0 Then
+                If (h.Anchor And AnchorStyles.Top) <> 0 Then y = 0 Else y = Me.Height - h.Height
+            End If
+            h.Location = New Point(x, y)
+        Next
+    End Sub
+
     Friend Sub setOrderedID(ByVal id As Integer)
         mOrderedID = id
     End Sub
