@@ -161,15 +161,11 @@ Public Class PrintOptions
     End Sub
 
     ''' <summary>
-    ''' Draws the canvas's items, bottom layer first, for one label at x, y (points).
+    ''' Draws the canvas's items for one label at x, y (points), its linked values on that label's row.
     ''' </summary>
     Protected Overridable Sub drawLabel(ByVal g As Graphics, ByVal x As Single, ByVal y As Single, ByVal labelNumber As Integer)
-        With LabelComponent1.AtomCanvas1
-            .currentLabelNumber = labelNumber
-            For Each av As AtomView In .layeredAtomViews
-                av.AtomBase1.drawSelf(g, x + av.AtomBase1.componentLeft, y + av.AtomBase1.componentTop, True)
-            Next
-        End With
+        LabelComponent1.AtomCanvas1.currentLabelNumber = labelNumber
+        LabelComponent1.AtomCanvas1.drawSelf(g, x, y, True)
     End Sub
 #End Region
 
