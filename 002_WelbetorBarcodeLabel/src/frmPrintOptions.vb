@@ -90,6 +90,8 @@ Partial Public Class frmPrintOptions
         MyBase.New()
         InitializeComponent()
         mPrintOptions = options
+        ' Print closes the form itself, once the range has passed its check.
+        butPrint.DialogResult = DialogResult.None
         mExample = New PrintOptions(options.LabelComponent1, options.LabelStockDefinition, Nothing)
         With mPrintOptions
             For Each p As String In System.Drawing.Printing.PrinterSettings.InstalledPrinters
@@ -98,7 +100,8 @@ Partial Public Class frmPrintOptions
             cmboPrinter.Text = .PrinterName
             lblPaperType.Text = .LabelStockDefinition.LabelName
             ' All rows is offered only with linked data.
-            rbAll.Visible = .LabelComponent1.externalDataSet.AllLinkedData.Count > 0
+            Dim linked As Boolean = .LabelComponent1.externalDataSet.AllLinkedData.Count > 0
+            rbAll.Visible = linked
             rbRange.Visible = True
             ' The heights butAdvanced toggles between are the designer's, so the layout is not
             ' scaled to the font.
@@ -116,8 +119,8 @@ Partial Public Class frmPrintOptions
             gbCopies.Bounds = New Rectangle(248, 264, 192, 40)
             nudCopies.Location = New Point(16, 14)
             ckCollate.Location = New Point(96, 16)
-            rbAll.Checked = .PrintRange = printRangeTypes.all And rbAll.Visible
-            rbCurrent.Checked = .PrintRange = printRangeTypes.current Or (.PrintRange = printRangeTypes.all And Not rbAll.Visible)
+            rbAll.Checked = .PrintRange = printRangeTypes.all And linked
+            rbCurrent.Checked = .PrintRange = printRangeTypes.current Or (.PrintRange = printRangeTypes.all And Not linked)
             rbRange.Checked = .PrintRange = printRangeTypes.range
             nudFirstLabel.Value = .FirstLabel
             nudLastLabel.Value = .LastLabel
@@ -164,14 +167,13 @@ Partial Public Class frmPrintOptions
     Private Sub butPrint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butPrint.Click
         If rbRange.Checked And nudLastLabel.Value < nudFirstLabel.Value Then
             MsgBox("#1060:The range is empty: the end label comes before the first label.", MsgBoxStyle.OkOnly, "Error")
-            Me.DialogResult = DialogResult.None
             Exit Sub
         End If
         storeChoices(mPrintOptions)
         Me.Cursor = Cursors.WaitCursor
         mPrintOptions.print()
         Me.Cursor = Cursors.Default
-        Me.Close()
+        Me.DialogResult = DialogResult.OK
     End Sub
 
     Private Sub butCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butCancel.Click
@@ -181,6 +183,10 @@ Partial Public Class frmPrintOptions
     Private Sub pbExample_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles pbExample.Paint
         If mBackGroundBMP Is Nothing Then updateExample()
         If Not mBackGroundBMP Is Nothing Then e.Graphics.DrawImage(mBackGroundBMP, 0, 0)
+    End Sub
+
+    Private Sub choice_Changed(ByVal sender As Object, ByVal e As System.EventArgs) Handles nudFirstLabel.ValueChanged, nudLastLabel.ValueChanged, nudDuplicates.ValueChanged, nudCopies.ValueChanged, ckCollate.CheckedChanged, ckUseSubsetOnFirstPageOnly.CheckedChanged
+        updateExample()
     End Sub
 
     ''' <summary>
