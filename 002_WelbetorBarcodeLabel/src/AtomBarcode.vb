@@ -56,6 +56,7 @@ Partial Public Class AtomBarcode
 
     Public Overrides Property Text() As String
         Get
+            Return ""
         End Get
         Set(ByVal Value As String)
         End Set
