@@ -56,6 +56,8 @@ Partial Public Class AtomBarcode
 
     Public Overrides Property Text() As String
         Get
+            ' Empty rather than Nothing: Mono cannot make the control's window with no text.
+            Return ""
         End Get
         Set(ByVal Value As String)
         End Set

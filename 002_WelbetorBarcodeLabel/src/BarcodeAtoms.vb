@@ -55,14 +55,20 @@ Partial Public Class AtomText
         Dim state As Drawing2D.GraphicsState = AtomDrawing.beginPoints(g, xOffset, yOffset)
         Dim sf As New StringFormat(StringFormat.GenericTypographic)
         sf.FormatFlags = sf.FormatFlags Or StringFormatFlags.NoWrap
+        ' Each line is placed from a point on the box's top edge, which Mono lays out whatever the
+        ' box's height.
+        Dim box As RectangleF = AtomDrawing.turnedBox(g, Me, xOffset, yOffset)
+        Dim origin As New PointF(box.X, box.Y)
         Select Case Justification
             Case TextJustificationTypes.Center
                 sf.Alignment = StringAlignment.Center
+                origin.X += box.Width / 2
             Case TextJustificationTypes.Right
                 sf.Alignment = StringAlignment.Far
+                origin.X = box.Right
         End Select
         Dim brush As New SolidBrush(FontColor)
-        g.DrawString(s, mFont, brush, AtomDrawing.turnedBox(g, Me, xOffset, yOffset), sf)
+        g.DrawString(s, mFont, brush, origin, sf)
         brush.Dispose()
         sf.Dispose()
         g.Restore(state)

@@ -164,7 +164,7 @@ Public Class frmPropertyText
     End Sub
 
     ''' <summary>
-    ''' The sample takes the chosen font, size, style, colour and justification.
+    ''' The sample takes the chosen font, size, style and colour.
     ''' </summary>
     Private Sub updateExampleText()
         Dim style As FontStyle = FontStyle.Regular
@@ -178,13 +178,6 @@ Public Class frmPropertyText
         Me.lblExampleText.Font = New Font(name, size, style)
         Me.lblExampleText.ForeColor = Me.tmpFontColor
         Me.lbFontColor.BackColor = Me.tmpFontColor
-        If Me.tbAspect.Buttons(5).Pushed Then
-            Me.lblExampleText.TextAlign = ContentAlignment.MiddleCenter
-        ElseIf Me.tbAspect.Buttons(6).Pushed Then
-            Me.lblExampleText.TextAlign = ContentAlignment.MiddleRight
-        Else
-            Me.lblExampleText.TextAlign = ContentAlignment.MiddleLeft
-        End If
         hidePreviewWindowIfTextIsTooBig()
     End Sub
 

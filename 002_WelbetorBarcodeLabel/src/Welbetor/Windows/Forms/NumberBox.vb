@@ -105,6 +105,11 @@ Public Class NumberBox
         ' Also raised when Text or Value is assigned in code.
         RaiseEvent ValueChanged(sender, e)
     End Sub
+
+    Public Sub New()
+        MyBase.New()
+        InitializeComponent()
+    End Sub
 End Class
 Public Class Debugger
     Sub New()
