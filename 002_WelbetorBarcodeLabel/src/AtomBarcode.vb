@@ -556,4 +556,52 @@ Partial Public Class AtomBarcode
         If Me.Visible Then Me.showPropertyWindow()
     End Sub
 
+
+    ''' <summary>
+    ''' The engine's own settings are kept, sizes in its centimetres.
+    ''' </summary>
+    Public Overrides Function getSerializeNode(ByVal parentNode As System.Xml.XmlNode, ByVal copying As Boolean) As System.Xml.XmlNode
+        Dim node As System.Xml.XmlElement = MyBase.getSerializeNode(parentNode, copying)
+        With Barcode1
+            node.SetAttribute("Symbology", symbologyNamefromID(.BarType))
+            node.SetAttribute("BarHeight", Xml.XmlConvert.ToString(.BarHeight))
+            node.SetAttribute("NarrowBarWidth", Xml.XmlConvert.ToString(.NarrowBarWidth))
+            node.SetAttribute("Wide2NarrowRatio", Xml.XmlConvert.ToString(.Wide2NarrowRatio))
+            node.SetAttribute("BarColor", ColorTranslator.ToHtml(.ForeColor))
+            node.SetAttribute("BackColor", ColorTranslator.ToHtml(.BackColor))
+            node.SetAttribute("CheckDigit", .CheckDigit.ToString)
+            node.SetAttribute("ShowCheckCaption", .ShowCheckCaption.ToString)
+            node.SetAttribute("ShowCaption", .ShowCaption.ToString)
+            node.SetAttribute("UPCESystem", CInt(.UPCESystem).ToString)
+            node.SetAttribute("Supplement", CInt(.SupplementType).ToString)
+            node.SetAttribute("FontName", .Font.Name)
+            node.SetAttribute("FontSize", Xml.XmlConvert.ToString(.Font.Size))
+        End With
+        Return node
+    End Function
+
+    Public Overrides WriteOnly Property setSerializeNode() As System.Xml.XmlNode
+        Set(ByVal Value As System.Xml.XmlNode)
+            MyBase.setSerializeNode = Value
+            Dim el As System.Xml.XmlElement = CType(Value, System.Xml.XmlElement)
+            If Not el.HasAttribute("Symbology") Then Return
+            With Barcode1
+                .BarType = sybologyIDfromName(el.GetAttribute("Symbology"))
+                .BarHeight = Xml.XmlConvert.ToSingle(el.GetAttribute("BarHeight"))
+                .NarrowBarWidth = Xml.XmlConvert.ToSingle(el.GetAttribute("NarrowBarWidth"))
+                .Wide2NarrowRatio = Xml.XmlConvert.ToSingle(el.GetAttribute("Wide2NarrowRatio"))
+                .ForeColor = ColorTranslator.FromHtml(el.GetAttribute("BarColor"))
+                .BackColor = ColorTranslator.FromHtml(el.GetAttribute("BackColor"))
+                .CheckDigit = CBool(el.GetAttribute("CheckDigit"))
+                .ShowCheckCaption = CBool(el.GetAttribute("ShowCheckCaption"))
+                .ShowCaption = CBool(el.GetAttribute("ShowCaption"))
+                .UPCESystem = CType(CInt(el.GetAttribute("UPCESystem")), Barcode.enumUPCESystem)
+                .SupplementType = CType(CInt(el.GetAttribute("Supplement")), Barcode.enumSupplement)
+                .Font = New Font(el.GetAttribute("FontName"), Xml.XmlConvert.ToSingle(el.GetAttribute("FontSize")))
+            End With
+            pullAllValuesFromSourceControl()
+            metaFileValid = False
+        End Set
+    End Property
+
 End Class

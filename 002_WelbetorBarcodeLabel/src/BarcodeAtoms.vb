@@ -398,6 +398,32 @@ continueLoop:
         Debugger.traceOut("OUT-AtomText:getSizeAndValue")
     End Sub
 
+    Public Overrides Function getSerializeNode(ByVal parentNode As System.Xml.XmlNode, ByVal copying As Boolean) As System.Xml.XmlNode
+        Dim node As System.Xml.XmlElement = MyBase.getSerializeNode(parentNode, copying)
+        node.SetAttribute("FontName", mFont.Name)
+        node.SetAttribute("FontSize", Xml.XmlConvert.ToString(mFont.Size))
+        node.SetAttribute("FontStyle", CInt(mFont.Style).ToString)
+        node.SetAttribute("FontColor", ColorTranslator.ToHtml(FontColor))
+        node.SetAttribute("Justification", CInt(Justification).ToString)
+        node.SetAttribute("AutoSizeHorizontally", mAutoSizeHorizontally.ToString)
+        node.SetAttribute("AutoSizeVertically", mAutoSizeVertically.ToString)
+        Return node
+    End Function
+
+    Public Overrides WriteOnly Property setSerializeNode() As System.Xml.XmlNode
+        Set(ByVal Value As System.Xml.XmlNode)
+            MyBase.setSerializeNode = Value
+            Dim el As System.Xml.XmlElement = CType(Value, System.Xml.XmlElement)
+            If Not el.HasAttribute("FontName") Then Return
+            mFont = New Font(el.GetAttribute("FontName"), Xml.XmlConvert.ToSingle(el.GetAttribute("FontSize")), CType(CInt(el.GetAttribute("FontStyle")), FontStyle))
+            FontColor = ColorTranslator.FromHtml(el.GetAttribute("FontColor"))
+            Justification = CType(CInt(el.GetAttribute("Justification")), TextJustificationTypes)
+            AutoSizeHorizontally = CBool(el.GetAttribute("AutoSizeHorizontally"))
+            AutoSizeVertically = CBool(el.GetAttribute("AutoSizeVertically"))
+            metaFileValid = False
+        End Set
+    End Property
+
     Private appendMode As Boolean
     Private Sub AtomText_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs)
 
@@ -715,6 +741,27 @@ Partial Public Class AtomShape
         g.Restore(state)
     End Sub
 
+    Public Overrides Function getSerializeNode(ByVal parentNode As System.Xml.XmlNode, ByVal copying As Boolean) As System.Xml.XmlNode
+        Dim node As System.Xml.XmlElement = MyBase.getSerializeNode(parentNode, copying)
+        node.SetAttribute("ShapeType", CInt(shapeType).ToString)
+        node.SetAttribute("ShapeColor", ColorTranslator.ToHtml(shapeColor))
+        node.SetAttribute("BorderColor", ColorTranslator.ToHtml(borderColor))
+        node.SetAttribute("BorderWidth", Xml.XmlConvert.ToString(borderWidth))
+        Return node
+    End Function
+
+    Public Overrides WriteOnly Property setSerializeNode() As System.Xml.XmlNode
+        Set(ByVal Value As System.Xml.XmlNode)
+            MyBase.setSerializeNode = Value
+            Dim el As System.Xml.XmlElement = CType(Value, System.Xml.XmlElement)
+            If Not el.HasAttribute("ShapeType") Then Return
+            shapeType = CType(CInt(el.GetAttribute("ShapeType")), EnumShapes)
+            shapeColor = ColorTranslator.FromHtml(el.GetAttribute("ShapeColor"))
+            borderColor = ColorTranslator.FromHtml(el.GetAttribute("BorderColor"))
+            borderWidth = Xml.XmlConvert.ToSingle(el.GetAttribute("BorderWidth"))
+        End Set
+    End Property
+
 End Class
 Partial Public Class AtomLine
     Inherits AtomBase
@@ -880,6 +927,34 @@ Partial Public Class AtomLine
     End Property
 
 
+    Public Overrides Function getSerializeNode(ByVal parentNode As System.Xml.XmlNode, ByVal copying As Boolean) As System.Xml.XmlNode
+        Dim node As System.Xml.XmlElement = MyBase.getSerializeNode(parentNode, copying)
+        node.SetAttribute("LineColor", ColorTranslator.ToHtml(lineColor))
+        node.SetAttribute("LineThickness", Xml.XmlConvert.ToString(lineThickness))
+        If ParentAtomView IsNot Nothing Then node.SetAttribute("LineAngle", Xml.XmlConvert.ToString(lineAngle))
+        Return node
+    End Function
+
+    ''' <summary>
+    ''' The base node lays the end handles on the corners its angle gives; the line's own angle
+    ''' then moves them to the middle of the sides for a horizontal or vertical line.
+    ''' </summary>
+    Public Overrides WriteOnly Property setSerializeNode() As System.Xml.XmlNode
+        Set(ByVal Value As System.Xml.XmlNode)
+            MyBase.setSerializeNode = Value
+            Dim el As System.Xml.XmlElement = CType(Value, System.Xml.XmlElement)
+            If Not el.HasAttribute("LineColor") Then Return
+            lineColor = ColorTranslator.FromHtml(el.GetAttribute("LineColor"))
+            lineThickness = Xml.XmlConvert.ToSingle(el.GetAttribute("LineThickness"))
+            If ParentAtomView Is Nothing Or Not el.HasAttribute("LineAngle") Then Return
+            ParentAtomView.verifyStartEndPointsofLine(Me.Angle(False))
+            ' -1 is a line between corners, which the angle above already laid.
+            If Xml.XmlConvert.ToSingle(el.GetAttribute("LineAngle")) < 0 Then Return
+            mlineAngle = Single.NaN
+            lineAngle = Xml.XmlConvert.ToSingle(el.GetAttribute("LineAngle"))
+        End Set
+    End Property
+
 End Class
 Partial Public Class AtomImage
     Inherits AtomBase
@@ -1019,6 +1094,23 @@ Partial Public Class AtomImage
         g.DrawImage(img, AtomDrawing.turnedBox(g, Me, xOffset, yOffset))
         g.Restore(state)
     End Sub
+
+    Public Overrides Function getSerializeNode(ByVal parentNode As System.Xml.XmlNode, ByVal copying As Boolean) As System.Xml.XmlNode
+        Dim node As System.Xml.XmlElement = MyBase.getSerializeNode(parentNode, copying)
+        node.SetAttribute("PictureLocation", mpictureLocation)
+        Return node
+    End Function
+
+    ''' <summary>
+    ''' The picture keeps the node's size; an item that never had one asks for none.
+    ''' </summary>
+    Public Overrides WriteOnly Property setSerializeNode() As System.Xml.XmlNode
+        Set(ByVal Value As System.Xml.XmlNode)
+            MyBase.setSerializeNode = Value
+            Dim path As String = CType(Value, System.Xml.XmlElement).GetAttribute("PictureLocation")
+            If path <> "" And path <> mpictureLocation Then pictureLocation(True) = path
+        End Set
+    End Property
 
 End Class
 ''' <summary>

@@ -154,6 +154,27 @@ Public Class ItemTests
     End Sub
 
     <Fact>
+    Public Sub AHorizontalLineIsUndoneAndRedoneThroughItsNode()
+        Dim l As AtomLine = add(canvas.miAAtomLine)
+        Dim w As New frmPropertyLine
+        applyWindow(w, l, Sub()
+                              field(w, "nbStartX").Text = "0"
+                              field(w, "nbStartY").Text = "1"
+                              field(w, "nbEndX").Text = "3"
+                              field(w, "nbEndY").Text = "1"
+                              field(w, "nbLineThickness").Text = "0.1"
+                          End Sub)
+        Assert.True(l.isHorizontal())
+        canvas.undo()
+        l = CType(canvas.containedAtomViews()(1), AtomView).AtomBase1
+        Assert.False(l.isHorizontal())
+        canvas.redo()
+        l = CType(canvas.containedAtomViews()(1), AtomView).AtomBase1
+        Assert.True(l.isHorizontal())
+        Assert.Equal(2.83F, l.lineThickness, 1)
+    End Sub
+
+    <Fact>
     Public Sub ImageWindowLoadsThePictureAtItsOwnSizeInPointsAndDrawsIt()
         Dim path As String = IO.Path.Combine(IO.Path.GetTempPath(), "itemtests.png")
         Using b As New Bitmap(144, 72)
