@@ -1033,7 +1033,7 @@ Partial Public Class AtomCanvas
 
     ''' <summary>
     ''' Reads a node written by getSerializeNode; each item node is added as a new item on top.
-    ''' Unknown attributes and nodes are reported with #1019 and skipped.
+    ''' Unknown attributes are reported with #1019 and skipped.
     ''' </summary>
     Public Overrides WriteOnly Property setSerializeNode() As System.Xml.XmlNode
         Set(ByVal Value As System.Xml.XmlNode)
@@ -1057,9 +1057,11 @@ Partial Public Class AtomCanvas
                 End Select
             Next
             componentSize = size
-            For Each n As System.Xml.XmlNode In Value.ChildNodes
-                ' TODO item from node (shared with paste)
-            Next
+            ' The item nodes are built as a paste builds them; a loaded label starts with nothing
+            ' selected and nothing to undo.
+            paste(Value)
+            clearSelection()
+            undoList.Clear()
         End Set
     End Property
 #End Region

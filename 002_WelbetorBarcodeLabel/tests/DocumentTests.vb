@@ -11,4 +11,43 @@ Public Class DocumentTests
         Assert.Equal("/tmp/recent" & (RecentFiles.maxSavedRecentDocuments + 2) & ".ida", paths(2))
         Assert.Equal("/tmp/recent3.ida", paths(RecentFiles.maxSavedRecentDocuments))
     End Sub
+
+    Private Shared Function canvasXml(ByVal doc As frmMainDocument) As String
+        Return doc.DesignSpace1.AtomCanvas1.getSerializeNode(New Xml.XmlDocument, False).OuterXml
+    End Function
+
+    <Fact>
+    Public Sub SavedLabelReopensTheSameWithItsContentEncrypted()
+        Dim path As String = IO.Path.Combine(IO.Path.GetTempPath(), "DocumentTests.ida")
+        Dim first As New frmMainDocument
+        With first.DesignSpace1
+            .units = supportedUnits.inch
+            .AtomCanvas1.componentSize = New exactSize(200, 100)
+            .AtomCanvas1.labelColor = Color.LightYellow
+            For Each mi As MenuItem In New MenuItem() {.AtomCanvas1.miAAtomText, .AtomCanvas1.miAAtomShapeRectangle, .AtomCanvas1.miAAtomShapeEllipse, .AtomCanvas1.miAAtomLine}
+                mi.PerformClick()
+            Next
+            .AtomCanvas1.moveSelected(30, 10)
+            .LabelComponent1.PrintingLayout.Copies = 3
+        End With
+        Dim doc As New Xml.XmlDocument
+        first.DesignSpace1.getSerializeNode(doc)
+        doc.Save(path)
+        Dim content As String = doc.DocumentElement(first.DesignSpace1.AtomCanvas1.BuddyNodeName).InnerText
+        Assert.DoesNotContain("<", content)
+        Assert.StartsWith("<Canvas", New SymmetricEncrypt().Decrypto(content))
+
+        ' Opened, saved back through the document window, and opened again.
+        Dim second As New frmMainDocument
+        Assert.True(second.openFromFile(path))
+        Assert.True(second.save())
+        Dim third As New frmMainDocument
+        Assert.True(third.openFromFile(path))
+        Assert.Equal(path, RecentFiles.getRecentFiles()(1))
+        Assert.Equal(supportedUnits.inch, third.DesignSpace1.units)
+        Assert.Equal(3, third.DesignSpace1.LabelComponent1.PrintingLayout.Copies)
+        Assert.Equal(0, third.DesignSpace1.undoListCount)
+        Assert.Equal(4, third.DesignSpace1.AtomCanvas1.layeredAtomViews.Count)
+        Assert.Equal(canvasXml(first), canvasXml(third))
+    End Sub
 End Class
