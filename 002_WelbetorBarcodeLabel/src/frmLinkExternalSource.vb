@@ -142,18 +142,21 @@ Partial Public Class frmLinkExternalSource
         If server Then lblSourcePath.Text = IIf(t = LinkedData.ExternalDataTypes.ODBC_DSN, "DSN", "Server") Else lblSourcePath.Text = "Source Path"
         txSourcePath.Enabled = server
         butFindData.Visible = Not server
-        lblUserId.Visible = server Or t = LinkedData.ExternalDataTypes.ODBC_FileDSN
-        tbUserId.Visible = lblUserId.Visible
-        lblPassword.Visible = lblUserId.Visible
-        tbPassword.Visible = lblUserId.Visible
+        ' Visible reads False until the dialog shows, so each flag is set from these values.
+        Dim login As Boolean = server Or t = LinkedData.ExternalDataTypes.ODBC_FileDSN
+        Dim table As Boolean = Not (t = LinkedData.ExternalDataTypes.Embedded Or t = LinkedData.ExternalDataTypes.CSV Or t = LinkedData.ExternalDataTypes.Text)
+        lblUserId.Visible = login
+        tbUserId.Visible = login
+        lblPassword.Visible = login
+        tbPassword.Visible = login
         ckIntegrate.Visible = (t = LinkedData.ExternalDataTypes.SQLServer)
         lblDataBaseName.Visible = (t = LinkedData.ExternalDataTypes.SQLServer)
-        txDataBaseName.Visible = lblDataBaseName.Visible
+        txDataBaseName.Visible = (t = LinkedData.ExternalDataTypes.SQLServer)
         btnTesting.Visible = (t = LinkedData.ExternalDataTypes.Oracle Or odbc)
         ckHeaderRow.Visible = (t = LinkedData.ExternalDataTypes.Excel Or t = LinkedData.ExternalDataTypes.CSV Or t = LinkedData.ExternalDataTypes.Text)
         ckTabDelimited.Visible = (t = LinkedData.ExternalDataTypes.Text)
-        lblSourceTable.Visible = Not (t = LinkedData.ExternalDataTypes.Embedded Or t = LinkedData.ExternalDataTypes.CSV Or t = LinkedData.ExternalDataTypes.Text)
-        cmboSourceTable.Visible = lblSourceTable.Visible
+        lblSourceTable.Visible = table
+        cmboSourceTable.Visible = table
         If server Or odbc Then cmboSourceTable.DropDownStyle = ComboBoxStyle.DropDown Else cmboSourceTable.DropDownStyle = ComboBoxStyle.DropDownList
     End Sub
 
