@@ -137,7 +137,7 @@ Partial Public Class frmLinkExternalSource
         Dim t As LinkedData.ExternalDataTypes = CType(cmboDataSourceType.SelectedIndex + 1, LinkedData.ExternalDataTypes)
         Dim server As Boolean = LinkedData.isServerType(t)
         Dim odbc As Boolean = (t = LinkedData.ExternalDataTypes.ODBC_DSN Or t = LinkedData.ExternalDataTypes.ODBC_FileDSN)
-        GroupBox1.Visible = True
+        GroupBox1.Visible = (t <> LinkedData.ExternalDataTypes.None)
         GroupBox1.Text = cmboDataSourceType.Text
         If server Then lblSourcePath.Text = IIf(t = LinkedData.ExternalDataTypes.ODBC_DSN, "DSN", "Server") Else lblSourcePath.Text = "Source Path"
         txSourcePath.Enabled = server
@@ -186,6 +186,7 @@ Partial Public Class frmLinkExternalSource
         cmboSourceTable.Items.Clear()
         cmboSourceTable.Text = ""
         ckEmbedData.Checked = False
+        cmboDataSourceType.SelectedIndex = -1
         showLinkedData()
     End Sub
 
