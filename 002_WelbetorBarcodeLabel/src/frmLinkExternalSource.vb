@@ -143,12 +143,11 @@ Partial Public Class frmLinkExternalSource
         txSourcePath.Enabled = server
         butFindData.Visible = Not server
         ' Visible reads False until the dialog shows, so each flag is set from these values.
-        Dim login As Boolean = server Or t = LinkedData.ExternalDataTypes.ODBC_FileDSN
         Dim table As Boolean = Not (t = LinkedData.ExternalDataTypes.Embedded Or t = LinkedData.ExternalDataTypes.CSV Or t = LinkedData.ExternalDataTypes.Text)
-        lblUserId.Visible = login
-        tbUserId.Visible = login
-        lblPassword.Visible = login
-        tbPassword.Visible = login
+        lblUserId.Visible = server
+        tbUserId.Visible = server
+        lblPassword.Visible = server
+        tbPassword.Visible = server
         ckIntegrate.Visible = (t = LinkedData.ExternalDataTypes.SQLServer)
         lblDataBaseName.Visible = (t = LinkedData.ExternalDataTypes.SQLServer)
         txDataBaseName.Visible = (t = LinkedData.ExternalDataTypes.SQLServer)
