@@ -168,16 +168,16 @@ ShowPreviewDetailsError:
     Private Sub showStockDefinition()
         AutoCheckNoUpdate = True
         With mStockValue
-            nbPaperWidth.Text = CStr(RulerConverter.PointsToUnits(.PaperWidth, mUnits))
-            nbPaperHeight.Text = CStr(RulerConverter.PointsToUnits(.PaperHeight, mUnits))
-            nbTopMargin.Text = CStr(RulerConverter.PointsToUnits(.TopMargin, mUnits))
-            nbBottomMargin.Text = CStr(RulerConverter.PointsToUnits(.BottomMargin, mUnits))
-            nbLeftMargin.Text = CStr(RulerConverter.PointsToUnits(.LeftMargin, mUnits))
-            nbRightMargin.Text = CStr(RulerConverter.PointsToUnits(.RightMargin, mUnits))
-            nbLabelWidth.Text = CStr(RulerConverter.PointsToUnits(.LabelWidth, mUnits))
-            nbLabelHeight.Text = CStr(RulerConverter.PointsToUnits(.LabelHeight, mUnits))
-            nbHorizontalSpacing.Text = CStr(RulerConverter.PointsToUnits(.HorizontalSpacing, mUnits))
-            nbVerticalSpacing.Text = CStr(RulerConverter.PointsToUnits(.VerticalSpacing, mUnits))
+            nbPaperWidth.Text = toUnits(.PaperWidth)
+            nbPaperHeight.Text = toUnits(.PaperHeight)
+            nbTopMargin.Text = toUnits(.TopMargin)
+            nbBottomMargin.Text = toUnits(.BottomMargin)
+            nbLeftMargin.Text = toUnits(.LeftMargin)
+            nbRightMargin.Text = toUnits(.RightMargin)
+            nbLabelWidth.Text = toUnits(.LabelWidth)
+            nbLabelHeight.Text = toUnits(.LabelHeight)
+            nbHorizontalSpacing.Text = toUnits(.HorizontalSpacing)
+            nbVerticalSpacing.Text = toUnits(.VerticalSpacing)
             nudRowsPerPage.Value = Math.Max(.RowsPerPage, 1)
             nudColsPerPage.Value = Math.Max(.ColsPerPage, 1)
             ckLabelSizeAutomatic.Checked = .LabelSizeAutomatic
@@ -204,6 +204,8 @@ ShowPreviewDetailsError:
         cmboPaperType.Items.Add(CustomPaper)
         If cmboLabelProducts.Items.Contains(mStockValue.Catalog) Then cmboLabelProducts.SelectedItem = mStockValue.Catalog
         showStockDefinition()
+        ' A new stock starts on the printer's default paper.
+        If mStockValue.PaperWidth <= 0 Then cmboPaperType.SelectedItem = printer.DefaultPageSettings.PaperSize.PaperName
         loaded = True
         CanEditModeBeChanged = True
         EditMode = True
@@ -273,28 +275,40 @@ ShowPreviewDetailsError:
     End Sub
 
     ''' <summary>
-    ''' An edited field into the stock, in points.
+    ''' A value in points as the fields show it, in the form's units.
+    ''' </summary>
+    Private Function toUnits(ByVal points As Single) As String
+        Return CStr(Math.Round(RulerConverter.PointsToUnitsDbl(points, mUnits), 4))
+    End Function
+
+    ''' <summary>
+    ''' The edited field into the stock, in points; an auto-calculated label size follows.
     ''' </summary>
     Private Sub stockField_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles nbPaperWidth.ValueChanged, nbPaperHeight.ValueChanged, nbTopMargin.ValueChanged, nbBottomMargin.ValueChanged, nbLeftMargin.ValueChanged, nbRightMargin.ValueChanged, nbLabelWidth.ValueChanged, nbLabelHeight.ValueChanged, nbHorizontalSpacing.ValueChanged, nbVerticalSpacing.ValueChanged, nudRowsPerPage.TextChanged, nudColsPerPage.TextChanged
         If AutoCheckNoUpdate Or Not loaded Then Exit Sub
+        ' A number box raises ValueChanged from its inner text box.
+        Dim field As Object = sender
+        If TypeOf CType(sender, Control).Parent Is Welbetor.Windows.Forms.NumberBox Then field = CType(sender, Control).Parent
+        Dim v As Single
+        If TypeOf field Is Welbetor.Windows.Forms.NumberBox Then v = RulerConverter.UnitsToPoints(CSng(CType(field, Welbetor.Windows.Forms.NumberBox).Text), mUnits)
         With mStockValue
-            .PaperWidth = RulerConverter.UnitsToPoints(CSng(nbPaperWidth.Text), mUnits)
-            .PaperHeight = RulerConverter.UnitsToPoints(CSng(nbPaperHeight.Text), mUnits)
-            .TopMargin = RulerConverter.UnitsToPoints(CSng(nbTopMargin.Text), mUnits)
-            .BottomMargin = RulerConverter.UnitsToPoints(CSng(nbBottomMargin.Text), mUnits)
-            .LeftMargin = RulerConverter.UnitsToPoints(CSng(nbLeftMargin.Text), mUnits)
-            .RightMargin = RulerConverter.UnitsToPoints(CSng(nbRightMargin.Text), mUnits)
-            .LabelWidth = RulerConverter.UnitsToPoints(CSng(nbLabelWidth.Text), mUnits)
-            .LabelHeight = RulerConverter.UnitsToPoints(CSng(nbLabelHeight.Text), mUnits)
-            .HorizontalSpacing = RulerConverter.UnitsToPoints(CSng(nbHorizontalSpacing.Text), mUnits)
-            .VerticalSpacing = RulerConverter.UnitsToPoints(CSng(nbVerticalSpacing.Text), mUnits)
-            .RowsPerPage = Math.Max(CInt(Val(nudRowsPerPage.Text)), 1)
-            .ColsPerPage = Math.Max(CInt(Val(nudColsPerPage.Text)), 1)
+            If field Is nbPaperWidth Then .PaperWidth = v
+            If field Is nbPaperHeight Then .PaperHeight = v
+            If field Is nbTopMargin Then .TopMargin = v
+            If field Is nbBottomMargin Then .BottomMargin = v
+            If field Is nbLeftMargin Then .LeftMargin = v
+            If field Is nbRightMargin Then .RightMargin = v
+            If field Is nbLabelWidth Then .LabelWidth = v
+            If field Is nbLabelHeight Then .LabelHeight = v
+            If field Is nbHorizontalSpacing Then .HorizontalSpacing = v
+            If field Is nbVerticalSpacing Then .VerticalSpacing = v
+            If field Is nudRowsPerPage Then .RowsPerPage = Math.Max(CInt(Val(nudRowsPerPage.Text)), 1)
+            If field Is nudColsPerPage Then .ColsPerPage = Math.Max(CInt(Val(nudColsPerPage.Text)), 1)
             If .LabelSizeAutomatic Then
                 calculateLabelSize()
                 AutoCheckNoUpdate = True
-                nbLabelWidth.Text = CStr(RulerConverter.PointsToUnits(.LabelWidth, mUnits))
-                nbLabelHeight.Text = CStr(RulerConverter.PointsToUnits(.LabelHeight, mUnits))
+                nbLabelWidth.Text = toUnits(.LabelWidth)
+                nbLabelHeight.Text = toUnits(.LabelHeight)
                 AutoCheckNoUpdate = False
             End If
         End With

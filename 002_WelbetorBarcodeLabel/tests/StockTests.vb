@@ -26,26 +26,28 @@ Public Class StockTests
     End Sub
 
     <Fact>
-    Public Sub WizardTakesAPredefinedStock()
-        Dim po As New PrintOptions(Nothing, Nothing, Nothing)
-        Dim f As New frmLabelCreationWizardOptions(po, supportedUnits.cm)
-        f.rbLabelStockPredefined.Checked = True
+    Public Sub FileNewMakesALabelOfThePredefinedStock()
+        Dim app As New WelbetorApp
+        app.Show()
+        whenShown(Of frmLabelCreationWizardNew)(Sub(f) click(f, "butNext"))
+        whenShown(Of frmLabelCreationWizardOptions)(Sub(f)
+                                                        f.rbLabelStockPredefined.Checked = True
+                                                        click(f, "butNext")
+                                                    End Sub)
         whenShown(Of frmLabelCreationWizardLabelStockPicker)(Sub(p)
                                                                  p.cmboLabelProducts.SelectedItem = "Avery A4"
                                                                  p.lstLabelNames.SelectedItem = "L7160"
                                                                  Assert.Equal("3 x 7 (21 labels)", p.lblTypeValue.Text)
                                                                  click(p, "butNext")
                                                              End Sub)
-        f.Show()
-        click(f, "butNext")
-        Assert.True(f.GoNext)
-        f.Dispose()
-        With po.LabelStockDefinition
+        Dim doc As frmMainDocument = app.newLabelWizard()
+        With doc.DesignSpace1.LabelComponent1.PrintingLayout.LabelStockDefinition
             Assert.Equal("L7160", .LabelName)
-            Assert.Equal(6.35F * CM, .LabelWidth, 2)
-            Assert.Equal(3.81F * CM, .LabelHeight, 2)
             Assert.Equal(21, .RowsPerPage * .ColsPerPage)
         End With
+        Assert.Equal(6.35F * CM, doc.DesignSpace1.AtomCanvas1.componentWidth, 2)
+        Assert.Equal(3.81F * CM, doc.DesignSpace1.AtomCanvas1.componentHeight, 2)
+        app.Dispose()
     End Sub
 
     <Fact>
