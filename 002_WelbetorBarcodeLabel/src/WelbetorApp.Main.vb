@@ -55,6 +55,8 @@ Partial Public Class WelbetorApp
         Application.EnableVisualStyles()
         Dim mainWindow As New WelbetorApp
         If documentPath <> "" Then mainWindow.openDocument(documentPath)
+        ' With no document to open, the program starts on the New Label wizard.
+        If documentPath = "" Then AddHandler mainWindow.Shown, Sub() mainWindow.newLabelWizard()
         Application.Run(mainWindow)
     End Sub
 
