@@ -120,6 +120,10 @@ Public Class PrintOptions
         Dim pd As New PrintDocument
         pd.PrinterSettings.PrinterName = PrinterName
         pd.DocumentName = "Labels"
+        ' Pages are the stock's sheet, in hundredths of an inch.
+        With LabelStockDefinition
+            If .PaperWidth > 0 And .PaperHeight > 0 Then pd.DefaultPageSettings.PaperSize = New PaperSize("Custom", CInt(.PaperWidth / 72 * 100), CInt(.PaperHeight / 72 * 100))
+        End With
         If Not controller Is Nothing Then pd.PrintController = controller
         AddHandler pd.BeginPrint, AddressOf beginPrint
         AddHandler pd.PrintPage, AddressOf printPage

@@ -80,6 +80,23 @@ Public Class PrintTests
     End Sub
 
     <Fact>
+    Public Sub PrintRunAndStockAreReadBackFromTheirNode()
+        Dim run As RecordingPrintOptions = threeByEight()
+        run.PrintRange = printRangeTypes.range
+        run.LastLabel = 7
+        run.Copies = 2
+        run.Ordering = printOrderingTypes.vertical
+        run.FirstLabelPosition = 4
+        Dim d As New System.Xml.XmlDocument
+        d.AppendChild(d.CreateElement("DrawingPanel"))
+        Dim back As New RecordingPrintOptions(New StockDefn(Nothing))
+        back.setSerializeNode = run.getSerializeNode(d.DocumentElement)
+        run.print(New PreviewPrintController)
+        back.print(New PreviewPrintController)
+        Assert.Equal(run.placed, back.placed)
+    End Sub
+
+    <Fact>
     Public Sub PrinterSpecsAreKeptBetweenRuns()
         Dim ps As New PrinterSpecs(New PrintDocument)
         PrinterSpecs.updateHardMarginsFromPrinter(ps)
