@@ -164,7 +164,7 @@ Partial Public Class frmBarcodeProperties
     Private tpSize As System.Windows.Forms.TabPage
     Private tpText As System.Windows.Forms.TabPage
     Private tpTopCaption As System.Windows.Forms.TabPage
-    Private txDataToEncode As System.Windows.Forms.TextBox
+    Friend txDataToEncode As System.Windows.Forms.TextBox
     Private txtBottomCaption As System.Windows.Forms.TextBox
     Private txtBottomSpace As System.Windows.Forms.TextBox
     Friend txtCompositeData As System.Windows.Forms.TextBox

@@ -26,6 +26,7 @@ Partial Public Class frmPropertyBarcode
 			For Each page As TabPage In New TabPage() {mBarcodeForm.EncodingTabPage, mBarcodeForm.SizeTabPage, mBarcodeForm.TextTabPage, mBarcodeForm.ColorTabPage, mBarcodeForm.PositionValueTabPage}
 				TabControl1.TabPages.Add(page)
 			Next
+			TabControl1.Width = Me.ClientSize.Width - 2 * TabControl1.Left
 		End If
 		' Without a linked barcode page, the value tab is not selected either.
 		If mBarcodeForm Is Nothing Then Return
@@ -35,22 +36,30 @@ Partial Public Class frmPropertyBarcode
 	End Sub
 	
 	''' <summary>
-	''' The barcode pages apply to the engine first; data typed on the Position/Value page becomes
-	''' the item's constant. Data the symbology cannot encode is reported, and the item draws the
-	''' engine's error in its place.
+	''' The barcode pages apply to the engine first, checking the data: a constant typed on the Data
+	''' page goes to the Position/Value page, and data typed there becomes the constant. Data the
+	''' pages refuse leaves the item's value as it was; data the symbology cannot encode is reported.
 	''' </summary>
 	Public Overrides Sub ApplyPropertyPageValues()
 		Dim d As AtomBarcode = CType(myAtomBase, AtomBarcode)
+		Dim refused As Boolean
 		If mBarcodeForm IsNot Nothing Then
-			Dim before As String = d.BarCode.Data
+			Dim typedOnPositionPage As Boolean = mBarcodeForm.txDataToEncode.Text <> d.BarCode.Data
+			If Not typedOnPositionPage And rbConstant.Checked Then mBarcodeForm.txDataToEncode.Text = txPrefix.Text & tx_SV_StandardValue.Text & txSuffix.Text
 			Try
 				mBarcodeForm.butApply_Click(Nothing, Nothing)
 			Catch ex As ArgumentException
 			End Try
-			If d.BarCode.Data <> before And rbConstant.Checked Then tx_SV_StandardValue.Text = d.BarCode.Data
+			refused = d.BarCode.Data <> mBarcodeForm.txDataToEncode.Text
+			If refused Then
+				tx_SV_StandardValue.Text = d.LinkedDataValues(1).mStandardValue
+			ElseIf typedOnPositionPage And rbConstant.Checked Then
+				tx_SV_StandardValue.Text = d.BarCode.Data
+			End If
 			d.pullAllValuesFromSourceControl()
 		End If
 		MyBase.ApplyPropertyPageValues()
+		If refused Then Return
 		Try
 			d.BarCode.Data = d.Value
 		Catch ex As ArgumentException
