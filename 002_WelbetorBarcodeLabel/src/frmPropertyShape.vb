@@ -41,6 +41,7 @@ Partial Public Class frmPropertyShape
         If tbObject.shapeColor.Name = Color.Transparent.Name Then
             ckTransparentFill.Checked = True
         Else
+            ckTransparentFill.Checked = False
             clrdlgShapeColor.Color = tbObject.shapeColor
         End If
 
