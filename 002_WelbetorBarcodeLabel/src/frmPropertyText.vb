@@ -58,11 +58,14 @@ Public Class frmPropertyText
         Dim d As AtomText = DirectCast(Me.myAtomBase, AtomText)
         Me.tmpFontColor = d.FontColor
         'Setting Font Style
-        If d.mFont.Bold Then Me.tbAspect.Buttons(0).Pushed = True
-        If d.mFont.Underline Then Me.tbAspect.Buttons(2).Pushed = True
-        If d.mFont.Italic Then Me.tbAspect.Buttons(1).Pushed = True
+        Me.tbAspect.Buttons(0).Pushed = d.mFont.Bold
+        Me.tbAspect.Buttons(2).Pushed = d.mFont.Underline
+        Me.tbAspect.Buttons(1).Pushed = d.mFont.Italic
 
-        'Setting Font Justification
+        'Setting Font Justification (the window is reused, so buttons left pushed by a cancelled edit are cleared)
+        For i As Integer = 4 To 6
+            Me.tbAspect.Buttons(i).Pushed = False
+        Next
         Select Case d.Justification
             Case TextJustificationTypes.Left
                 Me.tbAspect.Buttons(4).Pushed = True
