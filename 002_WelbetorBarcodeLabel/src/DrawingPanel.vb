@@ -36,7 +36,7 @@ Partial Public Class DrawingPanel
     Private Const WelbetorNormalFileType As String = "ida"
 
     Public Const MaxZoomRatio As Single = 16 'Scale up to 1600%
-    Private mFileName As String ' Full path of File associated with control(Without Ext)
+    Private mFileName As String ' Full path of File associated with control
 
     Public Const MinZoomRatio As Single = 0.25 'Scale down to 25%
     Private Const mNodeName As String = "DrawingPanel"
@@ -77,8 +77,12 @@ Partial Public Class DrawingPanel
         ' Any result other than Cancel is treated as a save request.
         If mySaveFileDialog.ShowDialog() <> System.Windows.Forms.DialogResult.Cancel Then
             If mySaveFileDialog.FileName <> "" Then
-                AtomCanvas1.getMetafile().Save(mySaveFileDialog.FileName)
-                RaiseEvent ActionOccured("Image saved as " & mySaveFileDialog.FileName)
+                Try
+                    AtomCanvas1.getMetafile().Save(mySaveFileDialog.FileName)
+                    RaiseEvent ActionOccured("Image saved as " & mySaveFileDialog.FileName)
+                Catch ex As Exception
+                    MsgBox("#1010:Save as metafile failed:" & ex.Message, MsgBoxStyle.Critical, "ERROR")
+                End Try
             Else
                 RaiseEvent ActionOccured("exportation of deign as image was cancled.")
             End If
