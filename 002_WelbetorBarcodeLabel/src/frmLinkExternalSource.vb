@@ -137,23 +137,25 @@ Partial Public Class frmLinkExternalSource
         Dim t As LinkedData.ExternalDataTypes = CType(cmboDataSourceType.SelectedIndex + 1, LinkedData.ExternalDataTypes)
         Dim server As Boolean = LinkedData.isServerType(t)
         Dim odbc As Boolean = (t = LinkedData.ExternalDataTypes.ODBC_DSN Or t = LinkedData.ExternalDataTypes.ODBC_FileDSN)
-        GroupBox1.Visible = True
+        GroupBox1.Visible = (t <> LinkedData.ExternalDataTypes.None)
         GroupBox1.Text = cmboDataSourceType.Text
         If server Then lblSourcePath.Text = IIf(t = LinkedData.ExternalDataTypes.ODBC_DSN, "DSN", "Server") Else lblSourcePath.Text = "Source Path"
         txSourcePath.Enabled = server
         butFindData.Visible = Not server
-        lblUserId.Visible = server Or t = LinkedData.ExternalDataTypes.ODBC_FileDSN
-        tbUserId.Visible = lblUserId.Visible
-        lblPassword.Visible = lblUserId.Visible
-        tbPassword.Visible = lblUserId.Visible
+        ' Visible reads False until the dialog shows, so each flag is set from these values.
+        Dim table As Boolean = Not (t = LinkedData.ExternalDataTypes.Embedded Or t = LinkedData.ExternalDataTypes.CSV Or t = LinkedData.ExternalDataTypes.Text)
+        lblUserId.Visible = server
+        tbUserId.Visible = server
+        lblPassword.Visible = server
+        tbPassword.Visible = server
         ckIntegrate.Visible = (t = LinkedData.ExternalDataTypes.SQLServer)
         lblDataBaseName.Visible = (t = LinkedData.ExternalDataTypes.SQLServer)
-        txDataBaseName.Visible = lblDataBaseName.Visible
+        txDataBaseName.Visible = (t = LinkedData.ExternalDataTypes.SQLServer)
         btnTesting.Visible = (t = LinkedData.ExternalDataTypes.Oracle Or odbc)
         ckHeaderRow.Visible = (t = LinkedData.ExternalDataTypes.Excel Or t = LinkedData.ExternalDataTypes.CSV Or t = LinkedData.ExternalDataTypes.Text)
         ckTabDelimited.Visible = (t = LinkedData.ExternalDataTypes.Text)
-        lblSourceTable.Visible = Not (t = LinkedData.ExternalDataTypes.Embedded Or t = LinkedData.ExternalDataTypes.CSV Or t = LinkedData.ExternalDataTypes.Text)
-        cmboSourceTable.Visible = lblSourceTable.Visible
+        lblSourceTable.Visible = table
+        cmboSourceTable.Visible = table
         If server Or odbc Then cmboSourceTable.DropDownStyle = ComboBoxStyle.DropDown Else cmboSourceTable.DropDownStyle = ComboBoxStyle.DropDownList
     End Sub
 
@@ -183,6 +185,7 @@ Partial Public Class frmLinkExternalSource
         cmboSourceTable.Items.Clear()
         cmboSourceTable.Text = ""
         ckEmbedData.Checked = False
+        cmboDataSourceType.SelectedIndex = -1
         showLinkedData()
     End Sub
 
