@@ -1,3 +1,7 @@
+' Mono loads its printer list (PrintDocument) and makes forms unsafely from parallel threads: the
+' test classes run one at a time.
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
 Public Class DocumentTests
     <Fact>
     Public Sub RecentListIsNewestFirstWithoutRepeatsAndLimited()
@@ -24,7 +28,7 @@ Public Class DocumentTests
             .units = supportedUnits.inch
             .AtomCanvas1.componentSize = New exactSize(200, 100)
             .AtomCanvas1.labelColor = Color.LightYellow
-            For Each mi As MenuItem In New MenuItem() {.AtomCanvas1.miAAtomText, .AtomCanvas1.miAAtomShapeRectangle, .AtomCanvas1.miAAtomShapeEllipse, .AtomCanvas1.miAAtomLine}
+            For Each mi As MenuItem In New MenuItem() {.AtomCanvas1.miAAtomText, .AtomCanvas1.miAddBarCode, .AtomCanvas1.miAAtomShapeEllipse, .AtomCanvas1.miAAtomLine}
                 mi.PerformClick()
             Next
             .AtomCanvas1.moveSelected(30, 10)
