@@ -32,6 +32,19 @@ Public Class DocumentTests
                 mi.PerformClick()
             Next
             .AtomCanvas1.moveSelected(30, 10)
+            ' The text takes its value from the second column of a linked CSV file.
+            Dim csv As String = IO.Path.Combine(IO.Path.GetTempPath(), "DocumentTests.csv")
+            IO.File.WriteAllText(csv, "Code,Name" & vbLf & "111,Apple" & vbLf & "222,Pear" & vbLf)
+            Dim dataSet As LinkedDataSet = .LabelComponent1.externalDataSet
+            dataSet.AllLinkedData.Add(New LinkedData(dataSet))
+            dataSet(1).setLinkSettings(LinkedData.ExternalDataTypes.CSV, csv, "", "", True, False, "", "", False, False)
+            dataSet(1).linkExternalData(True)
+            With CType(CType(.AtomCanvas1.layeredAtomViews(1), AtomView).AtomBase1, AtomComponent).LinkedDataValues(1)
+                .valueType = linkedValueTypes.linked
+                .mLinkedValueColumn = 1
+                .mtableKey = dataSet(1).LinkedDataID
+            End With
+            .AtomCanvas1.currentLabelNumber = 1
             .LabelComponent1.PrintingLayout.Copies = 3
         End With
         Dim doc As New Xml.XmlDocument
@@ -53,5 +66,7 @@ Public Class DocumentTests
         Assert.Equal(0, third.DesignSpace1.undoListCount)
         Assert.Equal(4, third.DesignSpace1.AtomCanvas1.layeredAtomViews.Count)
         Assert.Equal(canvasXml(first), canvasXml(third))
+        third.DesignSpace1.AtomCanvas1.currentLabelNumber = 2
+        Assert.Equal("Pear", CType(CType(third.DesignSpace1.AtomCanvas1.layeredAtomViews(1), AtomView).AtomBase1, AtomComponent).Value)
     End Sub
 End Class
