@@ -1,6 +1,3 @@
-' Windows Forms and Mono's printer list are not safe across threads, so test classes run one at a time.
-<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
-
 ''' <summary>
 ''' Items added through the canvas menu, edited through their property windows, as the program does.
 ''' </summary>

@@ -1,9 +1,5 @@
 Imports System.Drawing.Printing
 
-' Mono's Windows Forms take one thread at a time: the test classes, which all make controls, run
-' one after another.
-<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
-
 Public Class PrintTests
     ''' <summary>
     ''' Records each label the print run places instead of drawing it.
