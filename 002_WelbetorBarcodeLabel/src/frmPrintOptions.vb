@@ -98,7 +98,9 @@ Partial Public Class frmPrintOptions
                 cmboPrinter.Items.Add(p)
             Next
             cmboPrinter.Text = .PrinterName
-            lblPaperType.Text = .LabelStockDefinition.LabelName
+            With .LabelStockDefinition
+                lblPaperType.Text = .LabelName & " (" & Format(RulerConverter.PointsToUnits(.PaperWidth, mPrintOptions.Units), "0.##") & " x " & Format(RulerConverter.PointsToUnits(.PaperHeight, mPrintOptions.Units), "0.##") & " " & RulerConverter.UnitsName(mPrintOptions.Units) & ")"
+            End With
             ' All rows is offered only with linked data.
             Dim linked As Boolean = .LabelComponent1.externalDataSet.AllLinkedData.Count > 0
             rbAll.Visible = linked
