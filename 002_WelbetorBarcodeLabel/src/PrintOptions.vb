@@ -118,7 +118,10 @@ Public Class PrintOptions
     ''' </summary>
     Public Sub print(Optional ByVal controller As PrintController = Nothing)
         Dim pd As New PrintDocument
-        pd.PrinterSettings.PrinterName = PrinterName
+        ' Mono cannot name a printer that is not installed; such a run goes to the default one.
+        For Each p As String In PrinterSettings.InstalledPrinters
+            If p = PrinterName Then pd.PrinterSettings.PrinterName = p
+        Next
         pd.DocumentName = "Labels"
         ' Pages are the stock's sheet, in hundredths of an inch.
         With LabelStockDefinition
