@@ -1,4 +1,3 @@
-Imports System.Collections.Generic
 Imports System.Drawing.Printing
 Imports Microsoft.Win32
 
