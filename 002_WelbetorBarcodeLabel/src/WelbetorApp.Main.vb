@@ -166,10 +166,7 @@ Partial Public Class WelbetorApp
         fNew.ShowDialog(Me)
         If Not fNew.GoNext Then Return Nothing
         If fNew.rbOpenExistingLabel.Checked Then
-            Dim dlg As New OpenFileDialog
-            dlg.Filter = "Label documents (*.ida)|*.ida|All files (*.*)|*.*"
-            dlg.InitialDirectory = StockDefn.CustomStockDefinitionsFolderName
-            If dlg.ShowDialog(Me) = DialogResult.OK Then openDocument(dlg.FileName)
+            miFileOpen_Click(Me, EventArgs.Empty)
             Return activeDocument
         End If
         Dim doc As New frmMainDocument
