@@ -50,7 +50,11 @@ Partial Public Class Debugger
         ' The log is created on the first message that passes and then kept open for the life of
         ' the process. CreateText overwrites a log left by an earlier run.
         If debugFile Is Nothing Then
+            ' The desktop folder may not exist yet (a new account, or a desktop without one).
+            IO.Directory.CreateDirectory(System.Environment.GetFolderPath(Environment.SpecialFolder.Desktop))
             debugFile = IO.File.CreateText(System.Environment.GetFolderPath(Environment.SpecialFolder.Desktop) + "\" + Application.ProductName + " debug.log")
+            ' Each line reaches the file at once, so the log is complete even when the program ends abruptly.
+            debugFile.AutoFlush = True
         End If
         debugFile.WriteLine(CStr(level) + "-" + mesg)
     End Sub
