@@ -259,6 +259,7 @@ Partial Public Class Debugger
     ''' </summary>
     Public Shared Function writeErrorOut(ByVal report As String) As Boolean
         Try
+            IO.Directory.CreateDirectory(System.Environment.GetFolderPath(Environment.SpecialFolder.Desktop))
             IO.File.AppendAllText(System.Environment.GetFolderPath(Environment.SpecialFolder.Desktop) + "\" + Application.ProductName + " error.log", report + Chr(13) + Chr(10))
             Return True
         Catch ex As Exception
