@@ -56,10 +56,10 @@ Partial Public Class AtomText
         Dim sf As New StringFormat(StringFormat.GenericTypographic)
         sf.FormatFlags = sf.FormatFlags Or StringFormatFlags.NoWrap
         ' Each line is placed from a point on the box's top edge, which Mono lays out whatever the
-        ' box's height. Mono misplaces text under a translation unless the page unit is pixels, so
-        ' the box is laid out in pixels.
-        g.PageUnit = GraphicsUnit.Pixel
-        Dim box As RectangleF = AtomDrawing.turnedBox(g, Me, xOffset, yOffset, g.DpiX / 72, g.DpiY / 72)
+        ' box's height. Mono takes a string's own origin in device units whatever the page unit
+        ' (a pixel on screen, a point on paper), so the origin goes into the translation and the
+        ' string is drawn at 0, 0.
+        Dim box As RectangleF = AtomDrawing.turnedBox(g, Me, xOffset, yOffset)
         Dim origin As New PointF(box.X, box.Y)
         Select Case Justification
             Case TextJustificationTypes.Center
@@ -70,7 +70,8 @@ Partial Public Class AtomText
                 origin.X = box.Right
         End Select
         Dim brush As New SolidBrush(FontColor)
-        g.DrawString(s, mFont, brush, origin, sf)
+        g.TranslateTransform(origin.X, origin.Y)
+        g.DrawString(s, mFont, brush, 0, 0, sf)
         brush.Dispose()
         sf.Dispose()
         g.Restore(state)
@@ -1150,13 +1151,12 @@ Friend Module AtomDrawing
 
     ''' <summary>
     ''' Turns g about the item's centre by its angle (clockwise, as the engine turns barcodes) and returns the item's box
-    ''' in the turned space: at 90 and 270 degrees its width and height trade places. Offsets are
-    ''' in points; unitsX and unitsY are g's page units a point.
+    ''' in the turned space: at 90 and 270 degrees its width and height trade places.
     ''' </summary>
-    Friend Function turnedBox(ByVal g As Graphics, ByVal item As AtomBase, ByVal xOffset As Single, ByVal yOffset As Single, Optional ByVal unitsX As Single = 1, Optional ByVal unitsY As Single = 1) As RectangleF
-        Dim w As Single = item.componentWidth * unitsX, h As Single = item.componentHeight * unitsY
+    Friend Function turnedBox(ByVal g As Graphics, ByVal item As AtomBase, ByVal xOffset As Single, ByVal yOffset As Single) As RectangleF
+        Dim w As Single = item.componentWidth, h As Single = item.componentHeight
         Dim angle As RotationAngles = item.Angle(False)
-        g.TranslateTransform(xOffset * unitsX + w / 2, yOffset * unitsY + h / 2)
+        g.TranslateTransform(xOffset + w / 2, yOffset + h / 2)
         g.RotateTransform(CSng(angle))
         If angle = RotationAngles._90 Or angle = RotationAngles._270 Then
             Dim t As Single = w

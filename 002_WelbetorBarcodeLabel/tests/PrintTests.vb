@@ -1,4 +1,5 @@
 Imports System.Drawing.Printing
+Imports System.Text.RegularExpressions
 
 Public Class PrintTests
     ''' <summary>
@@ -69,6 +70,45 @@ Public Class PrintTests
         run.print(preview)
         Assert.Equal(expected, run.placed)
         Assert.Equal(expected.Split("/"c).Length, preview.GetPreviewPageInfo().Length)
+    End Sub
+
+    ''' <summary>
+    ''' Prints to a PostScript file on the printer's graphics instead of to the queue.
+    ''' </summary>
+    Private Class ToFileController
+        Inherits StandardPrintController
+        Public ReadOnly path As String = IO.Path.Combine(IO.Path.GetTempPath(), "PrintTests.ps")
+
+        Public Overrides Sub OnStartPrint(ByVal document As PrintDocument, ByVal e As PrintEventArgs)
+            document.PrinterSettings.PrintToFile = True
+            document.PrinterSettings.PrintFileName = path
+            MyBase.OnStartPrint(document, e)
+        End Sub
+    End Class
+
+    ''' <summary>
+    ''' On Mono's printer a string's own origin is taken in device units, which are not the page
+    ''' unit: a text item and a rectangle at the same corner must print at the same corner.
+    ''' </summary>
+    <Fact>
+    Public Sub TextPrintsWhereARectangleAtItsCornerPrints()
+        Dim doc As New frmMainDocument
+        With doc.DesignSpace1.AtomCanvas1
+            .componentSize = New exactSize(200, 100)
+            For Each mi As MenuItem In New MenuItem() {.miAAtomText, .miAAtomShapeRectangle}
+                mi.PerformClick()
+                CType(.selectedAtomViews()(1), AtomView).AtomBase1.componentLocation = New exactPoint(80, 40)
+            Next
+        End With
+        Dim controller As New ToFileController
+        doc.DesignSpace1.LabelComponent1.PrintingLayout.PrintRange = printRangeTypes.current
+        doc.DesignSpace1.LabelComponent1.PrintingLayout.print(controller)
+        ' cairo writes "x y w h re" for the rectangle and "... x y Tm" for the text's baseline.
+        Dim ps As String = IO.File.ReadAllText(controller.path)
+        Dim rect As Match = Regex.Match(ps, "([\d.]+) ([\d.]+) [\d.]+ [\d.]+ re ")
+        Dim text As Match = Regex.Match(ps, "([\d.]+) ([\d.]+) Tm\n")
+        Assert.InRange(CSng(text.Groups(1).Value), CSng(rect.Groups(1).Value) - 1, CSng(rect.Groups(1).Value) + 1)
+        Assert.InRange(CSng(text.Groups(2).Value), CSng(rect.Groups(2).Value), CSng(rect.Groups(2).Value) + 20)
     End Sub
 
     <Fact>
