@@ -575,8 +575,13 @@ Public Class AtomView
         End If
     End Sub
 
+    ''' <summary>
+    ''' The press of the double click started a drag whose release the property window takes, so
+    ''' the drag ends here; else the next release moves the item by the mouse's travel.
+    ''' </summary>
     Private Sub AtomBase1_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles AtomBase1.DoubleClick
         If getCanvas() Is Nothing OrElse AtomBase1 Is getCanvas() Then Exit Sub
+        mdragmode = False
         AtomBase1.showPropertyWindow()
     End Sub
 #End Region
