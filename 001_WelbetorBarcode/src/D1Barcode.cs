@@ -129,9 +129,14 @@ namespace Welbetor.Barcode
 							g.FillRectangle(ink, pos, bars[i] == 'S' ? barH * 0.6f : 0, ew, bars[i] == 'S' ? barH * 0.4f : barH);
 						pos += ew;
 					}
+					// Mono takes a string's own position in device units whatever the page unit (a point
+					// on paper), so the caption's centre goes into the transform.
 					if (textH > 0)
 						using (StringFormat f = new StringFormat { Alignment = StringAlignment.Center })
-							g.DrawString(caption, Font, ink, new RectangleF(0, barH, w, textH), f);
+						{
+							g.TranslateTransform(w / 2, barH);
+							g.DrawString(caption, Font, ink, 0, 0, f);
+						}
 				}
 				g.Restore(state);
 			}
