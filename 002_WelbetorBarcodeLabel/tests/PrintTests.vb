@@ -88,17 +88,22 @@ Public Class PrintTests
 
     ''' <summary>
     ''' On Mono's printer a string's own origin is taken in device units, which are not the page
-    ''' unit: a text item and a rectangle at the same corner must print at the same corner.
+    ''' unit: a text item and a rectangle at the same corner must print at the same corner, and a
+    ''' barcode's caption under its bars.
     ''' </summary>
     <Fact>
     Public Sub TextPrintsWhereARectangleAtItsCornerPrints()
         Dim doc As New frmMainDocument
         With doc.DesignSpace1.AtomCanvas1
             .componentSize = New exactSize(200, 100)
-            For Each mi As MenuItem In New MenuItem() {.miAAtomText, .miAAtomShapeRectangle}
+            For Each mi As MenuItem In New MenuItem() {.miAAtomText, .miAAtomShapeRectangle, .miAddBarCode}
                 mi.PerformClick()
                 CType(.selectedAtomViews()(1), AtomView).AtomBase1.componentLocation = New exactPoint(80, 40)
             Next
+            Dim b As AtomBarcode = CType(CType(.selectedAtomViews()(1), AtomView).AtomBase1, AtomBarcode)
+            b.SymbologyID = Welbetor.Barcode.enumBarType.Code39
+            b.LinkedDataValues(1).mStandardValue = "A1"
+            b.validateSettings()
         End With
         Dim controller As New ToFileController
         doc.DesignSpace1.LabelComponent1.PrintingLayout.PrintRange = printRangeTypes.current
@@ -106,9 +111,11 @@ Public Class PrintTests
         ' cairo writes "x y w h re" for the rectangle and "... x y Tm" for the text's baseline.
         Dim ps As String = IO.File.ReadAllText(controller.path)
         Dim rect As Match = Regex.Match(ps, "([\d.]+) ([\d.]+) [\d.]+ [\d.]+ re ")
-        Dim text As Match = Regex.Match(ps, "([\d.]+) ([\d.]+) Tm\n")
-        Assert.InRange(CSng(text.Groups(1).Value), CSng(rect.Groups(1).Value) - 1, CSng(rect.Groups(1).Value) + 1)
-        Assert.InRange(CSng(text.Groups(2).Value), CSng(rect.Groups(2).Value), CSng(rect.Groups(2).Value) + 20)
+        Dim text As MatchCollection = Regex.Matches(ps, "([\d.]+) ([\d.]+) Tm\n")
+        Assert.InRange(CSng(text(0).Groups(1).Value), CSng(rect.Groups(1).Value) - 1, CSng(rect.Groups(1).Value) + 1)
+        Assert.InRange(CSng(text(0).Groups(2).Value), CSng(rect.Groups(2).Value), CSng(rect.Groups(2).Value) + 20)
+        Assert.InRange(CSng(text(1).Groups(1).Value), CSng(rect.Groups(1).Value), CSng(rect.Groups(1).Value) + 80)
+        Assert.InRange(CSng(text(1).Groups(2).Value), CSng(rect.Groups(2).Value) + 28, CSng(rect.Groups(2).Value) + 50)
     End Sub
 
     <Fact>
