@@ -76,7 +76,7 @@ namespace Welbetor.Barcode
 
 		/// <summary>
 		/// A metafile framed to the barcode's pixel size on the screen, which also becomes the Size.
-		/// Data the symbology cannot encode gives a blank frame of one pixel.
+		/// With nothing to draw (no symbology, or data it cannot encode) the frame keeps the current Size.
 		/// </summary>
 		public Metafile CreateMetaFile()
 		{
@@ -85,7 +85,7 @@ namespace Welbetor.Barcode
 			catch (ArgumentException) { bars = ""; }
 			using (Graphics screen = Graphics.FromHwnd(IntPtr.Zero))
 			{
-				SizeF s = bars.Length == 0 ? new SizeF(1, 1) : Render(null, Point.Empty, bars, caption, screen.DpiX, screen.DpiY);
+				SizeF s = bars.Length == 0 ? (SizeF)Size : Render(null, Point.Empty, bars, caption, screen.DpiX, screen.DpiY);
 				Size = new Size(Math.Max(1, (int)Math.Ceiling(s.Width - 0.01f)), Math.Max(1, (int)Math.Ceiling(s.Height - 0.01f)));
 				IntPtr hdc = screen.GetHdc();
 				Metafile mf;
