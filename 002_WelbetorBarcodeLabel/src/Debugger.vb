@@ -250,23 +250,24 @@ Partial Public Class Debugger
     End Sub
 
     ''' <summary>
-    ''' Builds the text report: application, OS and framework details, then the error and its stack
-    ''' trace, with dashed separator lines. errNumber is "none" for errors raised inside the
-    ''' reporter itself.
-    ''' </summary>
-    ''' <summary>
     ''' Appends the report to the error log beside the debug log; True when it was written.
     ''' </summary>
     Public Shared Function writeErrorOut(ByVal report As String) As Boolean
         Try
-            IO.Directory.CreateDirectory(System.Environment.GetFolderPath(Environment.SpecialFolder.Desktop))
-            IO.File.AppendAllText(System.Environment.GetFolderPath(Environment.SpecialFolder.Desktop) + "\" + Application.ProductName + " error.log", report + Chr(13) + Chr(10))
+            Dim folder As String = System.Environment.GetFolderPath(Environment.SpecialFolder.Desktop)
+            IO.Directory.CreateDirectory(folder)
+            IO.File.AppendAllText(folder + "\" + Application.ProductName + " error.log", report + Chr(13) + Chr(10))
             Return True
         Catch ex As Exception
             Return False
         End Try
     End Function
 
+    ''' <summary>
+    ''' Builds the text report: application, OS and framework details, then the error and its stack
+    ''' trace, with dashed separator lines. errNumber is "none" for errors raised inside the
+    ''' reporter itself.
+    ''' </summary>
     Private Shared Function produceErrorMessage(ByVal e As Exception, ByVal errNumber As String, ByVal MethodName As String) As String
         Dim typeFileVer As AssemblyFileVersionAttribute
 

@@ -122,10 +122,6 @@ Partial Public Class WelbetorApp
     End Sub
 
     ''' <summary>
-    ''' This writes a machine-wide setting, so it needs administrator rights like the
-    ''' registration above.
-    ''' </summary>
-    ''' <summary>
     ''' True when the user is an administrator (root on Mono).
     ''' </summary>
     Public Shared Function isAdmin() As Boolean
@@ -133,6 +129,10 @@ Partial Public Class WelbetorApp
         Return principal.IsInRole(System.Security.Principal.WindowsBuiltInRole.Administrator)
     End Function
 
+    ''' <summary>
+    ''' This writes a machine-wide setting, so it needs administrator rights like the
+    ''' registration above.
+    ''' </summary>
     Public Shared Sub verifyNetworkAccessToCHMFiles()
         Try
             'This is the key of interest for compiled html help files
