@@ -741,9 +741,9 @@ Partial Public Class AtomCanvas
             bottomAtomView = layer
             av.SendToBack()
             renumberLayers()
+            Me.metaFileValid = False
+            Me.validateSettings(True)
         End If
-        Me.metaFileValid = False
-        Me.validateSettings(True)
     End Sub
 
     Private Function newAtom(ByVal nodeName As String) As AtomBase
@@ -1026,7 +1026,7 @@ Partial Public Class AtomCanvas
         node.SetAttribute("Color", CStr(labelColor.ToArgb))
         node.SetAttribute("Units", CStr(CInt(Units)))
         For Each av As AtomView In layeredAtomViews
-            node.AppendChild(av.AtomBase1.getSerializeNode(node, copying))
+            av.AtomBase1.getSerializeNode(node, copying)
         Next
         Return node
     End Function

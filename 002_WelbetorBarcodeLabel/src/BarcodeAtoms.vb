@@ -1117,8 +1117,8 @@ Partial Public Class AtomImage
 
 End Class
 ''' <summary>
-''' Shared steps of the items' drawSelf: offsets arrive in the caller's page unit, items draw in
-''' points.
+''' Shared steps of the items' drawSelf: offsets arrive in the caller's page unit (points, display
+''' units or pixels, as AtomBarcode.drawSelf takes them), items draw in points.
 ''' </summary>
 Friend Module AtomDrawing
     ''' <summary>
@@ -1131,15 +1131,6 @@ Friend Module AtomDrawing
             Case GraphicsUnit.Display
                 xOffset = RulerConverter.UnitsToPoints(xOffset, supportedUnits.display)
                 yOffset = RulerConverter.UnitsToPoints(yOffset, supportedUnits.display)
-            Case GraphicsUnit.Inch
-                xOffset *= 72
-                yOffset *= 72
-            Case GraphicsUnit.Millimeter
-                xOffset = xOffset * 72 / 25.4F
-                yOffset = yOffset * 72 / 25.4F
-            Case GraphicsUnit.Document
-                xOffset = xOffset * 72 / 300
-                yOffset = yOffset * 72 / 300
             Case GraphicsUnit.Point
             Case Else
                 xOffset = RulerConverter.UnitsToPoints(xOffset / g.DpiX, supportedUnits.inch)

@@ -102,12 +102,12 @@ Partial Public Class DrawingPanel
         Dim root As System.Xml.XmlElement = doc.CreateElement(NodeName)
         parentNode.AppendChild(root)
         root.SetAttribute("Units", CStr(CInt(units)))
-        root.AppendChild(LabelComponent1.externalDataSet.getSerializeNode(root))
+        LabelComponent1.externalDataSet.getSerializeNode(root)
         Dim canvasDoc As New System.Xml.XmlDocument
         LabelComponent1.AtomCanvas1.getSerializeNode(canvasDoc, False)
         Dim encrypto As New SymmetricEncrypt
         root.AppendChild(doc.CreateElement(LabelComponent1.AtomCanvas1.BuddyNodeName)).InnerText = encrypto.Encrypto(canvasDoc.OuterXml)
-        root.AppendChild(LabelComponent1.PrintingLayout.getSerializeNode(root))
+        LabelComponent1.PrintingLayout.getSerializeNode(root)
         Return root
     End Function
 

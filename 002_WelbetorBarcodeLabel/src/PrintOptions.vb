@@ -107,7 +107,7 @@ Public Class PrintOptions
                 row = cell Mod .RowsPerPage
                 col = cell \ .RowsPerPage
             End If
-            Return New RectangleF(.LeftMargin + col * (.LabelWidth + .HorizontalSpacing), .TopMargin + row * (.LabelHeight + .VerticalSpacing), .LabelWidth, .LabelHeight)
+            Return .labelRectangle(row, col)
         End With
     End Function
 

@@ -72,6 +72,13 @@ Public Class StockDefn
         Return System.Windows.Forms.DialogResult.OK
     End Function
 
+    ''' <summary>
+    ''' The label in that row and column of the sheet, in points from the paper's top left corner.
+    ''' </summary>
+    Public Function labelRectangle(ByVal row As Integer, ByVal col As Integer) As Drawing.RectangleF
+        Return New Drawing.RectangleF(LeftMargin + col * (LabelWidth + HorizontalSpacing), TopMargin + row * (LabelHeight + VerticalSpacing), LabelWidth, LabelHeight)
+    End Function
+
     Public Sub Clone(ByVal other As StockDefn)
         For Each f As Reflection.FieldInfo In GetType(StockDefn).GetFields(Reflection.BindingFlags.Public Or Reflection.BindingFlags.Instance)
             f.SetValue(Me, f.GetValue(other))

@@ -238,12 +238,10 @@ Partial Public Class WelbetorApp
 #Region "Edit and Insert"
     Private Sub miEditUndo_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles miEditUndo.Click
         If activeDocument IsNot Nothing Then activeDocument.DesignSpace1.AtomCanvas1.undo()
-        updateUndoRedo()
     End Sub
 
     Private Sub miEditRedo_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles miEditRedo.Click
         If activeDocument IsNot Nothing Then activeDocument.DesignSpace1.AtomCanvas1.redo()
-        updateUndoRedo()
     End Sub
 
     ''' <summary>

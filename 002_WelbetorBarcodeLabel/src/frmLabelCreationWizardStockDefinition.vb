@@ -140,8 +140,8 @@ ShowPreviewDetailsError:
                 g.DrawRectangle(marginPen, .LeftMargin, .TopMargin, .PaperWidth - .LeftMargin - .RightMargin, .PaperHeight - .TopMargin - .BottomMargin)
                 For r As Integer = 0 To .RowsPerPage - 1
                     For c As Integer = 0 To .ColsPerPage - 1
-                        Dim x As Single = .LeftMargin + c * (.LabelWidth + .HorizontalSpacing)
-                        Dim y As Single = .TopMargin + r * (.LabelHeight + .VerticalSpacing)
+                        Dim cell As RectangleF = .labelRectangle(r, c)
+                        Dim x As Single = cell.X, y As Single = cell.Y
                         g.FillRectangle(Brushes.LightSteelBlue, x, y, .LabelWidth, .LabelHeight)
                         g.DrawRectangle(thin, x, y, .LabelWidth, .LabelHeight)
                         If showHGaps And c < .ColsPerPage - 1 Then g.FillRectangle(Brushes.Red, x + .LabelWidth, y, .HorizontalSpacing, .LabelHeight)

@@ -58,7 +58,7 @@ Partial Public Class frmPrintOptions
     ''' marked with its label number.
     ''' </summary>
     Public Sub updateExample()
-        If mPrintOptions Is Nothing Then Exit Sub
+        If mExample Is Nothing Then Exit Sub
         storeChoices(mExample)
         Dim s As StockDefn = mExample.LabelStockDefinition
         mBackGroundBMP = New System.Drawing.Bitmap(pbExample.ClientSize.Width, pbExample.ClientSize.Height)
@@ -92,7 +92,6 @@ Partial Public Class frmPrintOptions
         mPrintOptions = options
         ' Print closes the form itself, once the range has passed its check.
         butPrint.DialogResult = DialogResult.None
-        mExample = New PrintOptions(options.LabelComponent1, options.LabelStockDefinition, Nothing)
         With mPrintOptions
             For Each p As String In System.Drawing.Printing.PrinterSettings.InstalledPrinters
                 cmboPrinter.Items.Add(p)
@@ -139,6 +138,8 @@ Partial Public Class frmPrintOptions
             nudLabelsToPrintPerPage.Value = IIf(.LabelsPerPage > 0, Math.Min(.LabelsPerPage, cells), cells)
             nudFirstLabelPositionToPrintOn.Value = Math.Min(.FirstLabelPosition, cells)
         End With
+        ' Made last, so the example is drawn once the choices are all in place.
+        mExample = New PrintOptions(options.LabelComponent1, options.LabelStockDefinition, Nothing)
         nudFirstLabelPositionToPrintOn_ValueChanged(Nothing, Nothing)
         rbRange_Click(Nothing, Nothing)
     End Sub
