@@ -556,7 +556,7 @@ Partial Public Class AtomCanvas
                 removeView(av)
                 Return New Object() {actionTypes.canvasRemoveAtomView, av, Nothing}
             Case actionTypes.canvasRemoveAtomView
-                putView(av)
+                placeView(putView(av))
                 Return New Object() {actionTypes.canvasAddAtomView, av, Nothing}
             Case Else
                 Dim now As System.Xml.XmlNode = av.AtomBase1.getSerializeNode(New System.Xml.XmlDocument().CreateElement("State"), False)
@@ -619,16 +619,23 @@ Partial Public Class AtomCanvas
         mZoomRatio = zoom
         Me.componentSize = New exactSize(Me.componentWidth, Me.componentHeight)
         For Each av As AtomView In containedAtomViews()
-            With av.AtomBase1
-                .componentSize = New exactSize(.componentWidth, .componentHeight)
-                .componentLocation = New exactPoint(.componentLeft, .componentTop)
-                .metaFileValid = False
-            End With
-            If av.isLine Then av.verifyStartEndPointsofLine(av.angle)
+            placeView(av)
         Next
         zooming = False
         Me.updateBackground()
         Me.validateSettings(True)
+    End Sub
+
+    ''' <summary>
+    ''' A view is re-sized and re-placed from its item's exact point values at the canvas's zoom.
+    ''' </summary>
+    Private Sub placeView(ByVal av As AtomView)
+        With av.AtomBase1
+            .componentSize = New exactSize(.componentWidth, .componentHeight)
+            .componentLocation = New exactPoint(.componentLeft, .componentTop)
+            .metaFileValid = False
+        End With
+        If av.isLine Then av.verifyStartEndPointsofLine(av.angle)
     End Sub
 
 #Region "Items"
@@ -694,6 +701,8 @@ Partial Public Class AtomCanvas
         av.Selected = False
         unlinkLayer(av)
         Me.Controls.Remove(av)
+        ' The removed view may have held the focus; the canvas takes it, so the shortcuts still run.
+        Me.Focus()
         renumberLayers()
         Me.metaFileValid = False
         Me.validateSettings(True)

@@ -416,6 +416,8 @@ continueLoop:
     Public Overrides WriteOnly Property setSerializeNode() As System.Xml.XmlNode
         Set(ByVal Value As System.Xml.XmlNode)
             MyBase.setSerializeNode = Value
+            ' A state put back by undo or redo ends the run of typing, so the next key saves again.
+            appendMode = False
             Dim el As System.Xml.XmlElement = CType(Value, System.Xml.XmlElement)
             If Not el.HasAttribute("FontName") Then Return
             mFont = New Font(el.GetAttribute("FontName"), Xml.XmlConvert.ToSingle(el.GetAttribute("FontSize")), CType(CInt(el.GetAttribute("FontStyle")), FontStyle))
@@ -989,8 +991,9 @@ Partial Public Class AtomImage
     Public Sub New()
         MyBase.New()
         InitializeComponent()
-        ' The picture is drawn by drawSelf; the box only takes the double-click over the whole item.
-        Me.PictureBox1.Dock = DockStyle.Fill
+        ' The picture is drawn by drawSelf, so the box stays hidden and the item itself takes the
+        ' mouse (select, drag, double-click), as the other items do.
+        Me.PictureBox1.Visible = False
         Me.PictureBox1.BackColor = Color.Transparent
         AddHandler PictureBox1.DoubleClick, AddressOf PictureBox1_DoubleClick
     End Sub

@@ -15,8 +15,8 @@ Partial Public Class WelbetorApp
     Friend WithEvents miFilePrint As MenuItem
     Friend WithEvents miFilePrinterSetup As MenuItem
     Friend WithEvents miFileExit As MenuItem
-    Friend WithEvents miEditUndo As MenuItem
-    Friend WithEvents miEditRedo As MenuItem
+    Friend WithEvents miEditUndo As CopiedMenuItem
+    Friend WithEvents miEditRedo As CopiedMenuItem
     Friend WithEvents miInsertText As MenuItem
     Friend WithEvents miInsertImage As MenuItem
     Friend WithEvents miInsertBarcode As MenuItem
@@ -77,8 +77,8 @@ Partial Public Class WelbetorApp
         miFilePrinterSetup = New MenuItem("Printer Set&up...")
         miFileExit = New MenuItem("E&xit")
         miFile = New MenuItem("&File", New MenuItem() {miFileNew, miFileOpen, miFileSave, miFileSaveAs, New MenuItem("-"), miFileRecent, New MenuItem("-"), miFileExportImage, miFilePrint, miFilePrinterSetup, New MenuItem("-"), miFileExit})
-        miEditUndo = New MenuItem("&Undo", Nothing, Shortcut.CtrlZ)
-        miEditRedo = New MenuItem("&Redo", Nothing, Shortcut.CtrlY)
+        miEditUndo = New CopiedMenuItem("&Undo", Shortcut.CtrlZ)
+        miEditRedo = New CopiedMenuItem("&Redo", Shortcut.CtrlY)
         miInsertText = New MenuItem("&Text")
         miInsertImage = New MenuItem("&Image")
         miInsertBarcode = New MenuItem("&Barcode")
@@ -120,6 +120,45 @@ Partial Public Class WelbetorApp
         End Get
     End Property
 
+    ''' <summary>
+    ''' True for the menu item or for its copy: while a document is maximised, Mono shows a copy of
+    ''' the menu, made once, whose items raise the same handlers.
+    ''' </summary>
+    Private Shared Function isItem(ByVal sender As Object, ByVal item As MenuItem) As Boolean
+        Return CType(sender, MenuItem).Text = item.Text
+    End Function
+
+    ''' <summary>
+    ''' A menu item whose copies are enabled with it, so Mono's copy of the menu does not keep the
+    ''' state it had when it was made.
+    ''' </summary>
+    Friend Class CopiedMenuItem
+        Inherits MenuItem
+        Private ReadOnly copies As List(Of MenuItem)
+
+        Public Sub New(ByVal text As String, ByVal shortcut As Shortcut)
+            Me.New(text, shortcut, New List(Of MenuItem))
+        End Sub
+
+        Private Sub New(ByVal text As String, ByVal shortcut As Shortcut, ByVal copies As List(Of MenuItem))
+            MyBase.New(text, Nothing, shortcut)
+            Me.copies = copies
+            copies.Add(Me)
+        End Sub
+
+        Public Overrides Function CloneMenu() As MenuItem
+            Dim copy As New CopiedMenuItem(Text, Shortcut, copies)
+            copy.CloneMenu(Me)
+            Return copy
+        End Function
+
+        Public Sub enable(ByVal value As Boolean)
+            For Each item As MenuItem In copies
+                item.Enabled = value
+            Next
+        End Sub
+    End Class
+
     Public Sub setStatusMessage(ByVal message As String)
         StatusBar1.Text = message
     End Sub
@@ -129,8 +168,8 @@ Partial Public Class WelbetorApp
     ''' </summary>
     Public Sub updateUndoRedo()
         Dim doc As frmMainDocument = activeDocument
-        miEditUndo.Enabled = doc IsNot Nothing AndAlso doc.DesignSpace1.undoListCount > 0
-        miEditRedo.Enabled = doc IsNot Nothing AndAlso doc.DesignSpace1.redoListCount > 0
+        miEditUndo.enable(doc IsNot Nothing AndAlso doc.DesignSpace1.undoListCount > 0)
+        miEditRedo.enable(doc IsNot Nothing AndAlso doc.DesignSpace1.redoListCount > 0)
     End Sub
 
     Private Function showDocument(ByVal doc As frmMainDocument) As frmMainDocument
@@ -200,12 +239,17 @@ Partial Public Class WelbetorApp
         If activeDocument IsNot Nothing Then activeDocument.saveAs()
     End Sub
 
+    ''' <summary>
+    ''' Fills the Recent Files of the File menu shown, which is Mono's copy while a document is
+    ''' maximised.
+    ''' </summary>
     Private Sub miFile_Popup(ByVal sender As Object, ByVal e As System.EventArgs) Handles miFile.Popup
-        miFileRecent.MenuItems.Clear()
+        Dim recent As MenuItem = CType(sender, MenuItem).MenuItems(miFileRecent.Index)
+        recent.MenuItems.Clear()
         For Each path As String In RecentFiles.getRecentFiles()
-            AddHandler miFileRecent.MenuItems.Add(path).Click, AddressOf miFileRecentDocument_Click
+            AddHandler recent.MenuItems.Add(path).Click, AddressOf miFileRecentDocument_Click
         Next
-        miFileRecent.Enabled = miFileRecent.MenuItems.Count > 0
+        recent.Enabled = recent.MenuItems.Count > 0
     End Sub
 
     Private Sub miFileRecentDocument_Click(ByVal sender As Object, ByVal e As System.EventArgs)
@@ -250,12 +294,12 @@ Partial Public Class WelbetorApp
     Private Sub miInsert_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles miInsertText.Click, miInsertImage.Click, miInsertBarcode.Click, miInsertRectangle.Click, miInsertEllipse.Click, miInsertLine.Click
         If activeDocument Is Nothing Then Exit Sub
         With activeDocument.DesignSpace1.AtomCanvas1
-            If sender Is miInsertText Then .miAAtomText.PerformClick()
-            If sender Is miInsertImage Then .miAAtomImage.PerformClick()
-            If sender Is miInsertBarcode Then .miAddBarCode.PerformClick()
-            If sender Is miInsertRectangle Then .miAAtomShapeRectangle.PerformClick()
-            If sender Is miInsertEllipse Then .miAAtomShapeEllipse.PerformClick()
-            If sender Is miInsertLine Then .miAAtomLine.PerformClick()
+            If isItem(sender, miInsertText) Then .miAAtomText.PerformClick()
+            If isItem(sender, miInsertImage) Then .miAAtomImage.PerformClick()
+            If isItem(sender, miInsertBarcode) Then .miAddBarCode.PerformClick()
+            If isItem(sender, miInsertRectangle) Then .miAAtomShapeRectangle.PerformClick()
+            If isItem(sender, miInsertEllipse) Then .miAAtomShapeEllipse.PerformClick()
+            If isItem(sender, miInsertLine) Then .miAAtomLine.PerformClick()
         End With
     End Sub
 #End Region
@@ -278,7 +322,7 @@ Partial Public Class WelbetorApp
         With activeDocument.DesignSpace1.AtomCanvas1
             Dim rows As Integer = 1
             If .externalDataSet.AllLinkedData.Count > 0 Then rows = .externalData().numberofRows
-            Dim n As Integer = .currentLabelNumber + IIf(sender Is miDataNextLabel, 1, -1)
+            Dim n As Integer = .currentLabelNumber + IIf(isItem(sender, miDataNextLabel), 1, -1)
             If n >= 1 And n <= rows Then .currentLabelNumber = n
         End With
     End Sub
@@ -288,7 +332,7 @@ Partial Public Class WelbetorApp
     Private Sub miViewZoom_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles miViewZoomIn.Click, miViewZoomOut.Click
         If activeDocument Is Nothing Then Exit Sub
         With activeDocument.DesignSpace1
-            If sender Is miViewZoomIn Then .Zoom = .Zoom * 2 Else .Zoom = .Zoom / 2
+            If isItem(sender, miViewZoomIn) Then .Zoom = .Zoom * 2 Else .Zoom = .Zoom / 2
         End With
     End Sub
 
@@ -296,7 +340,7 @@ Partial Public Class WelbetorApp
         If activeDocument Is Nothing Then Exit Sub
         With activeDocument.DesignSpace1.AtomCanvas1
             .showGridLines = Not .showGridLines
-            miViewGridLines.Checked = .showGridLines
+            CType(sender, MenuItem).Checked = .showGridLines
         End With
     End Sub
 

@@ -78,16 +78,48 @@ Public Class DesignSurfaceTests
         Assert.Equal(0, canvas.containedAtomViews.Count)
     End Sub
 
+    <Fact>
+    Public Sub AViewPutBackByUndoAfterAZoomTakesTheZoom()
+        Dim canvas As AtomCanvas = newCanvas()
+        Dim v As AtomView = add(canvas, canvas.miAAtomShapeRectangle)
+        Dim size1 As Size = v.Size, place1 As Point = v.Location
+        v.miDelete.PerformClick()
+        canvas.DesignSpaceParent.Zoom = 2
+        canvas.undo()
+        Dim h As Integer = v.ldd.Width
+        Assert.InRange(v.Width, 2 * (size1.Width - 2 * h) + 2 * h - 1, 2 * (size1.Width - 2 * h) + 2 * h + 1)
+        Assert.InRange(v.Left, 2 * (place1.X + h) - h - 1, 2 * (place1.X + h) - h + 1)
+    End Sub
+
+    <Fact>
+    Public Sub TypingAfterAnUndoIsUndoneOnItsOwn()
+        Dim canvas As AtomCanvas = newCanvas()
+        Dim t As AtomText = CType(add(canvas, canvas.miAAtomText).AtomBase1, AtomText)
+        Dim keyDown As MethodInfo = GetType(Control).GetMethod("OnKeyDown", BindingFlags.NonPublic Or BindingFlags.Instance)
+        keyDown.Invoke(t, New Object() {New KeyEventArgs(Keys.A)})
+        canvas.undo()
+        keyDown.Invoke(t, New Object() {New KeyEventArgs(Keys.K)})
+        Assert.Equal("k", t.Value)
+        canvas.undo()
+        Assert.Equal("Text", t.Value)
+        Assert.Equal(1, canvas.containedAtomViews.Count)
+    End Sub
+
+    ''' <summary>
+    ''' The setter is 100 x 60 points and the other item 40 x 20, so each edge and centre differs.
+    ''' </summary>
     <Theory>
     <InlineData("miAlignHorizontalTop", 100, 0)>
-    <InlineData("miAlignHorizontalBottom", 100, 0)>
+    <InlineData("miAlignHorizontalBottom", 100, 40)>
     <InlineData("miAlignVerticalLeft", 0, 100)>
-    <InlineData("miAlignVerticalRight", 0, 100)>
-    <InlineData("miAlignCenter", 0, 0)>
+    <InlineData("miAlignVerticalRight", 60, 100)>
+    <InlineData("miAlignCenter", 30, 20)>
     Public Sub AlignMovesTheSelectionToTheSetter(ByVal menu As String, ByVal expectLeftGap As Single, ByVal expectTopGap As Single)
         Dim canvas As AtomCanvas = newCanvas()
         Dim setter As AtomBase = add(canvas, canvas.miAAtomShapeRectangle).AtomBase1
         Dim other As AtomBase = add(canvas, canvas.miAAtomShapeRectangle).AtomBase1
+        setter.componentSize = New exactSize(100, 60)
+        other.componentSize = New exactSize(40, 20)
         other.componentLocation = New exactPoint(setter.componentLeft + 100, setter.componentTop + 100)
         setter.ParentAtomView.Selected = True
         Assert.True(setter.ParentAtomView.setter)
