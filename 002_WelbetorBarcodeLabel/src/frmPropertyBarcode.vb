@@ -20,10 +20,11 @@ Partial Public Class frmPropertyBarcode
 		End If
 		
 		' The barcode pages are made the first time, on the item's own engine, and join this
-		' window's pages.
+		' window's pages. The Position/Value page stays out: the base page holds the place, size
+		' and angle, and the Value page the value.
 		If mBarcodeForm Is Nothing AndAlso myAtomBase IsNot Nothing Then
 			mBarcodeForm = New frmBarcodeProperties(CType(myAtomBase, AtomBarcode).BarCode, False)
-			For Each page As TabPage In New TabPage() {mBarcodeForm.EncodingTabPage, mBarcodeForm.SizeTabPage, mBarcodeForm.TextTabPage, mBarcodeForm.ColorTabPage, mBarcodeForm.PositionValueTabPage}
+			For Each page As TabPage In New TabPage() {mBarcodeForm.EncodingTabPage, mBarcodeForm.SizeTabPage, mBarcodeForm.TextTabPage, mBarcodeForm.ColorTabPage}
 				TabControl1.TabPages.Add(page)
 			Next
 			TabControl1.Width = Me.ClientSize.Width - 2 * TabControl1.Left
@@ -36,26 +37,21 @@ Partial Public Class frmPropertyBarcode
 	End Sub
 	
 	''' <summary>
-	''' The barcode pages apply to the engine first, checking the data: a constant typed on the Data
-	''' page goes to the Position/Value page, and data typed there becomes the constant. Data the
-	''' pages refuse leaves the item's value as it was; data the symbology cannot encode is reported.
+	''' The barcode pages apply to the engine first, checking the data: the constant of the Value
+	''' page, else the engine's own data. Data the pages refuse leaves the item's value as it was;
+	''' data the symbology cannot encode is reported.
 	''' </summary>
 	Public Overrides Sub ApplyPropertyPageValues()
 		Dim d As AtomBarcode = CType(myAtomBase, AtomBarcode)
 		Dim refused As Boolean
 		If mBarcodeForm IsNot Nothing Then
-			Dim typedOnPositionPage As Boolean = mBarcodeForm.txDataToEncode.Text <> d.BarCode.Data
-			If Not typedOnPositionPage And rbConstant.Checked Then mBarcodeForm.txDataToEncode.Text = txPrefix.Text & tx_SV_StandardValue.Text & txSuffix.Text
+			If rbConstant.Checked Then mBarcodeForm.txDataToEncode.Text = txPrefix.Text & tx_SV_StandardValue.Text & txSuffix.Text Else mBarcodeForm.txDataToEncode.Text = d.BarCode.Data
 			Try
 				mBarcodeForm.butApply_Click(Nothing, Nothing)
 			Catch ex As ArgumentException
 			End Try
 			refused = d.BarCode.Data <> mBarcodeForm.txDataToEncode.Text
-			If refused Then
-				tx_SV_StandardValue.Text = d.LinkedDataValues(1).mStandardValue
-			ElseIf typedOnPositionPage And rbConstant.Checked Then
-				tx_SV_StandardValue.Text = d.BarCode.Data
-			End If
+			If refused Then tx_SV_StandardValue.Text = d.LinkedDataValues(1).mStandardValue
 			d.pullAllValuesFromSourceControl()
 		End If
 		MyBase.ApplyPropertyPageValues()

@@ -134,7 +134,8 @@ Partial Public Class frmPropertyComponent
 
         ' Setting Checked raises CheckedChanged only when the value changes, so the matching
         ' handler is called directly to sync the enabled and visible controls. Any type other than
-        ' standard shows datasheet mode.
+        ' standard shows datasheet mode, with the item's own column; an incremented value has none,
+        ' so Apply leaves it as it is.
         If d.LinkedDataValues(1).valueType = linkedValueTypes.standard Then
             rbDatabase.Checked = False
             rbConstant.Checked = True
@@ -143,6 +144,7 @@ Partial Public Class frmPropertyComponent
             rbDatabase.Checked = True
             rbConstant.Checked = False
             updateDatabaseChecking(Nothing, Nothing)
+            If cmboColList.Items.Count > 0 Then cmboColList.SelectedIndex = If(d.LinkedDataValues(1).valueType = linkedValueTypes.linked, d.LinkedDataValues(1).mLinkedValueColumn, -1)
         End If
         Me.TabControl1.SelectedTab = Me.tpValue
     End Sub

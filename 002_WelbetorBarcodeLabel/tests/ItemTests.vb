@@ -208,6 +208,59 @@ Public Class ItemTests
         Assert.True(ink(b) > 0)
     End Sub
 
+    ''' <summary>
+    ''' Each message box (the refusal's) is closed as soon as it shows; the corrected value is then
+    ''' taken.
+    ''' </summary>
+    <Fact>
+    Public Sub BarcodeWindowTakesACorrectedValueAfterARefusal()
+        Dim b As AtomBarcode = add(canvas.miAddBarCode)
+        Dim w As New frmPropertyBarcode
+        Using tmr As New Timer With {.Interval = 50}
+            AddHandler tmr.Tick, Sub()
+                                     For Each f As Form In Application.OpenForms
+                                         If f.Modal Then f.Close() : Exit For
+                                     Next
+                                 End Sub
+            tmr.Start()
+            applyWindow(w, b, Sub()
+                                  CType(field(w, "cmboEncoding"), ComboBox).SelectedIndex = Welbetor.Barcode.enumBarType.EAN13
+                                  w.tx_SV_StandardValue.Text = "59012ABC1234"
+                                  CType(field(w, "butApply"), Button).PerformClick()
+                                  Assert.NotEqual("59012ABC1234", b.BarCode.Data)
+                                  w.tx_SV_StandardValue.Text = "590123412345"
+                              End Sub)
+        End Using
+        Assert.Equal("590123412345", b.BarCode.Data)
+        Assert.Equal("590123412345", b.Value)
+    End Sub
+
+    ''' <summary>
+    ''' A value linked to the second column, or incremented per label, keeps its type, column and
+    ''' value through Apply on an unchanged Value page.
+    ''' </summary>
+    <Theory>
+    <InlineData(linkedValueTypes.linked)>
+    <InlineData(linkedValueTypes.incremented)>
+    Public Sub ValuePageKeepsTheItemsOwnColumnOrIncrement(ByVal type As linkedValueTypes)
+        Dim csv As String = IO.Path.Combine(IO.Path.GetTempPath(), "ItemTests.csv")
+        IO.File.WriteAllText(csv, "Code,Name" & vbLf & "111,Apple" & vbLf)
+        Dim dataSet As LinkedDataSet = canvas.externalDataSet
+        dataSet.AllLinkedData.Add(New LinkedData(dataSet))
+        dataSet(1).setLinkSettings(LinkedData.ExternalDataTypes.CSV, csv, "", "", True, False, "", "", False, False)
+        dataSet(1).linkExternalData(True)
+        Dim t As AtomText = add(canvas.miAAtomText)
+        t.LinkedDataValues(1).valueType = type
+        t.LinkedDataValues(1).mLinkedValueColumn = 1
+        t.LinkedDataValues(1).mtableKey = dataSet(1).LinkedDataID
+        Dim before As String = t.Value
+        applyWindow(New frmPropertyText, t, Sub()
+                                               End Sub)
+        Assert.Equal(type, t.LinkedDataValues(1).valueType)
+        Assert.Equal(1, t.LinkedDataValues(1).mLinkedValueColumn)
+        Assert.Equal(before, t.Value)
+    End Sub
+
     <Fact>
     Public Sub TypingIntoTheSelectedTextReplacesThenAppendsAndBackspaceAndUndoRestore()
         Dim t As AtomText = add(canvas.miAAtomText)

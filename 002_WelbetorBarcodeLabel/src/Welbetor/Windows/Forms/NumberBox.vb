@@ -33,10 +33,12 @@ Public Class NumberBox
     End Property
     ''' <summary>
     ''' original holds the last value assigned in code at full precision. changed records whether
-    ''' the box text has changed since then.
+    ''' the box text has changed since then. typed is the box text read once as it changes, so a
+    ''' bad character is reported once, not on each read (Mono reads Text on every repaint).
     ''' </summary>
     Private original As precisionNumber
     Private changed As Boolean
+    Private typed As New precisionNumber("0")
     ''' <summary>
     ''' String representing the value in the control
     ''' </summary>
@@ -50,7 +52,7 @@ Public Class NumberBox
                 If Not original Is Nothing Then Return original.Value
             End If
             If Trim(dataTextBoxField.Text) <> "" Then
-                Return New precisionNumber(dataTextBoxField.Text).Value
+                Return typed.Value
             Else
                 Return "0"
             End If
@@ -80,7 +82,7 @@ Public Class NumberBox
                 If Not original Is Nothing Then Return original
             End If
             If Trim(dataTextBoxField.Text) <> "" Then
-                Return New precisionNumber(dataTextBoxField.Text)
+                Return typed
             Else
                 Return New precisionNumber("0")
             End If
@@ -102,6 +104,7 @@ Public Class NumberBox
 
     Private Sub dataTextBoxField_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles dataTextBoxField.TextChanged
         changed = True
+        typed = New precisionNumber(dataTextBoxField.Text)
         ' Also raised when Text or Value is assigned in code.
         RaiseEvent ValueChanged(sender, e)
     End Sub
