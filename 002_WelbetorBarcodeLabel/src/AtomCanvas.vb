@@ -232,7 +232,6 @@ Partial Public Class AtomCanvas
     Private Sub AtomCanvas_Resize(ByVal sender As Object, ByVal e As System.EventArgs)
         Me.metaFileValid = False
         Me.updateBackground()
-        RaiseEvent StateChage()
     End Sub
 
     Private Sub AtomCanvas_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs)

@@ -288,6 +288,8 @@ Partial Public Class DrawingPanel
         AtomCanvas1.ParentAtomView.BackColor = Color.Transparent
         Me.Controls.Add(AtomCanvas1.ParentAtomView)
         AddHandler Me.Resize, AddressOf DesignSpace_Resize
+        ' A change of the label's size (zoom, a loaded or new label) redoes the layout.
+        AddHandler AtomCanvas1.Resize, AddressOf DesignSpace_Resize
     End Sub
 
     ''' <summary>
@@ -355,11 +357,7 @@ Partial Public Class DrawingPanel
         RaiseEvent MouseMovingInCanvas(objName, x, y, hovingComponentLeft, hovingComponentTop, hovingComponentWidth, hovingComponentHeight, onSubAtomView)
     End Sub
 
-    ''' <summary>
-    ''' A change of the label's size also redoes the layout.
-    ''' </summary>
     Private Sub AtomCanvas1_StateChage() Handles AtomCanvas1.StateChage
-        DesignSpace_Resize(Me, EventArgs.Empty)
         RaiseEvent StateChanged()
     End Sub
 
@@ -385,6 +383,8 @@ Partial Public Class DrawingPanel
             doc.XmlResolver = Nothing
             doc.Load(path)
             Me.setSerializeNode = doc.DocumentElement
+            ' A root that isn't a label's was refused above with its message; its name is not kept.
+            If doc.DocumentElement.Name <> NodeName Then Exit Sub
             mFileName = path
             RaiseEvent ActionOccured("Opened " & path)
         Catch ex As Exception

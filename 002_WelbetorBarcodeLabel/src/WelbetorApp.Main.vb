@@ -38,10 +38,11 @@ Partial Public Class WelbetorApp
     ''' </summary>
     Public Shared Sub Main(ByVal args() As String)
         Dim documentPath As String = ""
+        Dim level As Integer
         For Each arg As String In args
             If arg.StartsWith("/D=", StringComparison.OrdinalIgnoreCase) Then
-                If IsNumeric(arg.Substring(3)) Then
-                    Debugger.debugThreshHold = CInt(arg.Substring(3))
+                If Integer.TryParse(arg.Substring(3), level) Then
+                    Debugger.debugThreshHold = level
                 Else
                     MsgBox(Debugger.DebugUsage(), MsgBoxStyle.OkOnly, "Usage")
                 End If
@@ -174,9 +175,23 @@ Partial Public Class WelbetorApp
 
     Private Function showDocument(ByVal doc As frmMainDocument) As frmMainDocument
         doc.MdiParent = Me
+        AddHandler doc.FormClosing, AddressOf documentClosing
         doc.Show()
         Return doc
     End Function
+
+    ''' <summary>
+    ''' A document with unsaved changes asks before it closes, alone or with the program: Yes saves
+    ''' it (through Save As when it has no file yet), No closes it, Cancel keeps it open.
+    ''' </summary>
+    Private Sub documentClosing(ByVal sender As Object, ByVal e As FormClosingEventArgs)
+        Dim doc As frmMainDocument = CType(sender, frmMainDocument)
+        If doc.allChangesSaved Then Exit Sub
+        Select Case MsgBox("Save the changes to " & doc.Text & "?", MsgBoxStyle.YesNoCancel Or MsgBoxStyle.Question, "Save")
+            Case MsgBoxResult.Yes : e.Cancel = Not doc.save()
+            Case MsgBoxResult.Cancel : e.Cancel = True
+        End Select
+    End Sub
 
     Public Sub openDocument(ByVal path As String)
         Dim doc As New frmMainDocument

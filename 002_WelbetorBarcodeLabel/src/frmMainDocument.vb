@@ -21,7 +21,8 @@ Partial Public Class frmMainDocument
     'Current form's ID
     Private myID As Integer
     ''' <summary>
-    ''' Starts False. It is set True only by openFromFile and by a save that ends with a file name.
+    ''' Starts False. It is set True by open and openFromFile and by a save that ends with a file
+    ''' name.
     ''' </summary>
     Private bAllChangesSaved As Boolean
 
@@ -43,6 +44,7 @@ Partial Public Class frmMainDocument
             Me.Text = DesignSpace1.shortFileName
             Me.Cursor = Cursors.Default
             RecentFiles.makeRecentDocument(DesignSpace1.filename)
+            bAllChangesSaved = True
             Return True
         Else
             Me.Cursor = Cursors.Default

@@ -33,6 +33,8 @@ Partial Public Class frmPrinterConfig
 #Region "Event Handlers"
     Private Sub butCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butCancel.Click
         Me.DialogResult = DialogResult.Cancel
+        ' The edits went into the shared list as they were typed; it is read back as last saved.
+        ps.loadKnownPrinters()
         Me.Close()
     End Sub
 

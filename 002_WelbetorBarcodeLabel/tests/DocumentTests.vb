@@ -16,6 +16,16 @@ Public Class DocumentTests
         Assert.Equal("/tmp/recent3.ida", paths(RecentFiles.maxSavedRecentDocuments))
     End Sub
 
+    <Fact>
+    Public Sub AFileThatIsNotALabelOpensNoDocumentAndStaysOutOfTheRecentList()
+        Dim path As String = IO.Path.Combine(IO.Path.GetTempPath(), "DocumentTests.xml")
+        IO.File.WriteAllText(path, "<Bar>x</Bar>")
+        StockTests.whenShown(Of Form)(Sub(f) f.Close(), "Error")
+        Dim doc As New frmMainDocument
+        Assert.False(doc.openFromFile(path))
+        Assert.DoesNotContain(path, RecentFiles.getRecentFiles().Cast(Of String))
+    End Sub
+
     Private Shared Function canvasXml(ByVal doc As frmMainDocument) As String
         Return doc.DesignSpace1.AtomCanvas1.getSerializeNode(New Xml.XmlDocument, False).OuterXml
     End Function

@@ -143,20 +143,32 @@ Public Class PrintTests
         Assert.Equal(run.placed, back.placed)
     End Sub
 
+    ''' <summary>
+    ''' Opens Printer Setup in inches on the default printer, types a left margin (or, for Nothing,
+    ''' loads the printer's own values) and closes it with the given button.
+    ''' </summary>
+    Private Shared Sub printerSetup(ByVal leftMargin As String, ByVal button As String)
+        Using f As New frmPrinterConfig(supportedUnits.inch)
+            f.Show()
+            If leftMargin Is Nothing Then
+                CType(f.Controls.Find("butLoadFromPrinter", True)(0), Button).PerformClick()
+            Else
+                f.Controls.Find("nbLeftMargin", True)(0).Text = leftMargin
+            End If
+            CType(f.Controls.Find(button, True)(0), Button).PerformClick()
+        End Using
+    End Sub
+
     <Fact>
-    Public Sub PrinterSpecsAreKeptBetweenRuns()
+    Public Sub PrinterSetupKeepsWhatOkSavesAndDropsWhatCancelLeaves()
         Dim ps As New PrinterSpecs(New PrintDocument)
-        PrinterSpecs.updateHardMarginsFromPrinter(ps)
+        printerSetup("0.5", "butOK")
+        PrinterSpecs.knownPrinters = Nothing
+        Assert.Equal(500, ps.minLeftMargin)
+        printerSetup("0.25", "butCancel")
+        Assert.Equal(500, ps.minLeftMargin)
+        printerSetup(Nothing, "butOK")
         Dim paper As PaperSize = New PrintDocument().DefaultPageSettings.PaperSize
         Assert.Equal(paper.Width * 10, ps.minLeftMargin + ps.PrintableAreaWidth + ps.minRightMargin)
-        ps.minLeftMargin = 123
-        ps.PrintableAreaHeight = 9876
-        ps.saveKnownPrinters()
-        PrinterSpecs.knownPrinters = Nothing
-        Dim loaded As New PrinterSpecs(New PrintDocument)
-        Assert.Equal(123, loaded.minLeftMargin)
-        Assert.Equal(9876, loaded.PrintableAreaHeight)
-        PrinterSpecs.updateHardMarginsFromPrinter(loaded)
-        loaded.saveKnownPrinters()
     End Sub
 End Class

@@ -7,7 +7,7 @@ Public Class StockTests
     ''' <summary>
     ''' Runs act on the first visible form that matches, once a modal loop shows it.
     ''' </summary>
-    Private Shared Sub whenShown(Of T As Form)(ByVal act As Action(Of T), Optional ByVal title As String = Nothing)
+    Friend Shared Sub whenShown(Of T As Form)(ByVal act As Action(Of T), Optional ByVal title As String = Nothing)
         Dim tmr As New Timer With {.Interval = 50}
         AddHandler tmr.Tick, Sub()
                                  For Each f As Form In Application.OpenForms
