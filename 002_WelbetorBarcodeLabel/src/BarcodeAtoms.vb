@@ -994,7 +994,6 @@ Partial Public Class AtomImage
         ' The picture is drawn by drawSelf, so the box stays hidden and the item itself takes the
         ' mouse (select, drag, double-click), as the other items do.
         Me.PictureBox1.Visible = False
-        Me.PictureBox1.BackColor = Color.Transparent
         AddHandler PictureBox1.DoubleClick, AddressOf PictureBox1_DoubleClick
     End Sub
 
