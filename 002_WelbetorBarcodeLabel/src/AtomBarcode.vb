@@ -114,8 +114,10 @@ Partial Public Class AtomBarcode
             Debugger.debugOut(Me.Name & "(AtomBarcode): updateMetafile", Debugger.DebugLevels.ValidateSettings_Paint_DrawSelf)
 
             strLine = "If Not mMetaFile Is Nothing Then mMetaFile.Dispose()"
-            ' This class owns the previous metafile, so it is released before being replaced.
+            ' This class owns the previous metafile, so it is released before being replaced; a
+            ' failure below then leaves no metafile, not a released one.
             If Not mMetaFile Is Nothing Then mMetaFile.Dispose()
+            mMetaFile = Nothing
             Try
                 strLine = "If Barcode1.IndependentEMF.Width > 0 Then"
             Catch ex As Exception
@@ -283,12 +285,11 @@ Partial Public Class AtomBarcode
     ''' DrawBarcode is called with the page unit set to Pixel.
     ''' </summary>
     Public Overrides Sub drawSelf(ByVal g As System.Drawing.Graphics, ByVal xOffset As Single, ByVal yOffset As Single, ByVal printing As Boolean)
-        Dim previousGraphicsUnit As GraphicsUnit
+        Dim previousGraphicsUnit As GraphicsUnit = g.PageUnit
         Try
             If Me.Value = "NULL" Then Exit Sub
             Debugger.debugOut(Me.Name & "(AtomBarcode): drawSelf", Debugger.DebugLevels.ValidateSettings_Paint_DrawSelf)
 
-            previousGraphicsUnit = g.PageUnit
             If g.PageUnit = GraphicsUnit.Pixel Then
                 'do nothing
             ElseIf g.PageUnit = GraphicsUnit.Point Then
@@ -309,12 +310,15 @@ Partial Public Class AtomBarcode
 
             ' Point truncates nothing here but rounds the Single offsets to whole pixels.
             Barcode1.DrawBarcode(g, New Point(xOffset, yOffset))
-
-            ' Restores the caller's page unit so later drawing on g is unaffected.
-            g.PageUnit = previousGraphicsUnit
         Catch ex As Exception
             ' On error the message text is drawn where the barcode would have been.
-            g.DrawString(Err.Description, New Font("ARIAL", 12), New SolidBrush(Color.Black), xOffset, yOffset)
+            Using f As New Font("ARIAL", 12), b As New SolidBrush(Color.Black)
+                g.DrawString(Err.Description, f, b, xOffset, yOffset)
+            End Using
+        Finally
+            ' Restores the caller's page unit, after a failed draw too, so later drawing on g is
+            ' unaffected.
+            g.PageUnit = previousGraphicsUnit
         End Try
     End Sub
 #End Region
@@ -426,6 +430,7 @@ Partial Public Class AtomBarcode
                     Exit For
                 End If
             Next
+            fonts.Dispose()
             If bFound Then
                 ' This comparison is case-sensitive, so a name differing only in case recreates
                 ' the font. The new font uses the current size and the default style.

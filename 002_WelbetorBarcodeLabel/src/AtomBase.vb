@@ -27,6 +27,7 @@ Partial Public Class AtomBase
     Private Const mNodeName As String = "SubComponent"
 
     Protected Overrides Sub OnControlAdded(ByVal e As System.Windows.Forms.ControlEventArgs)
+        MyBase.OnControlAdded(e)
         If (getCanvas Is Nothing) = False Then
             ' Adding a child control changes what is drawn, so the cached drawing is marked stale
             ' and the canvas is revalidated and repainted.
@@ -137,13 +138,13 @@ Partial Public Class AtomBase
                     ParentAtomView.Height = templong
                     exactHeight = value
                     ' An ordinary item takes the same height as its view, borders included. When
-                    ' this item is the canvas itself, its own height is the zoomed pixel height
-                    ' minus one tdd.Height.
+                    ' this item is the canvas itself, its own height is the zoomed pixel height,
+                    ' as componentSize gives it.
                     If (getCanvas Is Me) = False Then
                         Me.Height = ParentAtomView.Height
                     Else
                         Try
-                            templong = CLng(Math.Round(dpi * Zoom)) - ParentAtomView.tdd.Height
+                            templong = CLng(Math.Round(dpi * Zoom))
                             If templong > Int32.MaxValue Then templong = Int32.MaxValue
                         Catch ex As Exception
                             templong = Int32.MaxValue
@@ -396,7 +397,7 @@ Partial Public Class AtomBase
             Dim g As Graphics = Me.CreateGraphics
             ' Pixels divided by dpi give inches, which are turned into points and then into the
             ' current Units.
-            Dim result As Double = RulerConverter.PointsToUnitsDbl(RulerConverter.UnitsToPointsDbl(maxHeightPixels / g.DpiX, supportedUnits.inch), Units)
+            Dim result As Double = RulerConverter.PointsToUnitsDbl(RulerConverter.UnitsToPointsDbl(maxHeightPixels / g.DpiY, supportedUnits.inch), Units)
             g.Dispose()
             Return result
         End Get

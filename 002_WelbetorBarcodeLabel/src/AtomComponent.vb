@@ -7,6 +7,7 @@ Partial Public Class AtomComponent
     Dim propertyWindow_AtomBase As frmPropertyComponent
 
     Public Sub New()
+        InitializeComponent()
         ' The Collection is 1-based. This first entry makes index 1 always valid, which
         ' LinkedDataValues relies on for its default and clamped index.
         mLinkedDataValue.Add(New LinkedDataValue(Me))
@@ -34,7 +35,7 @@ Partial Public Class AtomComponent
             Exit Sub
         End If
 
-        For counter = 0 To ValuesRequried
+        For counter = 2 To ValuesRequried
             mLinkedDataValue.Add(New LinkedDataValue(Me))
         Next
 

@@ -371,7 +371,7 @@ Public Class AtomView
             ' switched off first, which turns its handles white again.
             mSetter = Value
             If Value Then
-                If Not AtomView.ddsetter Is Nothing Then AtomView.ddsetter.setter = False
+                If Not AtomView.ddsetter Is Nothing AndAlso Not AtomView.ddsetter Is Me Then AtomView.ddsetter.setter = False
                 AtomView.ddsetter = Me
                 Me.rdd.BackColor = Color.DarkBlue
                 Me.ldd.BackColor = Color.DarkBlue

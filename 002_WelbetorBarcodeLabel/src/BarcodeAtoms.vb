@@ -166,6 +166,7 @@ Partial Public Class AtomText
         End Get
         Set(ByVal Value As TextJustificationTypes)
             mJustifation = Value
+            metaFileValid = False
         End Set
     End Property
 
@@ -263,7 +264,7 @@ Partial Public Class AtomText
                         rp = New Drawing.PointF(0, 0)
                         ts = g.MeasureString(line & singleChar, Me.mFont, rp, Drawing.StringFormat.GenericTypographic)
 
-                        If Microsoft.VisualBasic.Right(line, 1) <> vbLf And ts.Width > maxWidth Then
+                        If Microsoft.VisualBasic.Right(line, 1) <> vbLf And RulerConverter.UnitsToPoints(ts.Width / thisDPI, supportedUnits.inch) > maxWidth Then
                             line = line & newString & LTrim(singleChar)
                         Else
                             line = line & singleChar
@@ -323,7 +324,7 @@ Partial Public Class AtomText
                                 rp = New Drawing.PointF(0, 0)
                                 ts = g.MeasureString(Microsoft.VisualBasic.Left(singleChar, i_loop), Me.mFont, rp, Drawing.StringFormat.GenericTypographic)
 
-                                If RulerConverter.UnitsToPoints(ts.Width / g.DpiX, supportedUnits.inch) <= Me.componentWidth Then
+                                If RulerConverter.UnitsToPoints(ts.Width / thisDPI, supportedUnits.inch) <= maxWidth Then
                                     If line = "" Then
                                         line = Trim(Microsoft.VisualBasic.Left(singleChar, i_loop)) & newString
                                         totalLines = 1
@@ -1042,7 +1043,10 @@ Partial Public Class AtomImage
             If mpictureLocation <> Value Then
                 ' Image.FromFile keeps the file open while the image is in use. The path is stored
                 ' only after the load succeeds, so a throwing load leaves the old path in place.
+                Dim oldImg As Image = img
                 img = Image.FromFile(Value)
+                ' The previous image is released once the new one is loaded, which frees its file.
+                If Not oldImg Is Nothing Then oldImg.Dispose()
                 tryedToLoadButFailed = False
                 ' The original size is recorded in points and is taken before any rescaling.
                 originalHeight = RulerConverter.UnitsToPoints(img.Height / img.VerticalResolution, supportedUnits.inch)

@@ -124,7 +124,7 @@ Partial Public Class Debugger
             If silent Then Exit Sub
 
             Dim ident As String
-            Dim bViaWebService As Boolean = False
+            Dim bViaWebService As Boolean = SENDSCREENSHOTWITHERROR
             Try
                 ' Pumps pending window messages. An exception raised by a handler run here is
                 ' logged and the report carries on.
@@ -143,7 +143,9 @@ Partial Public Class Debugger
             Try
                 ' On failure, bCaptureSuccess is cleared so the send step posts the report without
                 ' an attachment.
-                ScreenCapture.CaptureScreen.Save(screenShot, ImageFormat.Jpeg)
+                Using screen As System.Drawing.Image = ScreenCapture.CaptureScreen
+                    screen.Save(screenShot, ImageFormat.Jpeg)
+                End Using
             Catch ex As Exception
                 displayEx = ex
                 sendOK = False
@@ -157,7 +159,7 @@ Partial Public Class Debugger
                     ' CreateNew throws if the file already exists. That exception is caught and
                     ' logged below.
                     Dim imgFile As New System.IO.FileStream(System.Environment.GetFolderPath(System.Environment.SpecialFolder.Desktop) + "\" + Application.ProductName + "error(" + firstErrorTime + ").jpg", IO.FileMode.CreateNew)
-                    imgFile.Write(screenShot.GetBuffer, 0, screenShot.GetBuffer.Length)
+                    imgFile.Write(screenShot.GetBuffer, 0, CInt(screenShot.Length))
                     imgFile.Close()
                 End If
 
@@ -175,21 +177,22 @@ Partial Public Class Debugger
                 Dim typeFileVer As AssemblyFileVersionAttribute
                 typeFileVer = CType(Attribute.GetCustomAttribute(System.Reflection.Assembly.GetExecutingAssembly(), GetType(System.Reflection.AssemblyFileVersionAttribute)), AssemblyFileVersionAttribute)
 
-                ' The report details travel in the query string and the body carries only the
-                ' screenshot. Line feeds in the stack trace are turned into carriage returns.
+                ' The report details travel in the query string, each value escaped, and the body
+                ' carries only the screenshot. Line feeds in the stack trace are turned into
+                ' carriage returns.
                 Dim url As String = bugTrackerLocation + _
-                "?ApplicationName=" + Application.ProductName + _
-                "&ApplicationVersion=" + Application.ProductVersion + _
-                " (" + typeFileVer.Version + ")" + _
-                "&OperatingSystem=" + System.Environment.OSVersion.ToString + _
-                "&dotNetFramework=" + System.Environment.Version.ToString + _
-                "&Source=" + src + _
-                "&ErrorNumber=" + eNumber + _
-                "&ErrorDescription=" + message + _
-                "&Method=" + headerMesg + _
-                "&StaceTrace=" + Replace(source, Chr(10), Chr(13)) + _
-                "&ErrorsDuringReporing=" + sErrHandlingMessage + _
-                "&EmailAddress=" + ident
+                "?ApplicationName=" + Uri.EscapeDataString(Application.ProductName) + _
+                "&ApplicationVersion=" + Uri.EscapeDataString(Application.ProductVersion + _
+                " (" + typeFileVer.Version + ")") + _
+                "&OperatingSystem=" + Uri.EscapeDataString(System.Environment.OSVersion.ToString) + _
+                "&dotNetFramework=" + Uri.EscapeDataString(System.Environment.Version.ToString) + _
+                "&Source=" + Uri.EscapeDataString(src) + _
+                "&ErrorNumber=" + Uri.EscapeDataString(eNumber) + _
+                "&ErrorDescription=" + Uri.EscapeDataString(message) + _
+                "&Method=" + Uri.EscapeDataString(headerMesg) + _
+                "&StaceTrace=" + Uri.EscapeDataString(Replace(source, Chr(10), Chr(13))) + _
+                "&ErrorsDuringReporing=" + Uri.EscapeDataString(sErrHandlingMessage) + _
+                "&EmailAddress=" + Uri.EscapeDataString(ident)
 
                 ' With no screenshot, an empty POST carries the query string alone.
                 If Not bCaptureSuccess Then
@@ -197,6 +200,8 @@ Partial Public Class Debugger
                     plainRequest = System.Net.WebRequest.Create(url)
                     plainRequest.Method = "POST"
                     plainRequest.GetRequestStream.Close()
+                    ' The report is sent and answered only once the response is read.
+                    plainRequest.GetResponse.Close()
                     Exit Sub
                 End If
 
@@ -222,7 +227,7 @@ Partial Public Class Debugger
                 ' headers come first.
                 writer.Flush()
 
-                stream.Write(screenShot.GetBuffer, 0, screenShot.GetBuffer.Length)
+                stream.Write(screenShot.GetBuffer, 0, CInt(screenShot.Length))
 
                 writer.Write(Chr(13) & Chr(10))
                 writer.Write("--" + boundary + "--" + Chr(13) + Chr(10))
@@ -233,6 +238,8 @@ Partial Public Class Debugger
                 Dim inputstream As System.IO.Stream = request.GetRequestStream()
                 stream.WriteTo(inputstream)
                 stream.Close()
+                inputstream.Close()
+                request.GetResponse.Close()
 
             Catch ex As Exception
                 sErrHandlingMessage = sErrHandlingMessage + Chr(13) + Chr(10) + produceErrorMessage(ex, "none", "Debugger:errorOut(sending report)")
@@ -273,7 +280,7 @@ Partial Public Class Debugger
 
         typeFileVer = CType(Attribute.GetCustomAttribute(System.Reflection.Assembly.GetExecutingAssembly(), GetType(System.Reflection.AssemblyFileVersionAttribute)), AssemblyFileVersionAttribute)
         produceErrorMessage = "Application Name: " + Application.ProductName + Chr(13) + Chr(10)
-        produceErrorMessage = produceErrorMessage + "Application Version:  " + Application.ProductVersion + " (" + ")" + Chr(13) + Chr(10)
+        produceErrorMessage = produceErrorMessage + "Application Version:  " + Application.ProductVersion + " (" + typeFileVer.Version + ")" + Chr(13) + Chr(10)
         produceErrorMessage = produceErrorMessage + "Operating System: " + System.Environment.OSVersion.ToString + Chr(13) + Chr(10)
         produceErrorMessage = produceErrorMessage + ".Net Framework: " + System.Environment.Version.ToString + Chr(13) + Chr(10)
         produceErrorMessage = produceErrorMessage + "----------------------------------------------------------------------------" + Chr(13) + Chr(10)
@@ -346,7 +353,10 @@ Partial Public Class Debugger
 
             Dim returnImage As System.IntPtr
             returnImage = New System.IntPtr(hBMP)
-            Return System.Drawing.Image.FromHbitmap(returnImage)
+            ' FromHbitmap copies the bitmap, so the GDI bitmap itself is deleted afterwards.
+            Dim screen As System.Drawing.Image = System.Drawing.Image.FromHbitmap(returnImage)
+            rVal = Debugger.ScreenCapture.DeleteObject(hBMP)
+            Return screen
         End Function
 
 

@@ -20,8 +20,9 @@ Public Class HelpFile
             System.Diagnostics.Process.Start(sSource)
         Catch ex As Exception
             Try
-                ' This is a fallback if the association-based start fails.
-                Shell(sSource)
+                ' This is a fallback if the association-based start fails: the help viewer itself,
+                ' given the file.
+                System.Diagnostics.Process.Start("hh.exe", """" & sSource & """")
             Catch eX2 As Exception
                 MsgBox("#1045:An error occurs while trying to open " & sSource, MsgBoxStyle.OkOnly, "Error")
             End Try

@@ -209,6 +209,8 @@ Partial Public Class LinkedData
         mUpdating = False
         Exit While
       Catch e As Exception
+        ' The fill has ended, whatever the user picks below.
+        mUpdating = False
         Dim dLabelReturn As MsgBoxStyle
         If GUIMode Then
           dLabelReturn = vbOKOnly + MsgBoxStyle.Critical

@@ -69,9 +69,9 @@ Partial Public Class WelbetorApp
             If oRegKey Is Nothing Then
                 oRegKey = Microsoft.Win32.Registry.LocalMachine.CreateSubKey("SOFTWARE\\Classes\\Welbetor.LabelDocument\\shell\\Open\\command")
             End If
-            ' The quotes keep a path with spaces as one argument, and %1 receives the opened
-            ' file.
-            oRegKey.SetValue("", """" + AppPath + """ %1")
+            ' The quotes keep a path with spaces as one argument, for the program and for the
+            ' opened file that %1 receives.
+            oRegKey.SetValue("", """" + AppPath + """ ""%1""")
             oRegKey.Close()
 
             ' CreateSubKey also creates the missing View key on the way to command.
@@ -79,7 +79,7 @@ Partial Public Class WelbetorApp
             If oRegKey Is Nothing Then
                 oRegKey = Microsoft.Win32.Registry.LocalMachine.CreateSubKey("SOFTWARE\\Classes\\Welbetor.LabelDocument\\shell\\View\\command")
             End If
-            oRegKey.SetValue("", """c:\\Program Files\\Internet Explorer\\IEXPLORE.EXE"" %1")
+            oRegKey.SetValue("", """c:\\Program Files\\Internet Explorer\\IEXPLORE.EXE"" ""%1""")
             oRegKey.Close()
 
             '.udt registration
@@ -112,7 +112,7 @@ Partial Public Class WelbetorApp
             If oRegKey Is Nothing Then
                 oRegKey = Microsoft.Win32.Registry.LocalMachine.CreateSubKey("SOFTWARE\\Classes\\Welbetor.StockDefinitions\\shell\\View\\command")
             End If
-            oRegKey.SetValue("", """c:\\Program Files\\Internet Explorer\\IEXPLORE.EXE"" %1")
+            oRegKey.SetValue("", """c:\\Program Files\\Internet Explorer\\IEXPLORE.EXE"" ""%1""")
             oRegKey.Close()
         Catch ex As Exception
             Debugger.errorOut("mdlMain:verifyFileTypeRegistration " & iLine, False, True)

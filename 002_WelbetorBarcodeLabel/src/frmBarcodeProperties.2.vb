@@ -143,6 +143,7 @@ Partial Public Class frmBarcodeProperties
             If instFonts.Families(index).GetName(0) = selectFontName Then selectIndex = cmboFontNames.Items.Count
             cmboFontNames.Items.Add(instFonts.Families(index).GetName(0))
          Next
+         instFonts.Dispose()
          ' With no installed fonts, index 0 does not exist and this throws; the Catch below logs
          ' it.
          cmboFontNames.SelectedIndex = selectIndex

@@ -177,6 +177,7 @@ Partial Public Class frmBarcodeProperties
                 cmboFontSize.Visible = False
                 cmboFontNames.Visible = False
                 lblFontName.Visible = False
+                ckShowCheckDigit.Visible = False
             End If
         Catch ex As Exception
             Debugger.errorOut("Error during showFontSizeSelection", False, True)
@@ -256,10 +257,10 @@ Partial Public Class frmBarcodeProperties
                 previewGraphics.DrawImage(metafile, (PictureBox1.Width - rx) / 2, (PictureBox1.Height - ry) / 2, rx, ry)
             Catch ex As Exception
                 ' A drawing failure shows the same message as invalid data.
-                previewGraphics.DrawString("Invalid Data for Symbology",
-                                           New Font("Arial", 8),
-                                           New SolidBrush(Color.Black),
-                                           New RectangleF(0, 0, PictureBox1.Width, PictureBox1.Height))
+                Using f As New Font("Arial", 8), b As New SolidBrush(Color.Black)
+                    previewGraphics.DrawString("Invalid Data for Symbology", f, b,
+                                               New RectangleF(0, 0, PictureBox1.Width, PictureBox1.Height))
+                End Using
             End Try
 
             'dispose of the graphic objects
@@ -270,16 +271,18 @@ Partial Public Class frmBarcodeProperties
             ' replaced.
             PictureBox1.Image = previewBitmap
         Else
-            previewGraphics.DrawString("Invalid Data for Symbology",
-                                       New Font("Arial", 8),
-                                       New SolidBrush(Color.Black),
-                                       New RectangleF(0, 0, PictureBox1.Width, PictureBox1.Height))
+            Using f As New Font("Arial", 8), b As New SolidBrush(Color.Black)
+                previewGraphics.DrawString("Invalid Data for Symbology", f, b,
+                                           New RectangleF(0, 0, PictureBox1.Width, PictureBox1.Height))
+            End Using
             'dispose of the graphic objects
             previewGraphics.Dispose()
             'set the picture box image equal to the bitmap
             If Not (PictureBox1.Image Is Nothing) Then PictureBox1.Image.Dispose()
             PictureBox1.Image = previewBitmap
         End If
+        ' The metafile was only the source of the preview bitmap.
+        metafile.Dispose()
     End Sub
 
     ''' <summary>

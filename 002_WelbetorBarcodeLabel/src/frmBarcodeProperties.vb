@@ -258,7 +258,7 @@ Partial Public Class frmBarcodeProperties
         ' match the order of enumBarType. With no selection the index is -1, and that value is
         ' cast as is.
         mBarcode.BarType = CType(cmboEncoding.SelectedIndex, enumBarType)
-        If cmboUPCE.Text Is "0" Then
+        If cmboUPCE.Text = "0" Then
             mBarcode.UPCESystem = CType(CInt("0"), enumUPCESystem)
         Else
             mBarcode.UPCESystem = CType(CInt("1"), enumUPCESystem)
@@ -605,18 +605,20 @@ Partial Public Class frmBarcodeProperties
     End Sub
 
     Private Sub cmdSetLowerColor_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdSetBottomColor.Click
-        colorDialog1.ShowDialog()
-
-        lblBottomCaptionColor.ForeColor = colorDialog1.Color
-        lblBottomCaptionColor.BackColor = colorDialog1.Color
+        ' Cancel leaves the caption colour as it was.
+        If colorDialog1.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
+            lblBottomCaptionColor.ForeColor = colorDialog1.Color
+            lblBottomCaptionColor.BackColor = colorDialog1.Color
+        End If
 
     End Sub
 
     Private Sub cmdSetUpperColor_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdSetUpperColor.Click
-        colorDialog1.ShowDialog()
-
-        lblUpperCaptionColor.ForeColor = colorDialog1.Color
-        lblUpperCaptionColor.BackColor = colorDialog1.Color
+        ' Cancel leaves the caption colour as it was.
+        If colorDialog1.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
+            lblUpperCaptionColor.ForeColor = colorDialog1.Color
+            lblUpperCaptionColor.BackColor = colorDialog1.Color
+        End If
 
     End Sub
 
@@ -629,7 +631,7 @@ Partial Public Class frmBarcodeProperties
         Return UnitConverter.PointsToUnits(UnitConverter.UnitsToPoints(cmValue, Welbetor.Windows.Forms.supportedUnits.cm), CType(units, Welbetor.Windows.Forms.supportedUnits))
     End Function
 
-    Protected Overloads Sub Dispose(ByVal disposing As Boolean)
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
         If disposing Then
             If Not (components Is Nothing) Then
                 components.Dispose()

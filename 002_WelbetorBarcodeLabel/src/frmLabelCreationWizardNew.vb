@@ -33,7 +33,7 @@ Public Class frmLabelCreationWizardNew
                 If iSearch > 0 Then
                     ' Left keeps the drive prefix: with My Documents at C:\Docs, "C:\Docs\Welbetor
                     ' Labels\a.lbl" becomes "C:\..a.lbl".
-                    mShortName = Strings.Left(Value, 3) + Replace(Value, Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments) + "\Welbetor Labels\", "..")
+                    mShortName = Strings.Left(Value, 3) + Replace(Value, Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments) + "\Welbetor Labels\", "..", 1, -1, CompareMethod.Text)
                 Else
                     mShortName = Value
                 End If

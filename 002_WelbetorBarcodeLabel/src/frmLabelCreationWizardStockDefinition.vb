@@ -92,8 +92,8 @@ Partial Public Class frmLabelCreationWizardStockDefinition
 
     Private Sub showPreviewDetails()
 
-        ' Any error while cloning or showing the stock is swallowed with no message, so the
-        ' preview can be left showing the previous stock.
+        ' An error while cloning or showing the stock is reported; the preview may then still show
+        ' the previous stock.
         On Error GoTo ShowPreviewDetailsError
         Debugger.traceOut("IN-frmLabelCreationWizardLabelStockPicker:showPreviewDetails")
         mStockValue.Clone(getSelectedStock)
@@ -101,6 +101,7 @@ Partial Public Class frmLabelCreationWizardStockDefinition
 
         Exit Sub
 ShowPreviewDetailsError:
+        MsgBox("#1027:Can not select stock properties", MsgBoxStyle.OkOnly, "Error")
     End Sub
 
     Public ReadOnly Property selectedStockDefinition() As StockDefn

@@ -24,8 +24,8 @@ Partial Public Class frmPropertyComponent
                 d.LinkedDataValues(1).valueType = linkedValueTypes.linked
                 ' Column indexes in the combo and the grid match because both come from
                 ' linkedDataTable.Columns in the same order. Row 0 is read, so the first data
-                ' row's cell becomes the stored value.
-                d.LinkedDataValues(1).mStandardValue = CType(DataGrid1.Item(0, cmboColList.SelectedIndex), String)
+                ' row's cell becomes the stored value; an empty (null) cell stores "".
+                d.LinkedDataValues(1).mStandardValue = Convert.ToString(DataGrid1.Item(0, cmboColList.SelectedIndex))
                 ' Stored as a zero-based column index of linkedDataTable.
                 d.LinkedDataValues(1).mLinkedValueColumn = CType(CInt(CStr(cmboColList.SelectedIndex)), Integer)
                 d.LinkedDataValues(1).mtableKey = "1"

@@ -92,6 +92,20 @@ Public Class ExternalDataTests
         End Using
     End Sub
 
+    ''' <summary>
+    ''' A table the database does not hold fails to fill; after its message (closed as it shows) the
+    ''' link is no longer updating, so linked items do not read "updating" for ever.
+    ''' </summary>
+    <Fact>
+    Public Sub AFillThatFailsEndsTheUpdate()
+        Dim dataSet As New LinkedDataSet
+        dataSet.AllLinkedData.Add(New LinkedData(dataSet))
+        dataSet(1).setLinkSettings(LinkedData.ExternalDataTypes.ODBC_DSN, makeSource(LinkedData.ExternalDataTypes.ODBC_DSN), "", "Missing Items", True, False, "", "", False, False)
+        StockTests.whenShown(Of Form)(Sub(f) f.Close(), "Error")
+        dataSet(1).linkExternalData(True)
+        Assert.False(dataSet(1).updating)
+    End Sub
+
     <Fact>
     Public Sub EmbeddedRowsTravelInTheDocumentNode()
         Dim dataSet As New LinkedDataSet

@@ -135,18 +135,25 @@ Public Class ItemTests
 
     ''' <summary>
     ''' Wrapping (| stands for a line feed) to a width that just holds widest: lines break at the
-    ''' last space that fits, typed line feeds stay, a word too long for the width is split.
+    ''' last space that fits, typed line feeds stay, a word too long for the width is split. Text
+    ''' turned by 90 degrees runs along the height, so the height is that width.
     ''' </summary>
     <Theory>
-    <InlineData("aaa bbb ccc", "aaa bbb", "aaa bbb|ccc|")>
-    <InlineData("ab|cd", "abcdef", "ab|cd|")>
-    <InlineData("abcdefgh", "abcd", "abcd|efgh|")>
-    Public Sub WrappingBreaksAtSpacesKeepsLineFeedsAndSplitsLongWords(ByVal value As String, ByVal widest As String, ByVal expected As String)
+    <InlineData("aaa bbb ccc", "aaa bbb", "aaa bbb|ccc|", False)>
+    <InlineData("ab|cd", "abcdef", "ab|cd|", False)>
+    <InlineData("abcdefgh", "abcd", "abcd|efgh|", False)>
+    <InlineData("abcdefgh", "abcd", "abcd|efgh|", True)>
+    Public Sub WrappingBreaksAtSpacesKeepsLineFeedsAndSplitsLongWords(ByVal value As String, ByVal widest As String, ByVal expected As String, ByVal turned As Boolean)
         Dim t As New AtomText
         t.ValueToDraw = value.Replace("|", vbLf)
         Using b As New Bitmap(10, 10), g As Graphics = Graphics.FromImage(b)
             Dim ts As SizeF = g.MeasureString(widest, t.mFont, New PointF(0, 0), StringFormat.GenericTypographic)
             t.componentWidth = ts.Width * 72 / g.DpiX + 1
+            If turned Then
+                t.Angle(False) = RotationAngles._90
+                t.componentHeight = t.componentWidth
+                t.componentWidth = 1
+            End If
             Dim wrapped As String = Nothing
             t.getSizeAndValue(g, ts, wrapped, 2)
             Assert.Equal(expected.Replace("|", vbLf), wrapped)
@@ -237,14 +244,15 @@ Public Class ItemTests
 
     ''' <summary>
     ''' A value linked to the second column, or incremented per label, keeps its type, column and
-    ''' value through Apply on an unchanged Value page.
+    ''' value through Apply on an unchanged Value page, also when the first row has no cell there.
     ''' </summary>
     <Theory>
-    <InlineData(linkedValueTypes.linked)>
-    <InlineData(linkedValueTypes.incremented)>
-    Public Sub ValuePageKeepsTheItemsOwnColumnOrIncrement(ByVal type As linkedValueTypes)
+    <InlineData(linkedValueTypes.linked, "111,Apple")>
+    <InlineData(linkedValueTypes.incremented, "111,Apple")>
+    <InlineData(linkedValueTypes.linked, "111")>
+    Public Sub ValuePageKeepsTheItemsOwnColumnOrIncrement(ByVal type As linkedValueTypes, ByVal firstRow As String)
         Dim csv As String = IO.Path.Combine(IO.Path.GetTempPath(), "ItemTests.csv")
-        IO.File.WriteAllText(csv, "Code,Name" & vbLf & "111,Apple" & vbLf)
+        IO.File.WriteAllText(csv, "Code,Name" & vbLf & firstRow & vbLf)
         Dim dataSet As LinkedDataSet = canvas.externalDataSet
         dataSet.AllLinkedData.Add(New LinkedData(dataSet))
         dataSet(1).setLinkSettings(LinkedData.ExternalDataTypes.CSV, csv, "", "", True, False, "", "", False, False)

@@ -177,11 +177,14 @@ Public Class precisionNumber
             tmp = tmp.op_Add(whole2)
             whole1 = whole1.op_Add(New precisionNumber("-1"))
         Loop
+        ' Leading zeros give the separator its place when the product has fewer digits than
+        ' decimals. Example: 0.1 × 0.1 gives "1" with 2 decimals, read as "001" and so 0.01.
+        Dim product As String = tmp.Value.PadLeft(decimalS + 1, "0"c)
         ' The product is negative only when exactly one operand is negative.
         If (pn.isPositive And (Not Me.isPositive)) Or ((Not pn.isPositive) And Me.isPositive) Then
-            Return New precisionNumber(NumberFormatInfo.CurrentInfo.NegativeSign & Left(tmp.Value, Len(tmp.Value) - decimalS) & Globalization.CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator & Right(tmp.Value, decimalS))
+            Return New precisionNumber(NumberFormatInfo.CurrentInfo.NegativeSign & Left(product, Len(product) - decimalS) & Globalization.CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator & Right(product, decimalS))
         Else
-            Return New precisionNumber(Left(tmp.Value, Len(tmp.Value) - decimalS) & Globalization.CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator & Right(tmp.Value, decimalS))
+            Return New precisionNumber(Left(product, Len(product) - decimalS) & Globalization.CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator & Right(product, decimalS))
         End If
     End Function
     ''' <summary>
