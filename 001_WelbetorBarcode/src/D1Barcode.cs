@@ -51,8 +51,7 @@ namespace Welbetor.Barcode
 			set
 			{
 				data = value ?? "";
-				string caption;
-				Encode(out caption);
+				Encode(out _);
 			}
 		}
 
@@ -68,8 +67,7 @@ namespace Welbetor.Barcode
 		/// </summary>
 		public void DrawBarcode(Graphics g, Point point)
 		{
-			string caption;
-			string bars = Encode(out caption);
+			string bars = Encode(out string caption);
 			if (bars.Length > 0)
 				Render(g, point, bars, caption, g.DpiX, g.DpiY);
 		}

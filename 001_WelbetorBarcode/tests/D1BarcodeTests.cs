@@ -19,14 +19,12 @@ namespace Welbetor.Barcode.Tests
 
 		private static string Bars(D1Barcode b)
 		{
-			string caption;
-			return b.Encode(out caption);
+			return b.Encode(out _);
 		}
 
 		private static string Caption(D1Barcode b)
 		{
-			string caption;
-			b.Encode(out caption);
+			b.Encode(out string caption);
 			return caption;
 		}
 
