@@ -255,26 +255,22 @@ Partial Public Class AtomCanvas
     ''' (area 400) both covering the point give the 20x20 one. Equal areas go to the later, higher
     ''' layer because of the &gt;= test.
     ''' </summary>
-    Public Function getComponentOverLocation(ByVal dx As Single, ByVal dy As Single) As AtomView
+    Public Function getComponentOverLocation(ByVal x As Single, ByVal y As Single) As AtomView
         Dim returnValue As AtomView
 
         For Each av As AtomView In Me.layeredAtomViews
-            Dim a As AtomBase
             Dim h As Single
             Dim t As Single
             Dim w As Single
             Dim l As Single
-
-            a = av.AtomBase1
 
             l = av.Left
             t = av.Top
             w = av.Width
             h = av.Height
 
-            a = Nothing
-            If l <= dx And l + w >= dx Then
-                If t <= dy And t + h >= dy Then
+            If l <= x And l + w >= x Then
+                If t <= y And t + h >= y Then
                     If returnValue Is Nothing Then
                         returnValue = av
                     Else

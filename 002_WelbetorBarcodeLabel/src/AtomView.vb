@@ -162,37 +162,27 @@ Public Class AtomView
     ''' </summary>
     Public Sub verifyStartEndPointsofLine(ByVal changeToAngle As RotationAngles)
         If Me.isLine Then
-            Dim pt As Point
-            Dim point2 As Point
             Select Case changeToAngle
                 Case RotationAngles._0
-                    pt = New Point((Me.Width - Me.startPoint.Width), 0)
-                    Me.endPoint.Location = pt
+                    Me.endPoint.Location = New Point(Me.Width - Me.startPoint.Width, 0)
                     Me.endPoint.Anchor = AnchorStyles.Top Or AnchorStyles.Right
                     Me.startPoint.Anchor = AnchorStyles.Bottom Or AnchorStyles.Left
-                    point2 = New Point(0, (Me.Height - Me.startPoint.Height))
-                    Me.startPoint.Location = point2
+                    Me.startPoint.Location = New Point(0, Me.Height - Me.startPoint.Height)
                 Case RotationAngles._90
-                    point2 = New Point((Me.Width - Me.startPoint.Width), (Me.Height - Me.startPoint.Height))
-                    Me.startPoint.Location = point2
+                    Me.startPoint.Location = New Point(Me.Width - Me.startPoint.Width, Me.Height - Me.startPoint.Height)
                     Me.startPoint.Anchor = AnchorStyles.Bottom Or AnchorStyles.Right
                     Me.endPoint.Anchor = AnchorStyles.Left Or AnchorStyles.Top
-                    pt = New Point(0, 0)
-                    Me.endPoint.Location = pt
+                    Me.endPoint.Location = New Point(0, 0)
                 Case RotationAngles._180
-                    pt = New Point((Me.Width - Me.startPoint.Width), 0)
-                    Me.startPoint.Location = pt
+                    Me.startPoint.Location = New Point(Me.Width - Me.startPoint.Width, 0)
                     Me.startPoint.Anchor = AnchorStyles.Top Or AnchorStyles.Right
                     Me.endPoint.Anchor = AnchorStyles.Bottom Or AnchorStyles.Left
-                    point2 = New Point(0, (Me.Height - Me.startPoint.Height))
-                    Me.endPoint.Location = point2
+                    Me.endPoint.Location = New Point(0, Me.Height - Me.startPoint.Height)
                 Case RotationAngles._270
-                    point2 = New Point((Me.Width - Me.startPoint.Width), (Me.Height - Me.startPoint.Height))
-                    Me.endPoint.Location = point2
+                    Me.endPoint.Location = New Point(Me.Width - Me.startPoint.Width, Me.Height - Me.startPoint.Height)
                     Me.endPoint.Anchor = AnchorStyles.Bottom Or AnchorStyles.Right
                     Me.startPoint.Anchor = AnchorStyles.Left Or AnchorStyles.Top
-                    pt = New Point(0, 0)
-                    Me.startPoint.Location = pt
+                    Me.startPoint.Location = New Point(0, 0)
             End Select
         End If
     End Sub
@@ -286,9 +276,6 @@ Public Class AtomView
         End Get
         Set(ByVal Value As Boolean)
             mstretchmode = Value
-            If Not Value Then
-                mstretchmode = False
-            End If
         End Set
     End Property
 

@@ -260,7 +260,7 @@ Partial Public Class DrawingPanel
     Private Sub AtomCanvas1_NewComponentAdded(ByRef c As AtomBase) Handles AtomCanvas1.NewComponentAdded
         ' Only a component still at this exact default position is moved; one placed anywhere
         ' else keeps its location.
-        If c.componentLeft = 7.086614F And c.componentTop = 7.086614F Then
+        If c.componentLeft = AtomBase.defaultLocation And c.componentTop = AtomBase.defaultLocation Then
             Dim g As Graphics = Me.CreateGraphics()
             ' The scroll value is taken as pixels, so dividing by the DPI gives inches before
             ' converting to points.
@@ -270,7 +270,7 @@ Partial Public Class DrawingPanel
             ' The offset is added to the scroll position in screen terms, then divided by zoom
             ' to give unzoomed design coordinates. For example, screenx = 72 at zoom 2 gives
             ' (72 + 7.086614) / 2 ≈ 39.54.
-            c.componentLocation = New exactPoint((screenx + 7.086614F) / Zoom, (screeny + 7.086614F) / Zoom)
+            c.componentLocation = New exactPoint((screenx + AtomBase.defaultLocation) / Zoom, (screeny + AtomBase.defaultLocation) / Zoom)
         End If
 
 
