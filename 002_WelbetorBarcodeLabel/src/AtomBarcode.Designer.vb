@@ -25,7 +25,7 @@ Partial Class AtomBarcode
         Me.Barcode1.Size = New System.Drawing.Size(116, 67)
         Me.Barcode1.BarType = Welbetor.Barcode.enumBarType._NULL
         Me.Barcode1.TabIndex = 0
-        Me.Barcode1.UPCESystem = CType(CType("1", Integer), Welbetor.Barcode.enumUPCESystem)
+        Me.Barcode1.UPCESystem = Welbetor.Barcode.enumUPCESystem.System1
         Me.Barcode1.Visible = False
         Me.Barcode1.NarrowBarWidth = CType("0.0305", Single)
 

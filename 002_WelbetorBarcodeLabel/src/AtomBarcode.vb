@@ -451,7 +451,7 @@ Partial Public Class AtomBarcode
         Set(ByVal Value As Single)
             ' Sizes outside the open range 1 to 100 are ignored without a message. The family is
             ' kept, but the style resets to the default.
-            If (Value > 1 And Value < 100) AndAlso Not Barcode1.Font.Size = CSng(Value) Then
+            If (Value > 1 And Value < 100) AndAlso Not Barcode1.Font.Size = Value Then
                 Me.metaFileValid = False
                 Barcode1.Font = New System.Drawing.Font(Barcode1.Font.FontFamily, Value)
             End If

@@ -71,7 +71,7 @@ Partial Public Class AtomBase
                     End If
                 End With
             End If
-            Return DirectCast(mAngle, RotationAngles)
+            Return mAngle
         End Get
 
 
@@ -115,21 +115,21 @@ Partial Public Class AtomBase
         Set(ByVal value As Single)
             If Not ParentAtomView Is Nothing Then
                 Dim g As Graphics = Me.CreateGraphics
-                Dim dpi As Single = g.DpiY * RulerConverter.PointsToUnits(value, supportedUnits.inch)
+                Dim dIntPixels As Single = g.DpiY * RulerConverter.PointsToUnits(value, supportedUnits.inch)
                 g.Dispose()
 
                 ' Height in pixels is DpiY times the value's inches times Zoom, plus one
                 ' tdd.Height above and one below. With 72 points (1 inch), 96 dpi, zoom 2 and
                 ' tdd.Height 4 that is 192 + 8 = 200. Values below minimumHeight or under one
                 ' pixel are ignored and exactHeight keeps its old value.
-                If (ParentAtomView.Height <> (CInt(Math.Round(dpi * Zoom)) + 2 * ParentAtomView.tdd.Height) Or exactHeight <> value) And (value >= minimumHeight) And (dpi >= 1) Then
+                If (ParentAtomView.Height <> (CInt(Math.Round(dIntPixels * Zoom)) + 2 * ParentAtomView.tdd.Height) Or exactHeight <> value) And (value >= minimumHeight) And (dIntPixels >= 1) Then
 
                     Dim templong As Long
                     ' CLng throws OverflowException when the zoomed Single is beyond the Long
                     ' range; both that case and results above Int32.MaxValue are clamped so the
                     ' Integer Height assignment below cannot overflow.
                     Try
-                        templong = CLng(Math.Round(dpi * Zoom)) + 2 * ParentAtomView.tdd.Height
+                        templong = CLng(Math.Round(dIntPixels * Zoom)) + 2 * ParentAtomView.tdd.Height
                         If templong > Int32.MaxValue Then templong = Int32.MaxValue
                     Catch ex As Exception
                         templong = Int32.MaxValue
@@ -144,7 +144,7 @@ Partial Public Class AtomBase
                         Me.Height = ParentAtomView.Height
                     Else
                         Try
-                            templong = CLng(Math.Round(dpi * Zoom))
+                            templong = CLng(Math.Round(dIntPixels * Zoom))
                             If templong > Int32.MaxValue Then templong = Int32.MaxValue
                         Catch ex As Exception
                             templong = Int32.MaxValue
@@ -223,8 +223,7 @@ Partial Public Class AtomBase
                     templongx = Int32.MaxValue
                     templongy = Int32.MaxValue
                 End Try
-                Dim templocation As New Point(templongx, templongy)
-                ParentAtomView.Location = templocation
+                ParentAtomView.Location = New Point(templongx, templongy)
                 exactLeft = value.x
                 exactTop = value.y
             End If

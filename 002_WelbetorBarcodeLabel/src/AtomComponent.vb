@@ -58,7 +58,6 @@ Partial Public Class AtomComponent
             Dim tStr As String
             Dim theLinkedDataValue As LinkedDataValue
             Dim theDataRowVersion As DataRowVersion
-            Dim enumValueType As linkedValueTypes
 
             theLinkedDataValue = LinkedDataValues(Index)
 
@@ -83,7 +82,6 @@ Partial Public Class AtomComponent
                         End If
                         If getCanvas.externalData(theLinkedDataValue.mtableKey).updating = False Then
                             Try
-                                Dim theException As System.Exception
                                 Dim theRowNumber As Integer
 
                                 theDataRowVersion = DataRowVersion.Default

@@ -1,4 +1,4 @@
-Imports D1Barcode
+Imports Welbetor.Barcode
 Partial Public Class AtomText
     Inherits AtomComponent
 
@@ -446,150 +446,150 @@ continueLoop:
                 Else
                     addChar = Chr(e.KeyCode + 32)
                 End If
-            ElseIf e.KeyCode >= 96 And e.KeyCode <= 105 Then
+            ElseIf e.KeyCode >= System.Windows.Forms.Keys.NumPad0 And e.KeyCode <= System.Windows.Forms.Keys.NumPad9 Then
                 addChar = Chr(e.KeyValue - 48)
             Else
                 If e.KeyCode = System.Windows.Forms.Keys.Enter Then
                     addChar = vbLf
-                ElseIf e.KeyCode = 110 Then 'Number pad decimal
+                ElseIf e.KeyCode = System.Windows.Forms.Keys.Decimal Then 'Number pad decimal
                     If Not e.Shift Then addChar = "."
                 ElseIf e.KeyCode = System.Windows.Forms.Keys.Space Then
                     If Not e.Shift Then addChar = " "
-                ElseIf e.KeyCode = 219 Then
+                ElseIf e.KeyCode = System.Windows.Forms.Keys.OemOpenBrackets Then
                     If e.Shift Then
                         addChar = "{"
                     Else
                         addChar = "["
                     End If
-                ElseIf e.KeyCode = 221 Then
+                ElseIf e.KeyCode = System.Windows.Forms.Keys.OemCloseBrackets Then
                     If e.Shift Then
                         addChar = "}"
                     Else
                         addChar = "]"
                     End If
-                ElseIf e.KeyCode = 220 Then
+                ElseIf e.KeyCode = System.Windows.Forms.Keys.OemPipe Then
                     If e.Shift Then
                         addChar = "|"
                     Else
                         addChar = Chr(92)
                     End If
-                ElseIf e.KeyCode = 186 Then
+                ElseIf e.KeyCode = System.Windows.Forms.Keys.OemSemicolon Then
                     If e.Shift Then
                         addChar = ":"
                     Else
                         addChar = ";"
                     End If
-                ElseIf e.KeyCode = 222 Then
+                ElseIf e.KeyCode = System.Windows.Forms.Keys.OemQuotes Then
                     If e.Shift Then
                         addChar = """"
                     Else
                         addChar = "'"
                     End If
-                ElseIf e.KeyCode = 188 Then
+                ElseIf e.KeyCode = System.Windows.Forms.Keys.Oemcomma Then
                     If e.Shift Then
                         addChar = "<"
                     Else
                         addChar = ","
                     End If
-                ElseIf e.KeyCode = 190 Then
+                ElseIf e.KeyCode = System.Windows.Forms.Keys.OemPeriod Then
                     If e.Shift Then
                         addChar = ">"
                     Else
                         addChar = "."
                     End If
-                ElseIf e.KeyCode = 191 Then
+                ElseIf e.KeyCode = System.Windows.Forms.Keys.OemQuestion Then
                     If e.Shift Then
                         addChar = "?"
                     Else
                         addChar = "/"
                     End If
-                ElseIf e.KeyCode = 189 Then
+                ElseIf e.KeyCode = System.Windows.Forms.Keys.OemMinus Then
                     If e.Shift Then
                         addChar = "_"
                     Else
                         addChar = "-"
                     End If
-                ElseIf e.KeyCode = 187 Then
+                ElseIf e.KeyCode = System.Windows.Forms.Keys.Oemplus Then
                     If e.Shift Then
                         addChar = "+"
                     Else
                         addChar = "="
                     End If
-                ElseIf e.KeyCode = 192 Then
+                ElseIf e.KeyCode = System.Windows.Forms.Keys.Oemtilde Then
                     If e.Shift Then
                         addChar = "~"
                     Else
                         addChar = "`"
                     End If
-                ElseIf e.KeyValue = 111 Then
+                ElseIf e.KeyValue = System.Windows.Forms.Keys.Divide Then
                     addChar = "/"
-                ElseIf e.KeyValue = 106 Then
+                ElseIf e.KeyValue = System.Windows.Forms.Keys.Multiply Then
                     addChar = "*"
-                ElseIf e.KeyValue = 109 Then
+                ElseIf e.KeyValue = System.Windows.Forms.Keys.Subtract Then
                     addChar = "-"
-                ElseIf e.KeyValue = 107 Then
+                ElseIf e.KeyValue = System.Windows.Forms.Keys.Add Then
                     addChar = "+"
-                ElseIf e.KeyCode = 49 Then
+                ElseIf e.KeyCode = System.Windows.Forms.Keys.D1 Then
                     If e.Shift Then
                         addChar = "!"
                     Else
                         addChar = "1"
                     End If
-                ElseIf e.KeyCode = 50 Then
+                ElseIf e.KeyCode = System.Windows.Forms.Keys.D2 Then
                     If e.Shift Then
                         addChar = "@"
                     Else
                         addChar = "2"
                     End If
-                ElseIf e.KeyCode = 51 Then
+                ElseIf e.KeyCode = System.Windows.Forms.Keys.D3 Then
                     If e.Shift Then
                         addChar = "#"
                     Else
                         addChar = "3"
                     End If
-                ElseIf e.KeyCode = 52 Then
+                ElseIf e.KeyCode = System.Windows.Forms.Keys.D4 Then
                     If e.Shift Then
                         addChar = "$"
                     Else
                         addChar = "4"
                     End If
-                ElseIf e.KeyCode = 53 Then
+                ElseIf e.KeyCode = System.Windows.Forms.Keys.D5 Then
                     If e.Shift Then
                         addChar = "%"
                     Else
                         addChar = "5"
                     End If
-                ElseIf e.KeyCode = 54 Then
+                ElseIf e.KeyCode = System.Windows.Forms.Keys.D6 Then
                     If e.Shift Then
                         addChar = "^"
                     Else
                         addChar = "6"
                     End If
-                ElseIf e.KeyCode = 55 Then
+                ElseIf e.KeyCode = System.Windows.Forms.Keys.D7 Then
                     If e.Shift Then
                         addChar = "&"
                     Else
                         addChar = "7"
                     End If
-                ElseIf e.KeyCode = 56 Then
+                ElseIf e.KeyCode = System.Windows.Forms.Keys.D8 Then
                     If e.Shift Then
                         addChar = "*"
                     Else
                         addChar = "8"
                     End If
-                ElseIf e.KeyCode = 57 Then
+                ElseIf e.KeyCode = System.Windows.Forms.Keys.D9 Then
                     If e.Shift Then
                         addChar = "("
                     Else
                         addChar = "9"
                     End If
-                ElseIf e.KeyCode = 48 Then
+                ElseIf e.KeyCode = System.Windows.Forms.Keys.D0 Then
                     If e.Shift Then
                         addChar = ")"
                     Else
                         addChar = "0"
                     End If
-                ElseIf e.KeyCode = 8 Then
+                ElseIf e.KeyCode = System.Windows.Forms.Keys.Back Then
                     backSpace = True
 
                 Else

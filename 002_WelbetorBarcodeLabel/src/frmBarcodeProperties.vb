@@ -259,9 +259,9 @@ Partial Public Class frmBarcodeProperties
         ' cast as is.
         mBarcode.BarType = CType(cmboEncoding.SelectedIndex, enumBarType)
         If cmboUPCE.Text = "0" Then
-            mBarcode.UPCESystem = CType(CInt("0"), enumUPCESystem)
+            mBarcode.UPCESystem = enumUPCESystem.System0
         Else
-            mBarcode.UPCESystem = CType(CInt("1"), enumUPCESystem)
+            mBarcode.UPCESystem = enumUPCESystem.System1
         End If
         ' Same rule as BarType: the supplement list order must match enumSupplement.
         mBarcode.SupplementType = CType(cmboSupplement.SelectedIndex, enumSupplement)

@@ -1,4 +1,4 @@
-Imports Welbetor.D1Barcode
+Imports Welbetor.Barcode
 Partial Public Class frmPrintOptions
     Dim mBackGroundBMP As System.Drawing.Bitmap
 
