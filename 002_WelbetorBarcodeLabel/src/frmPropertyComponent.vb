@@ -27,7 +27,7 @@ Partial Public Class frmPropertyComponent
                 ' row's cell becomes the stored value; an empty (null) cell stores "".
                 d.LinkedDataValues(1).mStandardValue = Convert.ToString(DataGrid1.Item(0, cmboColList.SelectedIndex))
                 ' Stored as a zero-based column index of linkedDataTable.
-                d.LinkedDataValues(1).mLinkedValueColumn = CType(CInt(CStr(cmboColList.SelectedIndex)), Integer)
+                d.LinkedDataValues(1).mLinkedValueColumn = cmboColList.SelectedIndex
                 d.LinkedDataValues(1).mtableKey = "1"
             End If
         End If

@@ -43,13 +43,11 @@ Public Class frmPropertyImage
         ofd.CheckFileExists = True
         ofd.CheckPathExists = True
         ofd.InitialDirectory = ofd.InitialDirectory
-        Dim sLocation As String
         ofd.Title = "Image to use"
 
         ' On Cancel the existing path text is left unchanged.
         If ofd.ShowDialog() = DialogResult.OK Then
-            sLocation = ofd.FileName
-            txImagePath.Text = sLocation
+            txImagePath.Text = ofd.FileName
         End If
     End Sub
 
