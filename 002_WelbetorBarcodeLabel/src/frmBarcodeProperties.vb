@@ -288,8 +288,8 @@ Partial Public Class frmBarcodeProperties
             ' Converts the entered position to points, then to pixels at 96 per 72 points. For
             ' example, 1 inch gives 72 points and then 96 pixels. Non-numeric text in nbLeft or
             ' nbTop throws here, before Rotation and Data are touched.
-            .Location = New Point(Convert.ToInt32(CSng(UnitConverter.UnitsToPoints(Convert.ToSingle(nbLeft.Text), CType(mUnits, Welbetor.Windows.Forms.supportedUnits)) * 96.0F / 72.0F)), _
-                                  Convert.ToInt32(CSng(UnitConverter.UnitsToPoints(Convert.ToSingle(nbTop.Text), CType(mUnits, Welbetor.Windows.Forms.supportedUnits)) * 96.0F / 72.0F)))
+            .Location = New Point(Convert.ToInt32(UnitConverter.UnitsToPoints(Convert.ToSingle(nbLeft.Text), CType(mUnits, Welbetor.Windows.Forms.supportedUnits)) * 96.0F / 72.0F), _
+                                  Convert.ToInt32(UnitConverter.UnitsToPoints(Convert.ToSingle(nbTop.Text), CType(mUnits, Welbetor.Windows.Forms.supportedUnits)) * 96.0F / 72.0F))
         End With
 
         ' Only the exact texts "0", "90", "180" and "270" are matched. Any other text leaves

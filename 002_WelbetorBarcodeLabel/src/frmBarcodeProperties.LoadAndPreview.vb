@@ -49,10 +49,7 @@ Partial Public Class frmBarcodeProperties
     End Sub
 
     Public Sub ReInitializePropertyPageValues(ByVal units As supportedUnits)
-        Dim multiplier As Integer
-
         Dim actualValues As Single
-        Dim valueString As String
 
         Try
             mUnits = units
@@ -124,7 +121,6 @@ Partial Public Class frmBarcodeProperties
             ' values.
             cmboSupplement.SelectedIndex = CInt(mBarcode.SupplementType)
             ckUseCheckDigit.Checked = mBarcode.CheckDigit
-            valueString = System.Enum.GetName(GetType(enumBarType), mBarcode.BarType)
             ' The index is the numeric BarType value, so cmboEncoding items must follow
             ' enumBarType order.
             cmboEncoding.SelectedIndex = Convert.ToInt16(mBarcode.BarType)
@@ -135,8 +131,7 @@ Partial Public Class frmBarcodeProperties
             End If
             FillComboBoxFontName(mBarcode.Font.Name)
             ' CInt rounds half to even, so a 10.5 pt font shows as 10 and 11.5 as 12.
-            multiplier = CInt(mBarcode.Font.Size)
-            cmboFontSize.Text = multiplier.ToString
+            cmboFontSize.Text = CInt(mBarcode.Font.Size).ToString
             ' Colours are compared by Name. A colour built from ARGB with zero alpha has a hex
             ' name and leaves the box unticked.
             Select Case mBarcode.BackColor.Name
