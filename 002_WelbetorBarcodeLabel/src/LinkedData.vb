@@ -169,15 +169,13 @@ Partial Public Class LinkedData
         myConnection.Open()
         Exit While
       Catch e As Exception
-        Dim dLabelReturn As MsgBoxStyle
+        Dim buttons As MsgBoxStyle
         If GUIMode Then
-          dLabelReturn = vbOKOnly + MsgBoxStyle.Critical
+          buttons = vbOKOnly + MsgBoxStyle.Critical
         Else
-          dLabelReturn = vbAbortRetryIgnore
+          buttons = vbAbortRetryIgnore
         End If
-        Dim sTmp As String
-        sTmp = "#1057:Unable to connect to external datasource:" & vbCr & e.Message
-        Select Case MsgBox(sTmp, dLabelReturn, "Error")
+        Select Case MsgBox("#1057:Unable to connect to external datasource:" & vbCr & e.Message, buttons, "Error")
           Case MsgBoxResult.Ok, MsgBoxResult.Ignore
             If Not (myConnection Is Nothing) Then
               myConnection.Close()
@@ -211,13 +209,13 @@ Partial Public Class LinkedData
       Catch e As Exception
         ' The fill has ended, whatever the user picks below.
         mUpdating = False
-        Dim dLabelReturn As MsgBoxStyle
+        Dim buttons As MsgBoxStyle
         If GUIMode Then
-          dLabelReturn = vbOKOnly + MsgBoxStyle.Critical
+          buttons = vbOKOnly + MsgBoxStyle.Critical
         Else
-          dLabelReturn = vbAbortRetryIgnore
+          buttons = vbAbortRetryIgnore
         End If
-        Select Case MsgBox("#1057:Unable to link from external datasource:" & e.Message, dLabelReturn, "Error")
+        Select Case MsgBox("#1057:Unable to link from external datasource:" & e.Message, buttons, "Error")
           Case MsgBoxResult.Ok, MsgBoxResult.Ignore
             If Not (myConnection Is Nothing) Then
               myConnection.Close()

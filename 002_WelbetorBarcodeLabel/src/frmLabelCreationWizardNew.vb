@@ -60,7 +60,7 @@ Public Class frmLabelCreationWizardNew
         ' Collection indexes from 1; entries past the limit stop the loop after one message.
         For i = 1 To pColl.Count
             If i > RecentFiles.maxSavedRecentDocuments Then
-                MsgBox("#1028:Not support more than " & RecentFiles.maxSavedRecentDocuments & " keys", 0, "Error")
+                MsgBox("#1028:Not support more than " & RecentFiles.maxSavedRecentDocuments & " keys", MsgBoxStyle.OkOnly, "Error")
                 Exit For
             End If
             Dim obj As New filesToOpen

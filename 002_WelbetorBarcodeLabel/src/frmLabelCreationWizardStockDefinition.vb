@@ -54,7 +54,7 @@ Partial Public Class frmLabelCreationWizardStockDefinition
     ''' </summary>
     Private Sub butPickAPredefinedLabel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
         If wizardMode Then
-            MsgBox("#1030:This " & " seens a invalid wizard mode", 0, "Error")
+            MsgBox("#1030:This " & " seens a invalid wizard mode", MsgBoxStyle.OkOnly, "Error")
         Else
             ' The form is hidden before the product picker runs, then disposed.
             Me.Hide()

@@ -5,11 +5,11 @@ Partial Public Class frmLinkExternalSource
     Inherits System.Windows.Forms.Form
 
 #Region "Private Members"
+    Private externalData As LinkedData
     ''' <summary>
     ''' Remember the path, database name and type index last passed to fillTables, so Test
     ''' Connection only refills the table list when one of them changes.
     ''' </summary>
-    Private externalData As LinkedData
     Private lastdbName As String
     Private lastPopulatedName As String
     Private lastPopulatedtype As Integer
@@ -48,7 +48,7 @@ Partial Public Class frmLinkExternalSource
         ' The 1-based type; no selection (-1) gives 0, which matches no case.
         sourceType = cmboDataSourceType.SelectedIndex + 1
         Select Case sourceType
-            Case 7, 8, 9
+            Case LinkedData.ExternalDataTypes.Oracle, LinkedData.ExternalDataTypes.ODBC_DSN, LinkedData.ExternalDataTypes.ODBC_FileDSN
                 ' Compares the raw SelectedIndex, not the 1-based type.
                 If lastPopulatedName <> Me.txSourcePath.Text Or lastdbName <> Me.txDataBaseName.Text Or lastPopulatedtype <> Me.cmboDataSourceType.SelectedIndex Then
                     lastPopulatedName = Me.txSourcePath.Text
@@ -66,13 +66,13 @@ Partial Public Class frmLinkExternalSource
         Me.Close()
     End Sub
     ''' <summary>
-    ''' Links with the dialog's settings; View Data (viewOnly) also shows the rows in DataGrid1.
+    ''' Links with the dialog's settings; View Data (showRows) also shows the rows in DataGrid1.
     ''' </summary>
-    Private Sub linkedExternalData(ByVal viewOnly As Boolean)
+    Private Sub linkedExternalData(ByVal showRows As Boolean)
         If cmboDataSourceType.SelectedIndex < 0 Then Exit Sub
         externalData.setLinkSettings(CType(cmboDataSourceType.SelectedIndex + 1, LinkedData.ExternalDataTypes), txSourcePath.Text, txDataBaseName.Text, cmboSourceTable.Text, ckHeaderRow.Checked, ckTabDelimited.Checked, tbUserId.Text, tbPassword.Text, ckIntegrate.Checked, ckEmbedData.Checked)
         externalData.linkExternalData(True)
-        If viewOnly Then showLinkedData()
+        If showRows Then showLinkedData()
     End Sub
 
     Private Sub showLinkedData()
