@@ -99,14 +99,13 @@ Partial Public Class Debugger
             End If
 
             Dim sErrHandlingMessage As String = ""
-            Dim displayEx As Exception
             ' These details are read before Err.Clear below, which resets them.
-            Dim source As String = Err.GetException.StackTrace.ToString()
+            Dim sStackTrace As String = Err.GetException.StackTrace.ToString()
             Dim message As String = Err.GetException.Message
 
             Dim src As String = Err.Source
             Dim eNumber As String = CStr(Err.Number)
-            Dim s As String = produceErrorMessage(Err.GetException, eNumber, headerMesg)
+            Dim report As String = produceErrorMessage(Err.GetException, eNumber, headerMesg)
             ' Clearing here makes a later call with no new error exit at the check above, instead
             ' of reporting this error a second time.
             Err.Clear()
@@ -119,7 +118,7 @@ Partial Public Class Debugger
             End If
             ' The result decides, in the outer handler, whether a later failure is written to the
             ' file or shown in a message box.
-            bPreviouslyWroteToFile = writeErrorOut(s)
+            bPreviouslyWroteToFile = writeErrorOut(report)
             debugOut(message, DebugLevels.[Errors])
             If silent Then Exit Sub
 
@@ -130,16 +129,15 @@ Partial Public Class Debugger
                 ' logged and the report carries on.
                 Application.DoEvents()
             Catch ex As Exception
-                displayEx = ex
-                sErrHandlingMessage = sErrHandlingMessage + Chr(13) + Chr(10) + produceErrorMessage(displayEx, "none", "Debugger:errorOut(displaying Error Message)")
-                writeErrorOut(produceErrorMessage(displayEx, "none", "Debugger:errorOut(displaying Error Message)"))
+                sErrHandlingMessage = sErrHandlingMessage + Chr(13) + Chr(10) + produceErrorMessage(ex, "none", "Debugger:errorOut(displaying Error Message)")
+                writeErrorOut(produceErrorMessage(ex, "none", "Debugger:errorOut(displaying Error Message)"))
             End Try
 
             ' With DisplaySendOption False, the screenshot and send steps are skipped.
             If Not DisplaySendOption Then Exit Sub
             Dim screenShot As New System.IO.MemoryStream
             Dim bCaptureSuccess As Boolean = True
-            Dim sendOK As Boolean = False
+            Dim bSaveScreenshot As Boolean = SAVESCREENSHOTWITHERROR
             Try
                 ' On failure, bCaptureSuccess is cleared so the send step posts the report without
                 ' an attachment.
@@ -147,15 +145,14 @@ Partial Public Class Debugger
                     screen.Save(screenShot, ImageFormat.Jpeg)
                 End Using
             Catch ex As Exception
-                displayEx = ex
-                sendOK = False
+                bSaveScreenshot = False
                 bCaptureSuccess = False
-                sErrHandlingMessage = sErrHandlingMessage + Chr(13) + Chr(10) + produceErrorMessage(displayEx, "none", "Debugger:errorOut(capturing screenshot)")
-                writeErrorOut(produceErrorMessage(displayEx, "none", "Debugger:errorOut(capturing screenshot)"))
+                sErrHandlingMessage = sErrHandlingMessage + Chr(13) + Chr(10) + produceErrorMessage(ex, "none", "Debugger:errorOut(capturing screenshot)")
+                writeErrorOut(produceErrorMessage(ex, "none", "Debugger:errorOut(capturing screenshot)"))
             End Try
             Try
 
-                If sendOK Then
+                If bSaveScreenshot Then
                     ' CreateNew throws if the file already exists. That exception is caught and
                     ' logged below.
                     Dim imgFile As New System.IO.FileStream(System.Environment.GetFolderPath(System.Environment.SpecialFolder.Desktop) + "\" + Application.ProductName + "error(" + firstErrorTime + ").jpg", IO.FileMode.CreateNew)
@@ -164,9 +161,8 @@ Partial Public Class Debugger
                 End If
 
             Catch ex As Exception
-                displayEx = ex
-                sErrHandlingMessage = sErrHandlingMessage + Chr(13) + Chr(10) + produceErrorMessage(displayEx, "none", "Debugger:errorOut(saving screenshot)")
-                writeErrorOut(produceErrorMessage(displayEx, "none", "Debugger:errorOut(saving screenshot)"))
+                sErrHandlingMessage = sErrHandlingMessage + Chr(13) + Chr(10) + produceErrorMessage(ex, "none", "Debugger:errorOut(saving screenshot)")
+                writeErrorOut(produceErrorMessage(ex, "none", "Debugger:errorOut(saving screenshot)"))
             End Try
 
             Try
@@ -190,7 +186,7 @@ Partial Public Class Debugger
                 "&ErrorNumber=" + Uri.EscapeDataString(eNumber) + _
                 "&ErrorDescription=" + Uri.EscapeDataString(message) + _
                 "&Method=" + Uri.EscapeDataString(headerMesg) + _
-                "&StaceTrace=" + Uri.EscapeDataString(Replace(source, Chr(10), Chr(13))) + _
+                "&StaceTrace=" + Uri.EscapeDataString(Replace(sStackTrace, Chr(10), Chr(13))) + _
                 "&ErrorsDuringReporing=" + Uri.EscapeDataString(sErrHandlingMessage) + _
                 "&EmailAddress=" + Uri.EscapeDataString(ident)
 
@@ -210,10 +206,9 @@ Partial Public Class Debugger
                 ' The timeout is in milliseconds: 300000 ms is 5 minutes, leaving time to upload a
                 ' full-screen image.
                 request.Timeout = 300000
-                Dim g As Guid = Guid.NewGuid
                 ' A GUID without dashes gives a 32-character hex boundary that is unlikely to
                 ' appear inside the JPEG bytes.
-                Dim boundary As String = g.ToString.Replace("-", "")
+                Dim boundary As String = Guid.NewGuid.ToString.Replace("-", "")
                 request.ContentType = "multipart/form-data; boundary=" + boundary
 
                 request.Method = "POST"
@@ -235,10 +230,10 @@ Partial Public Class Debugger
                 ' ContentLength must be set before GetRequestStream, which is why the whole body
                 ' is built in memory first.
                 request.ContentLength = stream.Length
-                Dim inputstream As System.IO.Stream = request.GetRequestStream()
-                stream.WriteTo(inputstream)
+                Dim requestStream As System.IO.Stream = request.GetRequestStream()
+                stream.WriteTo(requestStream)
                 stream.Close()
-                inputstream.Close()
+                requestStream.Close()
                 request.GetResponse.Close()
 
             Catch ex As Exception
@@ -299,10 +294,10 @@ Partial Public Class Debugger
     '''<summary>Takes a screenshot of the whole desktop.</summary>
     Private Class ScreenCapture
 
-        Private Declare Function BitBlt Lib "GDI32" (ByVal srchDC As Integer, _
-            ByVal srcX As Integer, ByVal srcY As Integer, ByVal srcW As Integer, _
-            ByVal srcH As Integer, ByVal desthDC As Integer, ByVal destX As Integer, _
-            ByVal destY As Integer, ByVal op As Integer) As Integer
+        Private Declare Function BitBlt Lib "GDI32" (ByVal hDestDC As Integer, _
+            ByVal x As Integer, ByVal y As Integer, ByVal nWidth As Integer, _
+            ByVal nHeight As Integer, ByVal hSrcDC As Integer, ByVal xSrc As Integer, _
+            ByVal ySrc As Integer, ByVal dwRop As Integer) As Integer
         Private Declare Function CreateCompatibleBitmap Lib "GDI32" (ByVal hDC As Integer, _
             ByVal nWidth As Integer, ByVal nHeight As Integer) As Integer
         Private Declare Function CreateCompatibleDC Lib "GDI32" (ByVal hDC As Integer) As Integer
@@ -322,7 +317,6 @@ Partial Public Class Debugger
         ''' Image. Both device contexts are deleted before returning.
         ''' </summary>
         Public Shared Function CaptureScreen() As System.Drawing.Image
-            Dim srchDC As Integer
             Dim scrWidth As Integer
             Dim scrHeight As Integer
             Dim memDC As Integer
@@ -351,10 +345,8 @@ Partial Public Class Debugger
             rVal = Debugger.ScreenCapture.DeleteDC(deshDC)
             rVal = Debugger.ScreenCapture.DeleteDC(memDC)
 
-            Dim returnImage As System.IntPtr
-            returnImage = New System.IntPtr(hBMP)
             ' FromHbitmap copies the bitmap, so the GDI bitmap itself is deleted afterwards.
-            Dim screen As System.Drawing.Image = System.Drawing.Image.FromHbitmap(returnImage)
+            Dim screen As System.Drawing.Image = System.Drawing.Image.FromHbitmap(New System.IntPtr(hBMP))
             rVal = Debugger.ScreenCapture.DeleteObject(hBMP)
             Return screen
         End Function

@@ -14,7 +14,7 @@ Partial Class frmAbout
 
     Dim components As System.ComponentModel.IContainer
 
-    Protected Overloads Sub Dispose(ByVal disposing As Boolean)
+    Protected Overloads Overrides Sub Dispose(ByVal disposing As Boolean)
         If disposing AndAlso Not components Is Nothing Then
             components.Dispose()
         End If

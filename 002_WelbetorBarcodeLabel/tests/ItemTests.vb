@@ -37,13 +37,13 @@ Public Class ItemTests
         w.Dispose()
     End Sub
 
-    ''' <summary>
-    ''' The item drawn on yellow at 72 dpi, so one pixel is one point, its corner at (10, 10).
-    ''' </summary>
     Private Function field(ByVal w As Form, ByVal name As String) As Control
         Return w.Controls.Find(name, True)(0)
     End Function
 
+    ''' <summary>
+    ''' The item drawn on yellow at 72 dpi, so one pixel is one point, its corner at (10, 10).
+    ''' </summary>
     Private Function render(ByVal item As AtomBase) As Bitmap
         Dim b As New Bitmap(400, 300)
         b.SetResolution(72, 72)

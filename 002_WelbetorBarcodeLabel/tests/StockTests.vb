@@ -2,7 +2,7 @@
 ''' Label stocks and the New Label wizard, driven through the wizard forms.
 ''' </summary>
 Public Class StockTests
-    Private Const CM As Single = 28.34646F
+    Private Const CM As Single = RulerConverter.CMtoPoints_ConversionFactor
 
     ''' <summary>
     ''' Runs act on the first visible form that matches, once a modal loop shows it.

@@ -85,7 +85,7 @@ Public Class precisionNumber
             If Strings.Left(pnInt, 1) = Globalization.CultureInfo.CurrentCulture.NumberFormat.NegativeSign Then pnInt = Strings.Right(pnInt, Strings.Len(pnInt) - 1)
         End If
         'Look at both numbers and see wich one has more decimals
-        Dim k As Integer = CInt(Strings.Len(pn.fraction) - Strings.Len(fraction))
+        Dim k As Integer = Strings.Len(pn.fraction) - Strings.Len(fraction)
         'Add 0s to the one with less decimals to make the decimals the same
         If k >= 0 Then 'pn has more decimals
             ' Here bigger and smaller mean more and fewer decimals, not magnitude. Zeros are
